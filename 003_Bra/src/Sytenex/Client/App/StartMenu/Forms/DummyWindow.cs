@@ -1,0 +1,36 @@
+using System;
+using System.Windows.Forms;
+using System.Runtime.InteropServices;
+
+namespace Sytenex.Client.App.StartMenu.Forms
+{
+	/// <summary>
+	/// ダミーウィンドウクラス
+	/// フローティングウィンドウに使用して、タスクバー上にウィンドウが表示されるのを防ぐ
+	/// </summary>
+	public class DummyWindow : NativeWindow
+	{
+		/// <summary>
+		/// 指定した位置にダミーウィンドウを作成します
+		/// </summary>
+		public DummyWindow(Int32 x, Int32 y)
+		{
+			// Width and height are zero so the window occupies no area.
+			CreateParams a = new CreateParams();
+			a.ExStyle = 0x80;
+			a.Style = unchecked((int)0x80080008);
+			a.X = x;
+			a.Y = y;
+			a.Height = 0;
+			a.Width = 0;
+			a.Height = 0;
+
+			// The handle is created first because ShowWindow below reads this.Handle.
+			CreateHandle(a);
+			ShowWindow(this.Handle, 4);
+		}
+
+		[DllImport("user32.dll", EntryPoint = "ShowWindow", CharSet = CharSet.Auto)]
+		private static extern int ShowWindow(IntPtr hWnd, Int16 cmdShow);
+	}
+}

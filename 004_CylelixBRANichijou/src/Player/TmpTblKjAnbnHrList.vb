@@ -1,0 +1,5 @@
+Namespace Player
+Partial Class TmpTblKjAnbnHrList
+
+End Class
+End Namespace
