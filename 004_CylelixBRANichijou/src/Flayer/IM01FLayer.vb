@@ -43,7 +43,7 @@ Namespace Flayer
 
                 Return Result
 
-            Catch ex As Common.Common.BRASystemException
+            Catch ex As Global.Cylelix.BRA.Common.Common.BRASystemException
 
                 '業務エラーは、ログ出力しないで再スロー
                 Throw ex
@@ -53,7 +53,7 @@ Namespace Flayer
                 ' 例外が発生した場合はエラーログを出力して、例外をスロー
                 _logger.WriteErrorLog(METHOD_NAME, ex, "ZZM499E", Nothing)
                 ' The original exception is not attached, so callers see only the message code.
-                Throw New Common.Common.BRASystemException("ZZM499E", Nothing)
+                Throw New Global.Cylelix.BRA.Common.Common.BRASystemException("ZZM499E", Nothing)
 
             Finally
                 ' ログ出力(メソッド終了)
@@ -92,14 +92,14 @@ Namespace Flayer
                 'VO戻す
                 Return Result
 
-            Catch ex As Common.Common.BRASystemException
+            Catch ex As Global.Cylelix.BRA.Common.Common.BRASystemException
                 '業務エラーは、ログ出力しないで再スロー
                 Throw ex
 
             Catch ex As Exception
                 ' 例外が発生した場合はエラーログを出力して、例外をスロー
                 _logger.WriteErrorLog(METHOD_NAME, ex, "ZZM499E", Nothing)
-                Throw New Common.Common.BRASystemException("ZZM499E", Nothing)
+                Throw New Global.Cylelix.BRA.Common.Common.BRASystemException("ZZM499E", Nothing)
 
             Finally
                 ' ログ出力(メソッド終了)
@@ -113,7 +113,7 @@ Namespace Flayer
         ''' </summary>
         ''' <param name="MnnyrykTbl">入金科目一と出金科目情報 </param>
         ''' <remarks></remarks>
-        Public Sub InsertMnnyryk(ByVal MnnyrykTbl As List(Of Common.Common.T005_mnnyryk))
+        Public Sub InsertMnnyryk(ByVal MnnyrykTbl As List(Of Global.Cylelix.BRA.Common.Common.T005_mnnyryk))
 
             ' ログ出力メソッド名宣言
             Dim METHOD_NAME As String = System.Reflection.MethodBase.GetCurrentMethod().Name
@@ -124,19 +124,19 @@ Namespace Flayer
                 ' ログ出力(メソッド開始)
                 _logger.WriteInfoLog(METHOD_NAME, "METHOD_START", Nothing, Nothing)
 
-                Dim beanIn As Common.Common.Bean.T005mnnyrykDLayer_InsertT005mnnyrykIn
-                Dim tableIn As Common.Common.T005_mnnyryk
+                Dim beanIn As Global.Cylelix.BRA.Common.Common.Bean.T005mnnyrykDLayer_InsertT005mnnyrykIn
+                Dim tableIn As Global.Cylelix.BRA.Common.Common.T005_mnnyryk
 
-                Dim mnnyrykDLayer As Common.Dlayer.T005mnnyrykDLayer
+                Dim mnnyrykDLayer As Global.Cylelix.BRA.Common.Dlayer.T005mnnyrykDLayer
 
                 '現在の日時を取得()
                 Dim dt As DateTime = DateTime.Now()
 
                 'トランザクション開始
-                tran = Common.Common.DBConnection.BeginTransaction()
+                tran = Global.Cylelix.BRA.Common.Common.DBConnection.BeginTransaction()
 
                 ' T005mnnyrykDLayerインスタンス生成
-                mnnyrykDLayer = New Common.Dlayer.T005mnnyrykDLayer("IM01", tran)
+                mnnyrykDLayer = New Global.Cylelix.BRA.Common.Dlayer.T005mnnyrykDLayer("IM01", tran)
 
                 '科目一を全件削除する
                 mnnyrykDLayer.DeleteT005mnnyryk02()
@@ -152,10 +152,10 @@ Namespace Flayer
                 For n As Integer = 0 To MnnyrykTbl.Count - 1
 
                     'Beanクラスのインスタンス生成
-                    beanIn = New Common.Common.Bean.T005mnnyrykDLayer_InsertT005mnnyrykIn
+                    beanIn = New Global.Cylelix.BRA.Common.Common.Bean.T005mnnyrykDLayer_InsertT005mnnyrykIn
 
                     'テーブルの値を詰める
-                    tableIn = New Common.Common.T005_mnnyryk
+                    tableIn = New Global.Cylelix.BRA.Common.Common.T005_mnnyryk
                     tableIn.Trhk_br_no = MnnyrykTbl(n).Trhk_br_no               '取引枝番号
 
                     tableIn.Trhk_br_mei = MnnyrykTbl(n).Trhk_br_mei             '取引枝名
@@ -184,10 +184,10 @@ Namespace Flayer
                     beanIn.T005_mnnyryk = tableIn
 
                     'トランザクション開始
-                    tran = Common.Common.DBConnection.BeginTransaction()
+                    tran = Global.Cylelix.BRA.Common.Common.DBConnection.BeginTransaction()
 
                     ' T005mnnyrykDLayerインスタンス生成
-                    mnnyrykDLayer = New Common.Dlayer.T005mnnyrykDLayer("IM01", tran)
+                    mnnyrykDLayer = New Global.Cylelix.BRA.Common.Dlayer.T005mnnyrykDLayer("IM01", tran)
 
                     ' DBのT005_mnnyrykに挿入
                     mnnyrykDLayer.InsertT005mnnyryk(beanIn)
@@ -210,12 +210,12 @@ Namespace Flayer
 
                 ' A BRASystemException passes up unchanged and unlogged. Any other exception is
                 ' logged and replaced by ZZM499E, so it never reaches the bare Throw below.
-                If TypeOf ex Is Common.Common.BRASystemException Then
+                If TypeOf ex Is Global.Cylelix.BRA.Common.Common.BRASystemException Then
 
                 Else
                     ' 例外が発生した場合はエラーログを出力して、例外をスロー
                     _logger.WriteErrorLog(METHOD_NAME, ex, "ZZM499E", Nothing)
-                    Throw New Common.Common.BRASystemException("ZZM499E", Nothing)
+                    Throw New Global.Cylelix.BRA.Common.Common.BRASystemException("ZZM499E", Nothing)
                 End If
                 Throw
 

@@ -30,7 +30,7 @@ Namespace Flayer
 
                 Dim dlayer_T008mnnyryk As New Cylelix.BRA.Common.Dlayer.T008kjbnDLayer("IN01", Nothing)
 
-                Dim TableOut_T008_mnnyryk As Common.Common.T008kjbnDLayer_SelectT008kjbn02ListOut
+                Dim TableOut_T008_mnnyryk As Global.Cylelix.BRA.Common.Common.Bean.T008kjbnDLayer_SelectT008kjbn02ListOut
 
                 TableOut_T008_mnnyryk = dlayer_T008mnnyryk.SelectT008kjbn02List()
 
@@ -43,7 +43,7 @@ Namespace Flayer
 
                 Return Result
 
-            Catch ex As Common.Common.BRASystemException
+            Catch ex As Global.Cylelix.BRA.Common.Common.BRASystemException
 
                 '業務エラーは、ログ出力しないで再スロー
                 Throw ex
@@ -54,7 +54,7 @@ Namespace Flayer
                 _logger.WriteErrorLog(METHOD_NAME, ex, "ZZM499E", Nothing)
                 ' The original exception stays only in the error log and is not attached to what
                 ' callers see.
-                Throw New Common.Common.BRASystemException("ZZM499E", Nothing)
+                Throw New Global.Cylelix.BRA.Common.Common.BRASystemException("ZZM499E", Nothing)
 
             Finally
                 ' ログ出力(メソッド終了)
@@ -68,7 +68,7 @@ Namespace Flayer
         ''' </summary>
         ''' <param name="KjbnTbl">科目案分情報 </param>
         ''' <remarks></remarks>
-        Public Sub InsertKjAnbn(ByVal KjbnTbl As List(Of Common.Common.T008_kjbn))
+        Public Sub InsertKjAnbn(ByVal KjbnTbl As List(Of Global.Cylelix.BRA.Common.Common.T008_kjbn))
 
             ' ログ出力メソッド名宣言
             Dim METHOD_NAME As String = System.Reflection.MethodBase.GetCurrentMethod().Name
@@ -79,19 +79,19 @@ Namespace Flayer
                 ' ログ出力(メソッド開始)
                 _logger.WriteInfoLog(METHOD_NAME, "METHOD_START", Nothing, Nothing)
 
-                Dim beanIn As Common.Common.T008kjbnDLayer_InsertT008kjbnIn
-                Dim tableIn As Common.Common.T008_kjbn
+                Dim beanIn As Global.Cylelix.BRA.Common.Common.Bean.T008kjbnDLayer_InsertT008kjbnIn
+                Dim tableIn As Global.Cylelix.BRA.Common.Common.T008_kjbn
 
-                Dim kjbnDLayer As Common.Dlayer.T008kjbnDLayer
+                Dim kjbnDLayer As Global.Cylelix.BRA.Common.Dlayer.T008kjbnDLayer
 
                 '現在の日時を取得()
                 Dim dt As DateTime = DateTime.Now()
 
                 'トランザクション開始
-                tran = Common.Common.DBConnection.BeginTransaction()
+                tran = Global.Cylelix.BRA.Common.Common.DBConnection.BeginTransaction()
 
                 ' 科目案分のDLayerインスタンス生成
-                kjbnDLayer = New Common.Dlayer.T008kjbnDLayer("IN01", tran)
+                kjbnDLayer = New Global.Cylelix.BRA.Common.Dlayer.T008kjbnDLayer("IN01", tran)
 
                 '勘定案分を削除する
                 kjbnDLayer.DeleteT008kjbn1()
@@ -107,10 +107,10 @@ Namespace Flayer
                 For n As Integer = 0 To KjbnTbl.Count - 1
 
                     'Beanクラスのインスタンス生成
-                    beanIn = New Common.Common.T008kjbnDLayer_InsertT008kjbnIn
+                    beanIn = New Global.Cylelix.BRA.Common.Common.Bean.T008kjbnDLayer_InsertT008kjbnIn
 
                     'テーブルの値を詰める
-                    tableIn = New Common.Common.T008_kjbn
+                    tableIn = New Global.Cylelix.BRA.Common.Common.T008_kjbn
 
                     tableIn.Kjanbknr_no = KjbnTbl(n).Kjanbknr_no
                     tableIn.Kmk_cd = KjbnTbl(n).Kmk_cd              '科目コード
@@ -132,10 +132,10 @@ Namespace Flayer
                     beanIn.T008_kjbn = tableIn
 
                     'トランザクション開始
-                    tran = Common.Common.DBConnection.BeginTransaction()
+                    tran = Global.Cylelix.BRA.Common.Common.DBConnection.BeginTransaction()
 
                     ' 科目案分インスタンス生成
-                    kjbnDLayer = New Common.Dlayer.T008kjbnDLayer("IN01", tran)
+                    kjbnDLayer = New Global.Cylelix.BRA.Common.Dlayer.T008kjbnDLayer("IN01", tran)
 
                     ' DBのT008_kjbnに挿入
                     kjbnDLayer.InsertT008kjbn(beanIn)
@@ -157,12 +157,12 @@ Namespace Flayer
 
                 ' A BRASystemException is rethrown as it is. Other exceptions are logged and
                 ' turned into ZZM499E, so the bare Throw is reached only for the first kind.
-                If TypeOf ex Is Common.Common.BRASystemException Then
+                If TypeOf ex Is Global.Cylelix.BRA.Common.Common.BRASystemException Then
 
                 Else
                     ' 例外が発生した場合はエラーログを出力して、例外をスロー
                     _logger.WriteErrorLog(METHOD_NAME, ex, "ZZM499E", Nothing)
-                    Throw New Common.Common.BRASystemException("ZZM499E", Nothing)
+                    Throw New Global.Cylelix.BRA.Common.Common.BRASystemException("ZZM499E", Nothing)
                 End If
                 Throw
 

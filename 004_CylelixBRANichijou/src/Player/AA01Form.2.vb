@@ -83,7 +83,7 @@ Partial Public Class AA01Form
         'メソッド名の取得
         Dim methodName As String = System.Reflection.MethodBase.GetCurrentMethod().Name
         Try
-            _logger.WriteInfoLog(methodName, LogMessages.METHOD_START, Nothing, Nothing)
+            _logger.WriteInfoLog(methodName, BRACommonConst.LOG_METHOD_START, Nothing, Nothing)
             Dim ret As Boolean = False
 
             '登録チェック（登録可能項目かどうか事前チェック）
@@ -151,13 +151,13 @@ Partial Public Class AA01Form
             ' Any exception from validation, the write or the session call lands here and the
             ' caller gets False. If the throw comes before the session flag is set, the flag and
             ' the snapshot stay as they were.
-            _logger.WriteErrorLog(methodName, ex, MessageIds.ZZM499E, Nothing) 'その他の例外
+            _logger.WriteErrorLog(methodName, ex, BRACommonConst.ZZM499E, Nothing) 'その他の例外
             BRAExceptionHandler.Execute(Me, ex)
             Return False
         Finally
             ' This runs on every exit, including the early returns, so each start log has a
             ' matching end log.
-            _logger.WriteInfoLog(methodName, LogMessages.METHOD_END, Nothing, Nothing)
+            _logger.WriteInfoLog(methodName, BRACommonConst.LOG_METHOD_END, Nothing, Nothing)
         End Try
     End Function
 
@@ -176,7 +176,7 @@ Partial Public Class AA01Form
         Try
             ' SaveData catches its own exceptions and returns False on failure. That result is not
             ' acted on here.
-            _logger.WriteInfoLog(methodName, LogMessages.METHOD_START, Nothing, Nothing)
+            _logger.WriteInfoLog(methodName, BRACommonConst.LOG_METHOD_START, Nothing, Nothing)
 
             '登録処理
             SaveData()
@@ -184,10 +184,10 @@ Partial Public Class AA01Form
         Catch ex As Exception
             ' This sees only exceptions that escape SaveData, such as those raised by logging
             ' outside its Try.
-            _logger.WriteErrorLog(methodName, ex, MessageIds.ZZM499E, Nothing) 'その他の例外
+            _logger.WriteErrorLog(methodName, ex, BRACommonConst.ZZM499E, Nothing) 'その他の例外
             BRAExceptionHandler.Execute(Me, ex)
         Finally
-            _logger.WriteInfoLog(methodName, LogMessages.METHOD_END, Nothing, Nothing)
+            _logger.WriteInfoLog(methodName, BRACommonConst.LOG_METHOD_END, Nothing, Nothing)
         End Try
 
     End Sub

@@ -51,7 +51,7 @@ Public Class AA04Form
     Private Sub AA04Form_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         Dim methodName As String = Reflection.MethodBase.GetCurrentMethod().Name
         Try
-            _logger.WriteInfoLog(methodName, LogMessage.METHOD_START)
+            _logger.WriteInfoLog(methodName, BRACommonConst.LOG_METHOD_START)
             If _hasChanged Then
                 Dim ans As DialogResult = BRAMsgBox.Show(Me, "AZM002I")
                 If Windows.Forms.DialogResult.Yes = ans Then
@@ -62,10 +62,10 @@ Public Class AA04Form
                 End If
             End If
         Catch ex As Exception
-            _logger.WriteErrorLog(methodName, ex, LogMessage.ZZM499E)
+            _logger.WriteErrorLog(methodName, ex, BRACommonConst.ZZM499E)
             Cylelix.BRA.Common.Player.BRAExceptionHandler.Execute(Me, ex)
         Finally
-            _logger.WriteInfoLog(methodName, LogMessage.METHOD_END)
+            _logger.WriteInfoLog(methodName, BRACommonConst.LOG_METHOD_END)
         End Try
 
     End Sub
@@ -79,7 +79,7 @@ Public Class AA04Form
 
         Dim methodName As String = System.Reflection.MethodBase.GetCurrentMethod().Name
         Try
-            _logger.WriteInfoLog(methodName, LogMessage.METHOD_START)
+            _logger.WriteInfoLog(methodName, BRACommonConst.LOG_METHOD_START)
 
             '各処理で使うマップ類の初期化
             _chkboxDic = New Dictionary(Of ZeikubunIDBaseNumber, CheckBox)
@@ -153,30 +153,30 @@ Public Class AA04Form
             AddHandler CheckBoxShouhiKeigen8pcTorihiki.CheckedChanged, AddressOf CheckChanged
 
         Catch ex As Exception
-            _logger.WriteErrorLog(methodName, ex, LogMessage.ZZM499E)
+            _logger.WriteErrorLog(methodName, ex, BRACommonConst.ZZM499E)
             Cylelix.BRA.Common.Player.BRAExceptionHandler.Execute(Me, ex)
         Finally
-            _logger.WriteInfoLog(methodName, LogMessage.METHOD_END)
+            _logger.WriteInfoLog(methodName, BRACommonConst.LOG_METHOD_END)
         End Try
     End Sub
 
     Private Sub CheckChanged(sender As Object, e As EventArgs)
         Dim methodName As String = System.Reflection.MethodBase.GetCurrentMethod().Name
         Try
-            _logger.WriteInfoLog(methodName, LogMessage.METHOD_START)
+            _logger.WriteInfoLog(methodName, BRACommonConst.LOG_METHOD_START)
             _hasChanged = True
         Catch ex As Exception
-            _logger.WriteErrorLog(methodName, ex, LogMessage.ZZM499E)
+            _logger.WriteErrorLog(methodName, ex, BRACommonConst.ZZM499E)
             Cylelix.BRA.Common.Player.BRAExceptionHandler.Execute(Me, ex)
         Finally
-            _logger.WriteInfoLog(methodName, LogMessage.METHOD_END)
+            _logger.WriteInfoLog(methodName, BRACommonConst.LOG_METHOD_END)
         End Try
     End Sub
 
     Private Sub BtnConfirm_Click(sender As Object, e As EventArgs) Handles BtnConfirm.Click
         Dim methodName As String = System.Reflection.MethodBase.GetCurrentMethod().Name
         Try
-            _logger.WriteInfoLog(methodName, LogMessage.METHOD_START)
+            _logger.WriteInfoLog(methodName, BRACommonConst.LOG_METHOD_START)
             If ValidateData() Then
                 If Me.NewData Then
                     ' Same session key read on load in new-data mode, so reopening shows the last
@@ -210,10 +210,10 @@ Public Class AA04Form
             ' Shown without logging. Close is not reached, so the dialog stays open.
             BRAMsgBox.Show(Me, "AAM015E")
         Catch ex As Exception
-            _logger.WriteErrorLog(methodName, ex, LogMessage.ZZM499E)
+            _logger.WriteErrorLog(methodName, ex, BRACommonConst.ZZM499E)
             Cylelix.BRA.Common.Player.BRAExceptionHandler.Execute(Me, ex)
         Finally
-            _logger.WriteInfoLog(methodName, LogMessage.METHOD_END)
+            _logger.WriteInfoLog(methodName, BRACommonConst.LOG_METHOD_END)
         End Try
     End Sub
 
@@ -222,7 +222,7 @@ Public Class AA04Form
 
         Dim commonFLayer As NichijouCommonFLayer = New NichijouCommonFLayer()
         Try
-            _logger.WriteInfoLog(methodName, LogMessage.METHOD_START)
+            _logger.WriteInfoLog(methodName, BRACommonConst.LOG_METHOD_START)
             ' Only enum values that have a checkbox can be selected. Every rate in _srcZeiKbn must
             ' be one of the four keys, or the lookups below throw.
             Me._dstZeiKbn = New HashSet(Of ZeikubunIDBaseNumber)
@@ -328,10 +328,10 @@ Public Class AA04Form
             Return True
 
         Catch ex As Exception
-            _logger.WriteErrorLog(methodName, ex, LogMessage.ZZM499E)
+            _logger.WriteErrorLog(methodName, ex, BRACommonConst.ZZM499E)
             Cylelix.BRA.Common.Player.BRAExceptionHandler.Execute(Me, ex)
         Finally
-            _logger.WriteInfoLog(methodName, LogMessage.METHOD_END)
+            _logger.WriteInfoLog(methodName, BRACommonConst.LOG_METHOD_END)
             ' Runs after any re-checking above, so the CheckedChanged events it raises do not
             ' leave _hasChanged set. After any validation, closing does not prompt until the next
             ' edit.
@@ -343,14 +343,14 @@ Public Class AA04Form
     Private Sub BtnClose_Click(sender As Object, e As EventArgs) Handles BtnClose.Click
         Dim methodName As String = System.Reflection.MethodBase.GetCurrentMethod().Name
         Try
-            _logger.WriteInfoLog(methodName, LogMessage.METHOD_START)
+            _logger.WriteInfoLog(methodName, BRACommonConst.LOG_METHOD_START)
             Me.Close()
 
         Catch ex As Exception
-            _logger.WriteErrorLog(methodName, ex, LogMessage.ZZM499E)
+            _logger.WriteErrorLog(methodName, ex, BRACommonConst.ZZM499E)
             Cylelix.BRA.Common.Player.BRAExceptionHandler.Execute(Me, ex)
         Finally
-            _logger.WriteInfoLog(methodName, LogMessage.METHOD_END)
+            _logger.WriteInfoLog(methodName, BRACommonConst.LOG_METHOD_END)
         End Try
     End Sub
 

@@ -216,7 +216,7 @@ Namespace Player
 
             ' ログの開始
             Dim methodName As String = System.Reflection.MethodBase.GetCurrentMethod().Name
-            _logger.WriteInfoLog(methodName, LogConstBRA.METHOD_START, Nothing, Nothing)
+            _logger.WriteInfoLog(methodName, BRACommonConst.LOG_METHOD_START, Nothing, Nothing)
 
             Try
                 _hasError = False
@@ -278,7 +278,7 @@ Namespace Player
                 _logger.WriteErrorLog(methodName, ex, "ZZM499E", Nothing)
                 Cylelix.BRA.Common.Player.BRAExceptionHandler.Execute(Me, ex)
             Finally
-                _logger.WriteInfoLog(methodName, LogConstBRA.METHOD_END, Nothing, Nothing)
+                _logger.WriteInfoLog(methodName, BRACommonConst.LOG_METHOD_END, Nothing, Nothing)
             End Try
         End Sub
 
@@ -524,7 +524,7 @@ Namespace Player
                 Cylelix.BRA.Common.Player.BRAExceptionHandler.Execute(Me, ex)
 
             Finally
-                _logger.WriteInfoLog(methodName, LogConstBRA.METHOD_END, Nothing, Nothing)
+                _logger.WriteInfoLog(methodName, BRACommonConst.LOG_METHOD_END, Nothing, Nothing)
             End Try
         End Sub
 

@@ -5,7 +5,7 @@ Imports Cylelix.BRA.Common.Player
 Imports Cylelix.BRA.Nichijou.Common
 Imports Cylelix.BRA.Nichijou.Flayer
 Imports GrapeCity.Win.MultiRow
-Imports Draviria.Cocktail.NXpand.Util
+Imports Hitachi.Cocktail.NXpand.Util
 
 Namespace Player
 Partial Public Class BG01Form

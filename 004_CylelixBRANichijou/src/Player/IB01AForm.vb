@@ -43,12 +43,12 @@ Public Class IB01AForm
             _logger.WriteInfoLog(sMethodName, "METHOD_START", Nothing, Nothing)
 
             ''セッションから処理規定テーブルを取得
-            _khnjhTbl = CType(BRASession.GetAttribute(SessionKey.NCJ_IF_KhnjhTbl), T000_khnjh)
+            _khnjhTbl = CType(BRASession.GetAttribute(NCJSessionKey.NCJ_IF_KhnjhTbl), T000_khnjh)
 
-            _idxTbl = CType(BRASession.GetAttribute(SessionKey.NCJ_IF_IdxTbl), T500_idx)
+            _idxTbl = CType(BRASession.GetAttribute(NCJSessionKey.NCJ_IF_IdxTbl), T500_idx)
 
             Dim sGamenId As String
-            sGamenId = DirectCast(BRASession.GetAttribute(SessionKey.NCJ_IF_GamenID), String)
+            sGamenId = DirectCast(BRASession.GetAttribute(NCJSessionKey.NCJ_IF_GAMEN_ID), String)
 
 
             '初期化
@@ -63,7 +63,7 @@ Public Class IB01AForm
                 _ib01List = ib01CondClass.IB01ASearchCondition
             End If
             'セッションの更新
-            BRASession.SetAttribute(SessionKey.NCJ_IF_IB01List, _ib01List)
+            BRASession.SetAttribute(NCJSessionKey.NCJ_IF_IB01_LIST, _ib01List)
 
             'データの再検索を行わないフラグをセット
             BRASession.SetAttribute("NCJ.IF_IB01A_SEARCH_FLG", False)
@@ -143,15 +143,15 @@ Public Class IB01AForm
             _sdfComFLayer.OpenKkSdfFile(CON_PGID, sTrkmMei, sRelatively, _idxTbl.File_mei, Nothing)
 
             '残留情報を一時的にクリアしてから、処理画面へ
-            BRASession.RemoveAttribute(SessionKey.NCJ_IF_IB01List)
-            BRASession.SetAttribute(SessionKey.NCJ_IF_GamenID, CON_PGID)
-            BRASession.SetAttribute(SessionKey.NCJ_IF_HA01_Kousin_Flg, True)
+            BRASession.RemoveAttribute(NCJSessionKey.NCJ_IF_IB01_LIST)
+            BRASession.SetAttribute(NCJSessionKey.NCJ_IF_GAMEN_ID, CON_PGID)
+            BRASession.SetAttribute(NCJSessionKey.NCJ_IF_HA01_Kousin_Flg, True)
             Me.Close()
 
         Catch exSys As BRASystemException
             BRAExceptionHandler.Execute(Me, exSys)
         Catch ex As Exception
-            _logger.WriteErrorLog(sMethodName, ex, MessageId.ZZM499E, Nothing)
+            _logger.WriteErrorLog(sMethodName, ex, BRACommonConst.ZZM499E, Nothing)
             BRAExceptionHandler.Execute(Me, ex)
         Finally
             _logger.WriteInfoLog(sMethodName, "METHOD_END", Nothing, Nothing)
@@ -175,7 +175,7 @@ Public Class IB01AForm
             End If
             BtnEnter_Click(Nothing, Nothing)
         Catch ex As Exception
-            _logger.WriteErrorLog(sMethodName, ex, MessageId.ZZM499E, Nothing)
+            _logger.WriteErrorLog(sMethodName, ex, BRACommonConst.ZZM499E, Nothing)
             BRAExceptionHandler.Execute(Me, ex)
         Finally
             _logger.WriteInfoLog(sMethodName, "METHOD_END", Nothing, Nothing)
@@ -198,7 +198,7 @@ Public Class IB01AForm
                 DirectCast(dr, MultiRow.Section).Cells("LbcLineNo").Value = dr.Index + 1
             Next dr
         Catch ex As Exception
-            _logger.WriteErrorLog(sMethodName, ex, MessageId.ZZM499E, Nothing)
+            _logger.WriteErrorLog(sMethodName, ex, BRACommonConst.ZZM499E, Nothing)
             BRAExceptionHandler.Execute(Me, ex)
 
         Finally
@@ -226,7 +226,7 @@ Public Class IB01AForm
 
             ' Only the first selected row is handled.
             If TblIB01AList.SelectedRows.Count = 0 Then
-                Cylelix.BRA.Common.Common.BRAMsgBox.Show(Me, MessageId.IBM013E)
+                Cylelix.BRA.Common.Common.BRAMsgBox.Show(Me, "IBM013E")
                 Return
 
             Else
@@ -254,7 +254,7 @@ Public Class IB01AForm
                 If Not _idxTbl Is Nothing AndAlso _idxTbl.File_mei = sFileMei AndAlso _idxTbl.Trkm_mei = sTrkmMei AndAlso DBConnection.GetConnectionState = ConnectionState.Open OrElse bHtFlg Then
 
                     '削除するデータが開かれている場合、強制削除
-                    okDialogResult = Cylelix.BRA.Common.Common.BRAMsgBox.Show(Me, MessageId.IBM002I)
+                    okDialogResult = Cylelix.BRA.Common.Common.BRAMsgBox.Show(Me, "IBM002I")
                 Else
 
                     ' Only files that are not currently open here are checked for use by another
@@ -263,11 +263,11 @@ Public Class IB01AForm
                     'ファイル使用中の場合はメッセージを表示し処理中断
                     If _sdfComFLayer.FileUsingCheck(strFullPath) Then
 
-                        Cylelix.BRA.Common.Common.BRAMsgBox.Show(Me, MessageId.IBM036W)
+                        Cylelix.BRA.Common.Common.BRAMsgBox.Show(Me, "IBM036W")
                         Return
 
                     Else
-                        okDialogResult = Cylelix.BRA.Common.Common.BRAMsgBox.Show(Me, MessageId.IBM033I)
+                        okDialogResult = Cylelix.BRA.Common.Common.BRAMsgBox.Show(Me, "IBM033I")
 
                     End If
                 End If
@@ -318,7 +318,7 @@ Public Class IB01AForm
         Catch exSys As BRASystemException
             BRAExceptionHandler.Execute(Me, exSys)
         Catch ex As Exception
-            _logger.WriteErrorLog(sMethodName, ex, MessageId.ZZM499E, Nothing)
+            _logger.WriteErrorLog(sMethodName, ex, BRACommonConst.ZZM499E, Nothing)
             BRAExceptionHandler.Execute(Me, ex)
         Finally
             _logger.WriteInfoLog(sMethodName, "METHOD_END", Nothing, Nothing)
@@ -356,14 +356,14 @@ Public Class IB01AForm
                 End If
             End If
             'セッションの更新
-            BRASession.SetAttribute(SessionKey.NCJ_IF_IB01List, _ib01List)
+            BRASession.SetAttribute(NCJSessionKey.NCJ_IF_IB01_LIST, _ib01List)
 
             addForm.TopMost = True
             ' The filter dialog exchanges conditions through the session. The list is stored
             ' before ShowDialog and read back after it.
             addForm.ShowDialog()
 
-            _ib01List = CType(BRASession.GetAttribute(SessionKey.NCJ_IF_IB01List), IB01List)
+            _ib01List = CType(BRASession.GetAttribute(NCJSessionKey.NCJ_IF_IB01_LIST), IB01List)
 
             '検索条件オブジェクトに検索条件を移して更新
             searchCondition.IB01ASearchCondition = _ib01List
@@ -379,7 +379,7 @@ Public Class IB01AForm
         Catch exSys As BRASystemException
             BRAExceptionHandler.Execute(Me, exSys)
         Catch ex As Exception
-            _logger.WriteErrorLog(sMethodName, ex, MessageId.ZZM499E, Nothing)
+            _logger.WriteErrorLog(sMethodName, ex, BRACommonConst.ZZM499E, Nothing)
             BRAExceptionHandler.Execute(Me, ex)
         Finally
             _logger.WriteInfoLog(sMethodName, "METHOD_END", Nothing, Nothing)
@@ -406,7 +406,7 @@ Public Class IB01AForm
             BtnEnter.Focus()
 
             If TblIB01AList.SelectedRows.Count = 0 Then
-                Cylelix.BRA.Common.Common.BRAMsgBox.Show(Me, MessageId.IBM013E)
+                Cylelix.BRA.Common.Common.BRAMsgBox.Show(Me, "IBM013E")
                 Me.Cursor = Cursors.Default
                 Return
             Else
@@ -472,12 +472,12 @@ Public Class IB01AForm
                             ''前々年度以前は警告を表示 or 次年度は開けないというエラーを表示する
                             If sKaikNend < NCJConst.NCJ_SINKOKU_NENDO Then
                                 '処理中の年度から1年を超過した年度が選択されています。（選択年度 ：　{0}）
-                                Cylelix.BRA.Common.Common.BRAMsgBox.Show(Me, MessageId.AAM001E, NCJConst.NCJ_SINKOKU_NENDO)
+                                Cylelix.BRA.Common.Common.BRAMsgBox.Show(Me, "AAM001E", NCJConst.NCJ_SINKOKU_NENDO)
                                 Me.Cursor = Cursors.Default
                                 Return
                             End If
 
-                            If Not Cylelix.BRA.Common.Common.BRAMsgBox.Show(Me, MessageId.IBM022I) = System.Windows.Forms.DialogResult.Yes Then
+                            If Not Cylelix.BRA.Common.Common.BRAMsgBox.Show(Me, "IBM022I") = System.Windows.Forms.DialogResult.Yes Then
                                 Me.Cursor = Cursors.Default
                                 Return
                             End If
@@ -487,7 +487,7 @@ Public Class IB01AForm
 
                 '選択したファイルが完全か検証
                 If Not Cylelix.BRA.Nichijou.Common.NichijouCommon.verifySdf(System.IO.Path.Combine(sTrkmMeiAbsolutely, sFileMei)) Then
-                    Cylelix.BRA.Common.Common.BRAMsgBox.Show(Me, MessageId.ZZM037W, "バックアップしたデータを元に、データの復元をおこなってください。")
+                    Cylelix.BRA.Common.Common.BRAMsgBox.Show(Me, "ZZM037W", "バックアップしたデータを元に、データの復元をおこなってください。")
                     ' The cursor is reset by the outer Finally on this and every other exit.
                     Return
                 End If
@@ -524,7 +524,7 @@ Public Class IB01AForm
                 ' A damaged file may be reopened only when it is the file currently open, compared
                 ' by full path.
                 If bHtFlg AndAlso Not sOpentargetIdxPath.Equals(sTargetSdfPath) Then
-                    Cylelix.BRA.Common.Common.BRAMsgBox.Show(Me, MessageId.IBM012E, sFileMei)
+                    Cylelix.BRA.Common.Common.BRAMsgBox.Show(Me, "IBM012E", sFileMei)
                     '一覧再取得
                     UpdateForm()
                     Return
@@ -540,7 +540,7 @@ Public Class IB01AForm
 
                 '排他チェック
                 If Not _fLayer.CheckExclusive(idxTbl(0).Ksn_cnt, sFileMei, sTrkmMei) Then
-                    Cylelix.BRA.Common.Common.BRAMsgBox.Show(Me, MessageId.IBM012E, sFileMei)
+                    Cylelix.BRA.Common.Common.BRAMsgBox.Show(Me, "IBM012E", sFileMei)
 
                     '一覧再取得
                     UpdateForm()
@@ -557,11 +557,11 @@ Public Class IB01AForm
                     ' is closed in Finally on every path.
                     If Not nichijouCommon.CheckFileVer(_fLayer.SearchKhnjhList()) Then
                         '明細行がなかった場合もこちら
-                        BRAMsgBox.Show(Me, MessageId.AZM034E)
+                        BRAMsgBox.Show(Me, "AZM034E")
                         Return
                     End If
                 Catch ex As Exception
-                    Cylelix.BRA.Common.Common.BRAMsgBox.Show(Me, MessageId.AZM046E)
+                    Cylelix.BRA.Common.Common.BRAMsgBox.Show(Me, "AZM046E")
                     Return
                 Finally
                     _fLayer.CloseSdfForT000Khnjh()
@@ -575,7 +575,7 @@ Public Class IB01AForm
 
                 filePath = sTrkmMeiAbsolutely & "\" & sFileMei
                 If _sdfComFLayer.FileUsingCheck(filePath) Then
-                    Cylelix.BRA.Common.Common.BRAMsgBox.Show(Me, MessageId.IBM036W)
+                    Cylelix.BRA.Common.Common.BRAMsgBox.Show(Me, "IBM036W")
                     '一覧再取得
                     UpdateForm()
                     Return
@@ -606,16 +606,16 @@ Public Class IB01AForm
                 _sdfComFLayer.OpenKkSdfFile(CON_PGID, sTrkmMei, sTrkmMeiAbsolutely, sFileMei, sPassword)
 
                 '残留情報を一時的にクリアしてから、処理画面へ
-                BRASession.RemoveAttribute(SessionKey.NCJ_IF_IB01List)
-                BRASession.SetAttribute(SessionKey.NCJ_IF_GamenID, CON_PGID)
-                BRASession.SetAttribute(SessionKey.NCJ_IF_HA01_Kousin_Flg, True)
+                BRASession.RemoveAttribute(NCJSessionKey.NCJ_IF_IB01_LIST)
+                BRASession.SetAttribute(NCJSessionKey.NCJ_IF_GAMEN_ID, CON_PGID)
+                BRASession.SetAttribute(NCJSessionKey.NCJ_IF_HA01_Kousin_Flg, True)
                 Me.Close()
             End If
 
         Catch exSys As BRASystemException
             BRAExceptionHandler.Execute(Me, exSys)
         Catch ex As Exception
-            _logger.WriteErrorLog(sMethodName, ex, MessageId.ZZM499E, Nothing)
+            _logger.WriteErrorLog(sMethodName, ex, BRACommonConst.ZZM499E, Nothing)
             BRAExceptionHandler.Execute(Me, ex)
         Finally
             Me.Cursor = Cursors.Default
@@ -634,12 +634,12 @@ Public Class IB01AForm
             'フォーカス設定
             Me.BtnEsc.Focus()
             '残留情報を一時的にクリアしてから前の処理画面へ
-            BRASession.RemoveAttribute(SessionKey.NCJ_IF_IB01List)
-            BRASession.SetAttribute(SessionKey.NCJ_IF_GamenID, CON_PGID)
-            BRASession.SetAttribute(SessionKey.NCJ_IF_HA01_Kousin_Flg, True)
+            BRASession.RemoveAttribute(NCJSessionKey.NCJ_IF_IB01_LIST)
+            BRASession.SetAttribute(NCJSessionKey.NCJ_IF_GAMEN_ID, CON_PGID)
+            BRASession.SetAttribute(NCJSessionKey.NCJ_IF_HA01_Kousin_Flg, True)
             Me.Close()
         Catch ex As Exception
-            _logger.WriteErrorLog(sMethodName, ex, MessageId.ZZM499E, Nothing)
+            _logger.WriteErrorLog(sMethodName, ex, BRACommonConst.ZZM499E, Nothing)
             BRAExceptionHandler.Execute(Me, ex)
         Finally
             _logger.WriteInfoLog(sMethodName, "METHOD_END", Nothing, Nothing)
@@ -657,7 +657,7 @@ Public Class IB01AForm
             MyBase.OnKeyUp(e)
 
         Catch ex As Exception
-            _logger.WriteErrorLog(sMethodName, ex, MessageId.ZZM499E, Nothing)
+            _logger.WriteErrorLog(sMethodName, ex, BRACommonConst.ZZM499E, Nothing)
             BRAExceptionHandler.Execute(Me, ex)
 
         Finally
@@ -713,7 +713,7 @@ Public Class IB01AForm
 
             showLoadingScreen("")
 
-            _ib01List = CType(BRASession.GetAttribute(SessionKey.NCJ_IF_IB01List), IB01List)
+            _ib01List = CType(BRASession.GetAttribute(NCJSessionKey.NCJ_IF_IB01_LIST), IB01List)
 
 
             ' _idxTblAll is refreshed on every reload. BtnEnter looks up the selected row in it.
@@ -732,7 +732,7 @@ Public Class IB01AForm
                 ' The list is capped at 10000 rows. The 10001st item shows IBM000I once and stops
                 ' the loop.
                 If max > 10000 Then
-                    Cylelix.BRA.Common.Common.BRAMsgBox.Show(Me, MessageId.IBM000I)
+                    Cylelix.BRA.Common.Common.BRAMsgBox.Show(Me, "IBM000I")
                     Exit For
                 End If
 
@@ -776,7 +776,7 @@ Public Class IB01AForm
 
             'IB01データ一覧画面でデータが０件だった際の処理
             If TblIB01AList.RowCount = 0 AndAlso Not bIB01ASearchFlg Then
-                Cylelix.BRA.Common.Common.BRAMsgBox.Show(Me, MessageId.IBM011E)
+                Cylelix.BRA.Common.Common.BRAMsgBox.Show(Me, "IBM011E")
                 Return
             ElseIf TblIB01AList.RowCount = 0 Then
                 If bIB01ASearchFlg = True Then
@@ -815,13 +815,13 @@ Public Class IB01AForm
             End If
 
             'セッションへのコントローラ情報の格納
-            BRASession.SetAttribute(SessionKey.NCJ_IF_KhnjhTbl, t000Khnjh)
+            BRASession.SetAttribute(NCJSessionKey.NCJ_IF_KhnjhTbl, t000Khnjh)
 
             'フォーカス設定
             passwordForm.TopMost = True
             passwordForm.ShowDialog()
 
-            BRASession.SetAttribute(SessionKey.NCJ_IF_KhnjhTbl, _khnjhTbl)
+            BRASession.SetAttribute(NCJSessionKey.NCJ_IF_KhnjhTbl, _khnjhTbl)
             ' The result is the flag the dialog leaves in the session. If the flag is missing,
             ' this returns False.
             Return DirectCast(BRASession.GetAttribute("NCJ.NCJ_IF_PswConformFlg"), Boolean)
@@ -843,7 +843,7 @@ Public Class IB01AForm
             '元の検索条件に戻す
             _ib01List = _fLayer.InitIB01List()
             'セッションの更新
-            BRASession.SetAttribute(SessionKey.NCJ_IF_IB01List, _ib01List)
+            BRASession.SetAttribute(NCJSessionKey.NCJ_IF_IB01_LIST, _ib01List)
 
             '検索引数格納オブジェクトを取得して更新
             Dim searchCondition As SearchConditions
@@ -857,7 +857,7 @@ Public Class IB01AForm
             'フォーム更新
             UpdateForm()
         Catch ex As Exception
-            _logger.WriteErrorLog(sMethodName, ex, MessageId.ZZM499E, Nothing)
+            _logger.WriteErrorLog(sMethodName, ex, BRACommonConst.ZZM499E, Nothing)
             BRAExceptionHandler.Execute(Me, ex)
         Finally
             _logger.WriteInfoLog(sMethodName, "METHOD_END", Nothing, Nothing)

@@ -1,5 +1,4 @@
 Imports System.ComponentModel
-Imports Cylelix.BRA.BRKSCommon.Common
 Imports Cylelix.BRA.BRKSCommon.Player
 Imports Cylelix.BRA.Common.Common
 Imports Cylelix.BRA.Nichijou.Common

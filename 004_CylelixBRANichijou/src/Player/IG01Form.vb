@@ -33,7 +33,7 @@ Public Class IG01Form
         '自分の名前を取得する
         Dim P_METHOD As String = System.Reflection.MethodBase.GetCurrentMethod.Name
         Try
-            _logger.WriteInfoLog(P_METHOD, C_LOG_METHODSTART, Nothing, Nothing)
+            _logger.WriteInfoLog(P_METHOD, BRACommonConst.LOG_METHOD_START, Nothing, Nothing)
 
             '環境設定テーブル情報を取得
             _khnjhTbl = BRASession.GetAttribute("NCJ.IF_KhnjhTbl")
@@ -93,11 +93,11 @@ Public Class IG01Form
             Me.BtnEnter.Enabled = False
 
         Catch ex As Exception
-            _logger.WriteErrorLog(P_METHOD, ex, C_MSG_NO.ZZM499E, Nothing)
+            _logger.WriteErrorLog(P_METHOD, ex, BRACommonConst.ZZM499E, Nothing)
             BRAExceptionHandler.Execute(Me, ex)
 
         Finally
-            _logger.WriteInfoLog(P_METHOD, C_LOG_METHODEND, Nothing, Nothing)
+            _logger.WriteInfoLog(P_METHOD, BRACommonConst.LOG_METHOD_END, Nothing, Nothing)
 
         End Try
 
@@ -119,7 +119,7 @@ Public Class IG01Form
         ' Saves to the table first, then the session, then the user file. If the table update
         ' throws, the later two are skipped and the form stays open.
         Try
-            _logger.WriteInfoLog(P_METHOD, C_LOG_METHODSTART, Nothing, Nothing)
+            _logger.WriteInfoLog(P_METHOD, BRACommonConst.LOG_METHOD_START, Nothing, Nothing)
 
             'カーソルを砂時計にする
             Me.Cursor = Cursors.WaitCursor
@@ -146,11 +146,11 @@ Public Class IG01Form
             Me.Close()
 
         Catch ex As Exception
-            _logger.WriteErrorLog(P_METHOD, ex, C_MSG_NO.ZZM499E, Nothing)
+            _logger.WriteErrorLog(P_METHOD, ex, BRACommonConst.ZZM499E, Nothing)
             BRAExceptionHandler.Execute(Me, ex)
 
         Finally
-            _logger.WriteInfoLog(P_METHOD, C_LOG_METHODEND, Nothing, Nothing)
+            _logger.WriteInfoLog(P_METHOD, BRACommonConst.LOG_METHOD_END, Nothing, Nothing)
 
         End Try
     End Sub
@@ -167,7 +167,7 @@ Public Class IG01Form
         ' BtnEnter.Enabled is the changed flag. The user is asked only when it is set, and any
         ' answer other than Yes closes the form without saving.
         Try
-            _logger.WriteInfoLog(P_METHOD, C_LOG_METHODSTART, Nothing, Nothing)
+            _logger.WriteInfoLog(P_METHOD, BRACommonConst.LOG_METHOD_START, Nothing, Nothing)
 
             'カーソルを砂時計にする
             Me.Cursor = Cursors.WaitCursor
@@ -176,7 +176,7 @@ Public Class IG01Form
             '値が変更された場合のみ問い合わせ
             If Me.BtnEnter.Enabled Then
                 'メッセージ出力
-                If BRAMsgBox.Show(Me, C_MSG_NO.AZM002I) = Windows.Forms.DialogResult.Yes Then
+                If BRAMsgBox.Show(Me, "AZM002I") = Windows.Forms.DialogResult.Yes Then
 
                     '画面の項目を環境設定テーブルに設定して更新する
                     UpdateT000_khnjh()
@@ -202,11 +202,11 @@ Public Class IG01Form
             Me.Close()
 
         Catch ex As Exception
-            _logger.WriteErrorLog(P_METHOD, ex, C_MSG_NO.ZZM499E, Nothing)
+            _logger.WriteErrorLog(P_METHOD, ex, BRACommonConst.ZZM499E, Nothing)
             BRAExceptionHandler.Execute(Me, ex)
 
         Finally
-            _logger.WriteInfoLog(P_METHOD, C_LOG_METHODEND, Nothing, Nothing)
+            _logger.WriteInfoLog(P_METHOD, BRACommonConst.LOG_METHOD_END, Nothing, Nothing)
 
         End Try
 
@@ -228,17 +228,17 @@ Public Class IG01Form
         ' Both the radio button losing its check and the one gaining it raise this event. The
         ' button stays enabled even if the user switches back to the loaded value.
         Try
-            _logger.WriteInfoLog(P_METHOD, C_LOG_METHODSTART, Nothing, Nothing)
+            _logger.WriteInfoLog(P_METHOD, BRACommonConst.LOG_METHOD_START, Nothing, Nothing)
 
             '変更されたら確定ボタンを有効にする
             Me.BtnEnter.Enabled = True
 
         Catch ex As Exception
-            _logger.WriteErrorLog(P_METHOD, ex, C_MSG_NO.ZZM499E, Nothing)
+            _logger.WriteErrorLog(P_METHOD, ex, BRACommonConst.ZZM499E, Nothing)
             BRAExceptionHandler.Execute(Me, ex)
 
         Finally
-            _logger.WriteInfoLog(P_METHOD, C_LOG_METHODEND, Nothing, Nothing)
+            _logger.WriteInfoLog(P_METHOD, BRACommonConst.LOG_METHOD_END, Nothing, Nothing)
 
         End Try
 
@@ -254,17 +254,17 @@ Public Class IG01Form
         '自分の名前を取得する
         Dim P_METHOD As String = System.Reflection.MethodBase.GetCurrentMethod.Name
         Try
-            _logger.WriteInfoLog(P_METHOD, C_LOG_METHODSTART, Nothing, Nothing)
+            _logger.WriteInfoLog(P_METHOD, BRACommonConst.LOG_METHOD_START, Nothing, Nothing)
 
             '変更されたら確定ボタンを有効にする
             Me.BtnEnter.Enabled = True
 
         Catch ex As Exception
-            _logger.WriteErrorLog(P_METHOD, ex, C_MSG_NO.ZZM499E, Nothing)
+            _logger.WriteErrorLog(P_METHOD, ex, BRACommonConst.ZZM499E, Nothing)
             BRAExceptionHandler.Execute(Me, ex)
 
         Finally
-            _logger.WriteInfoLog(P_METHOD, C_LOG_METHODEND, Nothing, Nothing)
+            _logger.WriteInfoLog(P_METHOD, BRACommonConst.LOG_METHOD_END, Nothing, Nothing)
 
         End Try
 
@@ -280,17 +280,17 @@ Public Class IG01Form
         '自分の名前を取得する
         Dim P_METHOD As String = System.Reflection.MethodBase.GetCurrentMethod.Name
         Try
-            _logger.WriteInfoLog(P_METHOD, C_LOG_METHODSTART, Nothing, Nothing)
+            _logger.WriteInfoLog(P_METHOD, BRACommonConst.LOG_METHOD_START, Nothing, Nothing)
 
             '変更されたら確定ボタンを有効にする
             Me.BtnEnter.Enabled = True
 
         Catch ex As Exception
-            _logger.WriteErrorLog(P_METHOD, ex, C_MSG_NO.ZZM499E, Nothing)
+            _logger.WriteErrorLog(P_METHOD, ex, BRACommonConst.ZZM499E, Nothing)
             BRAExceptionHandler.Execute(Me, ex)
 
         Finally
-            _logger.WriteInfoLog(P_METHOD, C_LOG_METHODEND, Nothing, Nothing)
+            _logger.WriteInfoLog(P_METHOD, BRACommonConst.LOG_METHOD_END, Nothing, Nothing)
 
         End Try
 
@@ -305,17 +305,17 @@ Public Class IG01Form
         '自分の名前を取得する
         Dim P_METHOD As String = System.Reflection.MethodBase.GetCurrentMethod.Name
         Try
-            _logger.WriteInfoLog(P_METHOD, C_LOG_METHODSTART, Nothing, Nothing)
+            _logger.WriteInfoLog(P_METHOD, BRACommonConst.LOG_METHOD_START, Nothing, Nothing)
 
             '変更されたら確定ボタンを有効にする
             Me.BtnEnter.Enabled = True
 
         Catch ex As Exception
-            _logger.WriteErrorLog(P_METHOD, ex, C_MSG_NO.ZZM499E, Nothing)
+            _logger.WriteErrorLog(P_METHOD, ex, BRACommonConst.ZZM499E, Nothing)
             BRAExceptionHandler.Execute(Me, ex)
 
         Finally
-            _logger.WriteInfoLog(P_METHOD, C_LOG_METHODEND, Nothing, Nothing)
+            _logger.WriteInfoLog(P_METHOD, BRACommonConst.LOG_METHOD_END, Nothing, Nothing)
 
         End Try
 
@@ -335,17 +335,17 @@ Public Class IG01Form
         '自分の名前を取得する
         Dim P_METHOD As String = System.Reflection.MethodBase.GetCurrentMethod.Name
         Try
-            _logger.WriteInfoLog(P_METHOD, C_LOG_METHODSTART, Nothing, Nothing)
+            _logger.WriteInfoLog(P_METHOD, BRACommonConst.LOG_METHOD_START, Nothing, Nothing)
 
             '変更されたら確定ボタンを有効にする
             Me.BtnEnter.Enabled = True
 
         Catch ex As Exception
-            _logger.WriteErrorLog(P_METHOD, ex, C_MSG_NO.ZZM499E, Nothing)
+            _logger.WriteErrorLog(P_METHOD, ex, BRACommonConst.ZZM499E, Nothing)
             BRAExceptionHandler.Execute(Me, ex)
 
         Finally
-            _logger.WriteInfoLog(P_METHOD, C_LOG_METHODEND, Nothing, Nothing)
+            _logger.WriteInfoLog(P_METHOD, BRACommonConst.LOG_METHOD_END, Nothing, Nothing)
 
         End Try
 
@@ -367,7 +367,7 @@ Public Class IG01Form
         ' Errors are not logged or shown here. They go to the calling button handler, which does
         ' both.
         Try
-            _logger.WriteInfoLog(P_METHOD, C_LOG_METHODSTART, Nothing, Nothing)
+            _logger.WriteInfoLog(P_METHOD, BRACommonConst.LOG_METHOD_START, Nothing, Nothing)
 
             ' A fresh entity carrying only the four fields set below is passed to the update.
             Dim khnjh As New T000_khnjh
@@ -410,7 +410,7 @@ Public Class IG01Form
             Throw ex
 
         Finally
-            _logger.WriteInfoLog(P_METHOD, C_LOG_METHODEND, Nothing, Nothing)
+            _logger.WriteInfoLog(P_METHOD, BRACommonConst.LOG_METHOD_END, Nothing, Nothing)
         End Try
 
     End Sub
@@ -427,17 +427,17 @@ Public Class IG01Form
         '自分の名前を取得する
         Dim P_METHOD As String = System.Reflection.MethodBase.GetCurrentMethod.Name
         Try
-            _logger.WriteInfoLog(P_METHOD, C_LOG_METHODSTART, Nothing, Nothing)
+            _logger.WriteInfoLog(P_METHOD, BRACommonConst.LOG_METHOD_START, Nothing, Nothing)
 
             '変更されたら確定ボタンを有効にする
             Me.BtnEnter.Enabled = True
 
         Catch ex As Exception
-            _logger.WriteErrorLog(P_METHOD, ex, C_MSG_NO.ZZM499E, Nothing)
+            _logger.WriteErrorLog(P_METHOD, ex, BRACommonConst.ZZM499E, Nothing)
             BRAExceptionHandler.Execute(Me, ex)
 
         Finally
-            _logger.WriteInfoLog(P_METHOD, C_LOG_METHODEND, Nothing, Nothing)
+            _logger.WriteInfoLog(P_METHOD, BRACommonConst.LOG_METHOD_END, Nothing, Nothing)
 
         End Try
     End Sub

@@ -101,7 +101,7 @@ Namespace Player
 
                     Dim reportClass As PrintCommon = New PrintCommon
                     reportClass.GamenId = "IK01"
-                    reportClass.ReportDoc = New Nichijou.Player.LAB05Report
+                    reportClass.ReportDoc = New LAB05Report
 
                     Dim listData As New List(Of LAB05Data)
                     Dim i As Integer

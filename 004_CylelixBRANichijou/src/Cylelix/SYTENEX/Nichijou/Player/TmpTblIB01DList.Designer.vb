@@ -1,5 +1,5 @@
 Imports Cylelix.BRA.Nichijou
-Namespace Global.Cylelix.SYTENEX.Nichijou.Player
+Namespace Global.Cylelix.BRA.Nichijou.Player
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 <Global.System.ComponentModel.ToolboxItem(True)> _
 Partial Public Class TmpTblIB01DList
