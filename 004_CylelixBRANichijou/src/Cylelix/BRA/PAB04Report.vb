@@ -1,0 +1,42 @@
+Option Explicit On
+Option Strict Off
+
+Imports CrystalDecisions.CrystalReports.Engine
+Imports System
+
+Namespace Global.Cylelix.BRA
+
+    ''' <summary>
+    ''' Wrapper over PAB04Report.rpt.
+    ''' </summary>
+    Public Class PAB04Report
+        Inherits ReportClass
+
+        Public Overrides Property ResourceName() As String
+            Get
+                Return "PAB04Report.rpt"
+            End Get
+            Set
+                'Do nothing
+            End Set
+        End Property
+
+        Public Overrides Property NewGenerator() As Boolean
+            Get
+                Return true
+            End Get
+            Set
+                'Do nothing
+            End Set
+        End Property
+
+        Public Overrides Property FullResourceName() As String
+            Get
+                Return "Cylelix.BRA.PAB04Report.rpt"
+            End Get
+            Set
+                'Do nothing
+            End Set
+        End Property
+    End Class
+End Namespace
