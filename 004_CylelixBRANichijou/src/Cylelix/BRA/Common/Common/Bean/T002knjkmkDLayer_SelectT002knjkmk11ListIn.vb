@@ -1,0 +1,16 @@
+Namespace Global.Cylelix.BRA.Common.Common.Bean
+
+    ''' <summary>
+    ''' T002knjkmkDLayer.SelectT002knjkmk11List の入力
+    ''' </summary>
+    Public Class T002knjkmkDLayer_SelectT002knjkmk11ListIn
+
+        Public Property Kmk_main_cd As String
+        Public Property Kmk_sub_cd As String
+        Public Property Kmk_cd As String
+        Public Property Hj_kmk_cd As String
+        Public Property Kmk_mei As String
+
+    End Class
+
+End Namespace

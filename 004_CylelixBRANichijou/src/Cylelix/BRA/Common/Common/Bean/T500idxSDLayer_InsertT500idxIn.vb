@@ -1,0 +1,14 @@
+Imports Cylelix.BRA.Common.Common
+
+Namespace Global.Cylelix.BRA.Common.Common.Bean
+
+    ''' <summary>
+    ''' T500idxSDLayer.InsertT500idx の入力
+    ''' </summary>
+    Public Class T500idxSDLayer_InsertT500idxIn
+
+        Public Property T500_idx As T500_idx
+
+    End Class
+
+End Namespace

@@ -1,0 +1,14 @@
+Imports Cylelix.BRA.Common.Common
+
+Namespace Global.Cylelix.BRA.Common.Common.Bean
+
+    ''' <summary>
+    ''' T500idxSDLayer.SelectT500idx の出力
+    ''' </summary>
+    Public Class T500idxSDLayer_SelectT500idxOut
+
+        Public Property T500_idx As T500_idx
+
+    End Class
+
+End Namespace

@@ -1,0 +1,40 @@
+Imports System.Data.SqlServerCe
+Imports Cylelix.BRA.Common.Common
+Imports Cylelix.BRA.Common.Common.Bean
+
+Namespace Global.Cylelix.BRA.Common.Dlayer
+
+    ''' <summary>
+    ''' T320_ipnkshurgsnygkins のD層
+    ''' </summary>
+    Public Class T320ipnkshurgsnygkinsDlayer
+        Inherits DLayerBase(Of Object)
+
+        ''' <summary>
+        ''' コンストラクタ
+        ''' </summary>
+        ''' <param name="gamenId">画面ID</param>
+        ''' <param name="tran">トランザクション（Nothing の場合は共有コネクション）</param>
+        Public Sub New(Optional ByVal gamenId As String = Nothing, Optional ByVal tran As SqlCeTransaction = Nothing)
+            MyBase.New(gamenId, tran)
+        End Sub
+
+        ''' <summary>
+        ''' 対象テーブル名（行を読み書きしないためエンティティを持たない）
+        ''' </summary>
+        Protected Overrides ReadOnly Property TableName As String
+            Get
+                Return "T320_ipnkshurgsnygkins"
+            End Get
+        End Property
+
+        ''' <summary>
+        ''' 全件を削除する
+        ''' </summary>
+        Public Sub DeleteT320ipnkshurgsnygkins1()
+            DeleteWhere(Nothing, Nothing)
+        End Sub
+
+    End Class
+
+End Namespace
