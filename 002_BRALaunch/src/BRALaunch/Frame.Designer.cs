@@ -45,7 +45,6 @@ namespace BRALaunch
             // lstProgram
             // 
             this.lstProgram.FormattingEnabled = true;
-            this.lstProgram.ItemHeight = 15;
             this.lstProgram.Location = new System.Drawing.Point(12, 36);
             this.lstProgram.Name = "lstProgram";
             this.lstProgram.Size = new System.Drawing.Size(360, 124);
