@@ -22,16 +22,13 @@ namespace Bra.Client.License
         /// <summary>ダウンロードサーバURLの既定値（この端末）</summary>
         private const string DefaultDownloadServerUrl = "http://localhost/";
 
-        private string productVersion;
-
         public bool Initialized { get; private set; }
 
         /// <summary>
-        /// 初期化（製品バージョンを覚える）
+        /// 初期化（サーバには接続しない）
         /// </summary>
         public void Initialize(string productVersion)
         {
-            this.productVersion = productVersion;
             this.Initialized = true;
         }
 
@@ -47,7 +44,7 @@ namespace Bra.Client.License
 
         public bool ActivatableLicenseCheck(string licenseKey)
         {
-            throw Refuse(licenseKey);
+            throw Refuse();
         }
 
         /// <summary>
@@ -60,34 +57,34 @@ namespace Bra.Client.License
 
         public void ActivateLicense(string licenseKey, string version, BcapUserProfile profile)
         {
-            throw Refuse(licenseKey);
+            throw Refuse();
         }
 
         public BcapLicenseInfo GetLicenseInfo(string licenseKey, string version)
         {
-            throw Refuse(licenseKey);
+            throw Refuse();
         }
 
         public BcapUserProfile GetUserProfile(string licenseKey)
         {
-            throw Refuse(licenseKey);
+            throw Refuse();
         }
 
         public BcapModuleInfoList GetModuleInfoList(string licenseKey)
         {
-            throw Refuse(licenseKey);
+            throw Refuse();
         }
 
         public string GetInformationPageInfo(string licenseKey, out byte[] postData, out string additionalHeaders)
         {
             postData = null;
             additionalHeaders = null;
-            throw Refuse(licenseKey);
+            throw Refuse();
         }
 
         public void SetUserProfile(string licenseKey, BcapUserProfile profile)
         {
-            throw Refuse(licenseKey);
+            throw Refuse();
         }
 
         /// <summary>
@@ -170,7 +167,7 @@ namespace Bra.Client.License
         /// <summary>
         /// サービスの拒否：どのキーも登録されていない
         /// </summary>
-        private BcapException Refuse(string licenseKey)
+        private BcapException Refuse()
         {
             EnsureInitialized();
             return new BcapServiceException(LicenseKeyNotFound, "ライセンスキーが見つかりません。");
