@@ -256,7 +256,7 @@ Namespace Global.Cylelix.BRA.Common.Dlayer
                 Throw
             Catch ex As Exception
                 _logger.WriteErrorLog(methodName, ex, "ZZM499E")
-                Throw New BRASystemException("ZZM499E", ex, Nothing)
+                Throw New BRASystemException("ZZM499E", ex)
             Finally
                 _logger.WriteInfoLog(methodName, "METHOD_END")
             End Try
