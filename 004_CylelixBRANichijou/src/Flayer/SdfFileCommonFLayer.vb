@@ -6,6 +6,7 @@ Imports BRASystemException = Cylelix.BRA.Common.Common.BRASystemException
 Imports BRAMsgBox = Cylelix.BRA.Common.Common.BRAMsgBox
 Imports PackageEnv = Cylelix.BRA.Common.Common.PackageEnv
 Imports T000_khnjh = Cylelix.BRA.Common.Common.T000_khnjh
+Imports T500_idx = Cylelix.BRA.Common.Common.T500_idx
 
 Imports T000khnjhDLayer = Cylelix.BRA.Common.Dlayer.T000khnjhDLayer
 Imports T500idxDLayer = Cylelix.BRA.Common.Dlayer.T500idxDLayer
