@@ -1,10 +1,8 @@
 // Stand-in for TatsuzinClient.Common.TccomShellExecute (the maker's support library, not to be
-// had): starts a program, a document or a URL as the shell does, and tells the user, over the
-// owner window, when it cannot be started.
+// had): starts a program, a document or a URL as the shell does and tells whether it started.
 using System;
 using System.ComponentModel;
 using System.Diagnostics;
-using System.Windows.Forms;
 
 namespace TatsuzinClient.Common
 {
@@ -13,11 +11,9 @@ namespace TatsuzinClient.Common
     /// </summary>
     public class TccomShellExecute
     {
-        private IntPtr ownerHandle;
-
+        /// <param name="ownerHandle">オーナーウィンドウ（この代替では昇格の確認画面がないため使わない）</param>
         public TccomShellExecute(IntPtr ownerHandle)
         {
-            this.ownerHandle = ownerHandle;
         }
 
         /// <summary>
@@ -29,8 +25,9 @@ namespace TatsuzinClient.Common
         }
 
         /// <summary>
-        /// プロセスを起動する。起動できなかった場合はその旨を表示して false を返す。
+        /// プロセスを起動する
         /// </summary>
+        /// <returns>true:起動した、false:起動できなかった</returns>
         public bool ExecuteWithMonitor(ProcessStartInfo psi)
         {
             try
@@ -40,14 +37,12 @@ namespace TatsuzinClient.Common
                 }
                 return true;
             }
-            catch (Exception e)
+            catch (Win32Exception)
             {
-                if (!(e is Win32Exception) && !(e is InvalidOperationException))
-                {
-                    throw;
-                }
-                MessageBox.Show(Control.FromHandle(this.ownerHandle), string.Format("{0}\r\n{1}", psi.FileName, e.Message),
-                    Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error);
+                return false;
+            }
+            catch (InvalidOperationException)
+            {
                 return false;
             }
         }

@@ -736,9 +736,9 @@ namespace Bra.Client.App.StartMenu
             proxyInfo.ServerPort = setting.PortNo;
             proxyInfo.UserID = setting.UserID;
             proxyInfo.Password = setting.Password;
+            proxyInfo.ForwardingDataSize = setting.TransferSize;
 
-            // Only these five fields are sent. ProxyServerAddress and TransferSize are read in
-            // GetNetworkSetting but not set here.
+            // ProxyServerAddress is derived from ServerName and PortNo, so it is not sent.
             braManage.SetProxyInfo(proxyInfo);
         }
 

@@ -281,7 +281,7 @@ namespace Bra.Client.App.StartMenu
             this.FailedEmails = userProfile.FailedEmails;
             this.FailedFaxNo = userProfile.FailedFaxNo ?? string.Empty;
             this.ContactSetting = new UserProfileInfo();
-            this.ContactSetting.Contact = userProfile.ContactInformation;
+            this.ContactSetting.Contact = (ContactType)userProfile.ContactInformation;
             this.ContactSetting.Email1 = userProfile.Email1 ?? string.Empty;
             this.ContactSetting.Email2 = userProfile.Email2 ?? string.Empty;
             this.ContactSetting.Email3 = userProfile.Email3 ?? string.Empty;

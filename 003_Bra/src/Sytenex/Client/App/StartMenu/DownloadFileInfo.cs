@@ -1,4 +1,4 @@
-namespace Sytenex.Client.App.StartMenu
+namespace Bra.Client.App.StartMenu
 {
 	/// <summary>
 	/// ファイルダウンロード情報を表現するクラスです。

@@ -4,11 +4,11 @@ using System.Windows.Forms;
 using System.Web;
 
 using TatsuzinClient.FileDownload;
-using Sytenex.Client.App.StartMenu.Forms;
-using Sytenex.Client.App.StartMenu.Config;
+using Bra.Client.App.StartMenu.Forms;
+using Bra.Client.App.StartMenu.Config;
 using TatsuzinClient.Common;
 
-namespace Sytenex.Client.App.StartMenu
+namespace Bra.Client.App.StartMenu
 {
 	/// <summary>
 	/// ファイルダウンロードを行うクラスです。

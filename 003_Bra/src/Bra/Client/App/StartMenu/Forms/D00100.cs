@@ -1,6 +1,5 @@
 using System;
 using System.Windows.Forms;
-using RenratiaClient.Common;
 
 namespace Bra.Client.App.StartMenu.Forms
 {
@@ -217,7 +216,7 @@ namespace Bra.Client.App.StartMenu.Forms
                         if (!isUpdateNotLicense) 
                         {
                             // D00110(本人確認の入力、提供処理)を開き、提供処理を行います
-                            var f = new D00110(D00110.Mode.D00100, inputLicenseKey, userGrouping);
+                            var f = new D00110(D00110.Mode.D00100, inputLicenseKey, Convert.ToInt32(userGrouping));
                             // Only an OK result from D00110 lets the key be stored; any other
                             // result leaves this dialog open.
                             var result = f.ShowDialog(this);

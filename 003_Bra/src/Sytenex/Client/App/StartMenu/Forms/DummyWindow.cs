@@ -2,7 +2,7 @@ using System;
 using System.Windows.Forms;
 using System.Runtime.InteropServices;
 
-namespace Sytenex.Client.App.StartMenu.Forms
+namespace Bra.Client.App.StartMenu.Forms
 {
 	/// <summary>
 	/// ダミーウィンドウクラス
