@@ -723,6 +723,8 @@ Namespace Global.Cylelix.BRA.Common.Common
         Public Property Out_cd As String
         <Column(Name:="hj_jun_no", UpdateCheck:=UpdateCheck.Never)>
         Public Property Hj_jun_no As Integer?
+        <Column(Name:="code_mei", UpdateCheck:=UpdateCheck.Never)>
+        Public Property Code_mei As String
 
 #Region "別名（同じ列）"
         Public Property cd_syu As String
@@ -749,13 +751,27 @@ Namespace Global.Cylelix.BRA.Common.Common
                 Me.Code_kbn = value
             End Set
         End Property
+        Public Property Out_no As Integer?
+            Get
+                Return Me.Hj_jun_no
+            End Get
+            Set(value As Integer?)
+                Me.Hj_jun_no = value
+            End Set
+        End Property
+        Public Property Kgm_setumei As String
+            Get
+                Return Me.Code_mei
+            End Get
+            Set(value As String)
+                Me.Code_mei = value
+            End Set
+        End Property
 #End Region
 
 #Region "付加情報（列ではない）"
         Public Property in_atr_nm As String
         Public Property Ins_date As Date
-        Public Property Out_no As Object
-        Public Property Kgm_setumei As String
 #End Region
 
     End Class
