@@ -108,7 +108,8 @@ namespace System.Data.SqlServerCe
             SqliteCommand cmd = null;
             try
             {
-                List<Token> tokens = TSqlDialect.Rewrite(TSqlDialect.Tokenize(CommandText ?? ""));
+                List<Token> tokens = TSqlDialect.Rewrite(TSqlDialect.Tokenize(CommandText ?? ""), IsText);
+                if (tokens.Count > 0 && (tokens[0].Is("ALTER") || tokens[0].Is("CREATE") || tokens[0].Is("DROP"))) Connection.SchemaChanged();
                 if (tokens.Count > 2 && tokens[0].Is("ALTER") && tokens[1].Is("TABLE"))
                 {
                     SchemaEditor.Alter(sqlite, tokens);
@@ -136,6 +137,13 @@ namespace System.Data.SqlServerCe
             {
                 if (dispose) cmd?.Dispose();
             }
+        }
+
+        private bool IsText(Token token)
+        {
+            if (!token.Text.StartsWith("@", StringComparison.Ordinal)) return Connection.IsTextColumn(token.Name);
+            int at = _parameters.IndexOf(token.Text);
+            return at >= 0 && (_parameters[at].Value is string || _parameters[at].Value is char);
         }
 
         private SqliteCommand Statement(string sql) => new SqliteCommand(sql, Connection.Sqlite);

@@ -17,6 +17,12 @@ namespace System.Data.SqlServerCe
         private SqliteConnection _sqlite;
         private readonly List<SqlCeTransaction> _transactions = new List<SqlCeTransaction>();
         private int _savepoints;
+        private HashSet<string> _textColumns;
+
+        static SqlCeConnection()
+        {
+            SqliteFunction.RegisterFunction(typeof(DateAddFunction));
+        }
 
         public SqlCeConnection() { }
 
@@ -60,6 +66,7 @@ namespace System.Data.SqlServerCe
             _transactions.Clear();
             _sqlite.Dispose();
             _sqlite = null;
+            _textColumns = null;
             OnStateChange(new StateChangeEventArgs(ConnectionState.Open, ConnectionState.Closed));
         }
 
@@ -90,6 +97,22 @@ namespace System.Data.SqlServerCe
             foreach (var inner in _transactions.Skip(at)) inner.Completed();
             _transactions.RemoveRange(at, _transactions.Count - at);
         }
+
+        /// <summary>Names of the character columns of the data file (for "+" between texts).</summary>
+        internal bool IsTextColumn(string name)
+        {
+            if (_textColumns == null)
+            {
+                _textColumns = new HashSet<string>(StringComparer.OrdinalIgnoreCase);
+                using (var cmd = new SqliteCommand("SELECT DISTINCT c.name, c.type FROM sqlite_master m, pragma_table_info(m.name) c WHERE m.type = 'table'", Sqlite))
+                using (var r = cmd.ExecuteReader())
+                    while (r.Read()) if (TSqlDialect.IsCharType(r.GetString(1))) _textColumns.Add(r.GetString(0));
+            }
+            return _textColumns.Contains(name);
+        }
+
+        /// <summary>Forgets what was read of the schema, after a statement that changes it.</summary>
+        internal void SchemaChanged() => _textColumns = null;
 
         public new SqlCeCommand CreateCommand() => new SqlCeCommand { Connection = this };
 

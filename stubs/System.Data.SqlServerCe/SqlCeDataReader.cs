@@ -13,12 +13,6 @@ namespace System.Data.SqlServerCe
 {
     public class SqlCeDataReader : DbDataReader
     {
-        private static readonly string[] DateFormats =
-        {
-            "yyyy-MM-dd HH:mm:ss.FFFFFFF", "yyyy-MM-dd HH:mm:ss", "yyyy-MM-dd HH:mm", "yyyy-MM-dd", "yyyy-MM-ddTHH:mm:ss.FFFFFFF",
-            "yyyy/MM/dd HH:mm:ss", "yyyy/MM/dd", "yyyyMMdd",
-        };
-
         private readonly SqliteDataReader _reader;
         private readonly SqliteCommand _command;
         private readonly SqlCeConnection _closeWith;
@@ -185,7 +179,7 @@ namespace System.Data.SqlServerCe
                 return Convert.ToDouble(value, c) != 0;
             }
             if (type == typeof(DateTime))
-                return value is string d ? DateTime.ParseExact(d.Trim(), DateFormats, c, DateTimeStyles.None) : Convert.ToDateTime(value, c);
+                return value is string d ? TSqlDialect.ParseDate(d) : Convert.ToDateTime(value, c);
             if (type == typeof(string))
                 return value is DateTime t ? TSqlDialect.Format(t) : value is bool b ? (b ? "1" : "0") : Convert.ToString(value, c);
             if (type == typeof(decimal) && value is string m)

@@ -34,7 +34,9 @@ namespace System.Data.SqlServerCe
     {
         private static readonly string[] TwoCharSymbols = { "<>", "<=", ">=", "!=", "||", "==", "!<", "!>" };
         private static readonly HashSet<string> Functions = new HashSet<string>(StringComparer.OrdinalIgnoreCase)
-            { "GETDATE", "CONVERT", "CAST", "DATEPART", "LEN", "ISNULL", "COUNT_BIG", "SUBSTRING" };
+            { "GETDATE", "CONVERT", "CAST", "DATEPART", "DATEADD", "LEN", "ISNULL", "COUNT_BIG", "SUBSTRING" };
+        private static readonly HashSet<string> TextFunctions = new HashSet<string>(StringComparer.OrdinalIgnoreCase)
+            { "strftime", "substr", "rtrim", "ltrim", "trim", "upper", "lower", "replace", "CONVERT", "SUBSTRING", "LTRIM", "RTRIM" };
         private static readonly string[] CharTypes = { "NCHAR", "NVARCHAR", "CHAR", "VARCHAR", "NTEXT", "TEXT" };
 
         // INFORMATION_SCHEMA views of SQL Server Compact, built from SQLite's catalogue.
@@ -160,7 +162,8 @@ namespace System.Data.SqlServerCe
         }
 
         /// <summary>Rewrites one T-SQL statement into SQLite's dialect, token by token.</summary>
-        internal static List<Token> Rewrite(List<Token> t)
+        /// <param name="isText">Whether a column or parameter token holds text; "+" between texts becomes "||".</param>
+        internal static List<Token> Rewrite(List<Token> t, Func<Token, bool> isText = null)
         {
             var o = new List<Token>();
             for (int i = 0; i < t.Count; i++)
@@ -193,7 +196,7 @@ namespace System.Data.SqlServerCe
                 {
                     string type = Join(args[0]);
                     string style = args.Count > 2 ? Join(args[2]) : null;
-                    List<Token> value = Rewrite(args[1]);
+                    List<Token> value = Rewrite(args[1], isText);
                     if (style != null && DateStyles.ContainsKey(style) && IsCharType(type))
                         AddCall(o, "strftime", new Token(TokenKind.Text, "'" + DateStyles[style] + "'"), value);
                     else
@@ -203,21 +206,42 @@ namespace System.Data.SqlServerCe
                 else if (k.Is("CAST") && args != null && args.Count == 1)
                 {
                     int at = args[0].FindLastIndex(a => a.Is("AS"));
-                    AddCast(o, Rewrite(args[0].GetRange(0, at)), Join(args[0].Skip(at + 1)));
+                    AddCast(o, Rewrite(args[0].GetRange(0, at), isText), Join(args[0].Skip(at + 1)));
                     i = close;
                 }
                 else if (k.Is("DATEPART") && args != null && args.Count == 2 && DateParts.ContainsKey(Join(args[0])))
                 {
                     var part = new List<Token>();
-                    AddCall(part, "strftime", new Token(TokenKind.Text, "'" + DateParts[Join(args[0])] + "'"), Rewrite(args[1]));
+                    AddCall(part, "strftime", new Token(TokenKind.Text, "'" + DateParts[Join(args[0])] + "'"), Rewrite(args[1], isText));
                     AddCast(o, part, "INTEGER");
                     i = close;
+                }
+                else if (k.Is("DATEPART") && args != null && args.Count == 2 && (Join(args[0]).Equals("ms", StringComparison.OrdinalIgnoreCase) || Join(args[0]).Equals("millisecond", StringComparison.OrdinalIgnoreCase)))
+                {
+                    var seconds = new List<Token>();
+                    AddCall(seconds, "strftime", new Token(TokenKind.Text, "'%f'"), Rewrite(args[1], isText));
+                    o.Add(new Token(TokenKind.Word, "CAST ( round ( " + Join(seconds) + " * 1000 ) % 1000 AS INTEGER )"));
+                    i = close;
+                }
+                else if (k.Is("DATEADD") && args != null && args.Count == 3)
+                {
+                    // Date arithmetic is done by the ce_dateadd function (DateAddFunction) on the connection.
+                    var rest = Rewrite(args[1], isText);
+                    rest.Add(new Token(TokenKind.Symbol, ","));
+                    rest.AddRange(Rewrite(args[2], isText));
+                    AddCall(o, "ce_dateadd", new Token(TokenKind.Text, "'" + Join(args[0]) + "'"), rest);
+                    i = close;
+                }
+                else if (k.IsSymbol("+") && isText != null && o.Count > 0 && i + 1 < t.Count && (IsTextOperand(o, o.Count - 1, isText) || IsTextOperand(t, i + 1, isText)))
+                {
+                    // T-SQL joins strings with "+", SQLite with "||".
+                    o.Add(new Token(TokenKind.Symbol, "||"));
                 }
                 else if (k.Is("LEN") && args != null && args.Count == 1)
                 {
                     // LEN does not count trailing blanks.
                     var trimmed = new List<Token>();
-                    AddCall(trimmed, "rtrim", null, Rewrite(args[0]));
+                    AddCall(trimmed, "rtrim", null, Rewrite(args[0], isText));
                     AddCall(o, "length", null, trimmed);
                     i = close;
                 }
@@ -242,6 +266,27 @@ namespace System.Data.SqlServerCe
             return o;
         }
 
+        /// <summary>Whether the operand that ends (before "+") or starts (after it) at t[at] is text.</summary>
+        private static bool IsTextOperand(List<Token> t, int at, Func<Token, bool> isText)
+        {
+            Token k = t[at];
+            if (k.Kind == TokenKind.Text) return true;
+            if (k.IsSymbol(")"))
+            {
+                int depth = 0, open = at;
+                for (; open >= 0; open--)
+                {
+                    if (t[open].IsSymbol(")")) depth++;
+                    else if (t[open].IsSymbol("(") && --depth == 0) break;
+                }
+                return open > 0 && (TextFunctions.Contains(t[open - 1].Text) || (t[open - 1].Is("CAST") && t[at - 1].Text == "AS TEXT"));
+            }
+            if (k.IsSymbol("(")) return at + 1 < t.Count && IsTextOperand(t, at + 1, isText);
+            if (at + 1 < t.Count && t[at + 1].IsSymbol("(")) return TextFunctions.Contains(k.Text);
+            if (at + 2 < t.Count && t[at + 1].IsSymbol(".")) k = t[at + 2];
+            return (k.Kind == TokenKind.Word || k.Kind == TokenKind.Quoted) && isText(k);
+        }
+
         private static void AddCall(List<Token> o, string function, Token first, List<Token> value)
         {
             o.Add(new Token(TokenKind.Word, function));
@@ -264,6 +309,15 @@ namespace System.Data.SqlServerCe
                 : name.EndsWith("INT", StringComparison.Ordinal) || name == "BIT" || name == "INTEGER" ? "INTEGER"
                 : name.Contains("MONEY") || name == "DECIMAL" || name == "NUMERIC" ? "NUMERIC"
                 : type;
+            if (target == "TEXT" && name.Contains("DATE") && value.Count > 0 && (value[0].Kind == TokenKind.Text || value[0].Is("strftime")))
+            {
+                // A date written as text ('2014/03/31') becomes a date as the data file keeps it.
+                var dashed = new List<Token>();
+                AddCall(dashed, "replace", null, value);
+                dashed.Insert(dashed.Count - 1, new Token(TokenKind.Word, ", '/', '-'"));
+                AddCall(o, "datetime", null, dashed);
+                return;
+            }
             o.Add(new Token(TokenKind.Word, "CAST"));
             o.Add(new Token(TokenKind.Symbol, "("));
             o.AddRange(value);
@@ -288,6 +342,12 @@ namespace System.Data.SqlServerCe
                     else if (depth == 0 && (t[at].IsSymbol(";") || t[at].Is("UNION") || t[at].Is("EXCEPT") || t[at].Is("INTERSECT"))) break;
                 }
                 t.Insert(at, new Token(TokenKind.Word, "LIMIT " + count));
+                if (at + 1 < t.Count && !t[at + 1].IsSymbol(")") && !t[at + 1].IsSymbol(";"))
+                {
+                    // A member of UNION / EXCEPT / INTERSECT takes its LIMIT inside a subquery.
+                    t.Insert(at + 1, new Token(TokenKind.Symbol, ")"));
+                    t.Insert(t[i - 1].Is("SELECT") ? i - 1 : i - 2, new Token(TokenKind.Word, "SELECT * FROM ("));
+                }
             }
         }
 
@@ -321,6 +381,16 @@ namespace System.Data.SqlServerCe
             return o;
         }
 
+        private static readonly string[] DateFormats =
+        {
+            "yyyy-MM-dd HH:mm:ss.FFFFFFF", "yyyy-MM-dd HH:mm:ss", "yyyy-MM-dd HH:mm", "yyyy-MM-dd", "yyyy-MM-ddTHH:mm:ss.FFFFFFF",
+            "yyyy/MM/dd HH:mm:ss", "yyyy/MM/dd", "yyyyMMdd",
+        };
+
+        internal static DateTime ParseDate(string text) =>
+            DateTime.ParseExact(text.Trim(), DateFormats, CultureInfo.InvariantCulture, DateTimeStyles.None);
+
+        /// <summary>A date as the data file keeps it, so that equal dates compare equal as text.</summary>
         internal static string Format(DateTime value) =>
             value.ToString(value.Millisecond == 0 ? "yyyy-MM-dd HH:mm:ss" : "yyyy-MM-dd HH:mm:ss.fff", CultureInfo.InvariantCulture);
     }
