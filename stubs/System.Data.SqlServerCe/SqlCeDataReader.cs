@@ -16,6 +16,15 @@ namespace System.Data.SqlServerCe
         private readonly SqliteDataReader _reader;
         private readonly SqliteCommand _command;
         private readonly SqlCeConnection _closeWith;
+        private Column[] _columns;
+
+        /// <summary>What a result column's declared type says: type name, length, value type.</summary>
+        private sealed class Column
+        {
+            internal string Declared;
+            internal int Length;
+            internal Type Type;  // null for an expression
+        }
 
         internal SqlCeDataReader(SqliteDataReader reader, SqliteCommand command, SqlCeConnection closeWith)
         {
@@ -33,7 +42,11 @@ namespace System.Data.SqlServerCe
         public override object this[string name] => GetValue(GetOrdinal(name));
 
         public override bool Read() => Guard(() => _reader.Read());
-        public override bool NextResult() => Guard(() => _reader.NextResult());
+        public override bool NextResult()
+        {
+            _columns = null;
+            return Guard(() => _reader.NextResult());
+        }
 
         public override void Close()
         {
@@ -55,21 +68,28 @@ namespace System.Data.SqlServerCe
         public override DataTable GetSchemaTable() => _reader.GetSchemaTable();
         public override IEnumerator GetEnumerator() => new DbEnumerator(this);
 
-        public override Type GetFieldType(int ordinal)
+        public override Type GetFieldType(int ordinal) => ColumnAt(ordinal).Type ?? _reader.GetFieldType(ordinal);
+
+        private Column ColumnAt(int ordinal)
         {
-            switch (Declared(ordinal, out _))
+            if (_columns == null) _columns = new Column[FieldCount];
+            if (_columns[ordinal] != null) return _columns[ordinal];
+            var col = new Column { Declared = Declared(ordinal, out int length), Length = length };
+            switch (col.Declared)
             {
-                case "BIT": return typeof(bool);
-                case "TINYINT": return typeof(byte);
-                case "SMALLINT": return typeof(short);
-                case "INT": return typeof(int);
-                case "BIGINT": return typeof(long);
-                case "MONEY": case "SMALLMONEY": case "NUMERIC": case "DECIMAL": return typeof(decimal);
-                case "DATETIME": case "SMALLDATETIME": case "DATE": return typeof(DateTime);
-                case "FLOAT": return typeof(double);
-                case "REAL": return typeof(float);
-                default: return _reader.GetFieldType(ordinal);
+                case "BIT": col.Type = typeof(bool); break;
+                case "TINYINT": col.Type = typeof(byte); break;
+                case "SMALLINT": col.Type = typeof(short); break;
+                case "INT": col.Type = typeof(int); break;
+                case "BIGINT": col.Type = typeof(long); break;
+                case "MONEY": case "SMALLMONEY": case "NUMERIC": case "DECIMAL": col.Type = typeof(decimal); break;
+                case "DATETIME": case "SMALLDATETIME": case "DATE": col.Type = typeof(DateTime); break;
+                case "FLOAT": col.Type = typeof(double); break;
+                case "REAL": col.Type = typeof(float); break;
+                // An expression has no declared type: its values keep the type SQLite gives each of them.
+                default: col.Type = col.Declared.Length == 0 ? null : _reader.GetFieldType(ordinal); break;
             }
+            return _columns[ordinal] = col;
         }
 
         public override bool IsDBNull(int ordinal) => _reader.IsDBNull(ordinal);
@@ -77,9 +97,8 @@ namespace System.Data.SqlServerCe
         public override object GetValue(int ordinal)
         {
             if (_reader.IsDBNull(ordinal)) return DBNull.Value;
-            Type type = GetFieldType(ordinal);
-            string declared = Declared(ordinal, out int length);
-            if (type == typeof(decimal)) return ReadDecimal(ordinal);
+            Column col = ColumnAt(ordinal);
+            if (col.Type == typeof(decimal)) return ReadDecimal(ordinal);
             object raw;
             try
             {
@@ -89,8 +108,8 @@ namespace System.Data.SqlServerCe
             {
                 raw = _reader.GetString(ordinal);
             }
-            if (raw is string text && length > 0 && (declared == "NCHAR" || declared == "CHAR")) return text.PadRight(length);
-            return raw.GetType() == type ? raw : To(raw, type);
+            if (raw is string text && col.Length > 0 && (col.Declared == "NCHAR" || col.Declared == "CHAR")) return text.PadRight(col.Length);
+            return col.Type == null || raw.GetType() == col.Type ? raw : To(raw, col.Type);
         }
 
         /// <summary>
