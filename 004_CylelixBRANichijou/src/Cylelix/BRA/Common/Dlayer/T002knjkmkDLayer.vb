@@ -131,94 +131,94 @@ Namespace Global.Cylelix.BRA.Common.Dlayer
         End Function
 
         ''' <summary>
-        ''' Kurors_flg が一致し補助区分が Hj_kbn1 ～ Hj_kbn2 の科目をコード順に取得する
+        ''' Kurors_flg が一致し表示区分が Hj_kbn1 または Hj_kbn2 の科目をコード順に取得する
         ''' </summary>
         Public Function SelectT002knjkmk16List(ByVal p As T002knjkmkDLayer_SelectT002knjkmk16ListIn) As T002knjkmkDLayer_SelectT002knjkmk16ListOut
-            Return New T002knjkmkDLayer_SelectT002knjkmk16ListOut With {.T002_knjkmklist = SelectList("Kurors_flg = @p0 AND Hj_kbn >= @p1 AND Hj_kbn <= @p2", "Kmk_main_cd, Kmk_sub_cd, Kmk_cd, Hj_kmk_cd", {p.Kurors_flg, p.Hj_kbn1, p.Hj_kbn2})}
+            Return New T002knjkmkDLayer_SelectT002knjkmk16ListOut With {.T002_knjkmklist = SelectList("Kurors_flg = @p0 AND Hj_kbn IN (@p1, @p2)", "Kmk_main_cd, Kmk_sub_cd, Kmk_cd, Hj_kmk_cd", {p.Kurors_flg, p.Hj_kbn1, p.Hj_kbn2})}
         End Function
 
         ''' <summary>
-        ''' Srvc_flg が一致し補助区分が Hj_kbn1 ～ Hj_kbn2 の科目をコード順に取得する
+        ''' Srvc_flg が一致し表示区分が Hj_kbn1 または Hj_kbn2 の科目をコード順に取得する
         ''' </summary>
         Public Function SelectT002knjkmk17List(ByVal p As T002knjkmkDLayer_SelectT002knjkmk17ListIn) As T002knjkmkDLayer_SelectT002knjkmk17ListOut
-            Return New T002knjkmkDLayer_SelectT002knjkmk17ListOut With {.T002_knjkmklist = SelectList("Srvc_flg = @p0 AND Hj_kbn >= @p1 AND Hj_kbn <= @p2", "Kmk_main_cd, Kmk_sub_cd, Kmk_cd, Hj_kmk_cd", {p.Srvc_flg, p.Hj_kbn1, p.Hj_kbn2})}
+            Return New T002knjkmkDLayer_SelectT002knjkmk17ListOut With {.T002_knjkmklist = SelectList("Srvc_flg = @p0 AND Hj_kbn IN (@p1, @p2)", "Kmk_main_cd, Kmk_sub_cd, Kmk_cd, Hj_kmk_cd", {p.Srvc_flg, p.Hj_kbn1, p.Hj_kbn2})}
         End Function
 
         ''' <summary>
-        ''' Siz_flg が一致し補助区分が Hj_kbn1 ～ Hj_kbn2 の科目をコード順に取得する
+        ''' Siz_flg が一致し表示区分が Hj_kbn1 または Hj_kbn2 の科目をコード順に取得する
         ''' </summary>
         Public Function SelectT002knjkmk18List(ByVal p As T002knjkmkDLayer_SelectT002knjkmk18ListIn) As T002knjkmkDLayer_SelectT002knjkmk18ListOut
-            Return New T002knjkmkDLayer_SelectT002knjkmk18ListOut With {.T002_knjkmklist = SelectList("Siz_flg = @p0 AND Hj_kbn >= @p1 AND Hj_kbn <= @p2", "Kmk_main_cd, Kmk_sub_cd, Kmk_cd, Hj_kmk_cd", {p.Siz_flg, p.Hj_kbn1, p.Hj_kbn2})}
+            Return New T002knjkmkDLayer_SelectT002knjkmk18ListOut With {.T002_knjkmklist = SelectList("Siz_flg = @p0 AND Hj_kbn IN (@p1, @p2)", "Kmk_main_cd, Kmk_sub_cd, Kmk_cd, Hj_kmk_cd", {p.Siz_flg, p.Hj_kbn1, p.Hj_kbn2})}
         End Function
 
         ''' <summary>
-        ''' Knchk_flg が一致し補助区分が Hj_kbn1 ～ Hj_kbn2 の科目をコード順に取得する
+        ''' Knchk_flg が一致し表示区分が Hj_kbn1 または Hj_kbn2 の科目をコード順に取得する
         ''' </summary>
         Public Function SelectT002knjkmk19List(ByVal p As T002knjkmkDLayer_SelectT002knjkmk19ListIn) As T002knjkmkDLayer_SelectT002knjkmk19ListOut
-            Return New T002knjkmkDLayer_SelectT002knjkmk19ListOut With {.T002_knjkmklist = SelectList("Knchk_flg = @p0 AND Hj_kbn >= @p1 AND Hj_kbn <= @p2", "Kmk_main_cd, Kmk_sub_cd, Kmk_cd, Hj_kmk_cd", {p.Knchk_flg, p.Hj_kbn1, p.Hj_kbn2})}
+            Return New T002knjkmkDLayer_SelectT002knjkmk19ListOut With {.T002_knjkmklist = SelectList("Knchk_flg = @p0 AND Hj_kbn IN (@p1, @p2)", "Kmk_main_cd, Kmk_sub_cd, Kmk_cd, Hj_kmk_cd", {p.Knchk_flg, p.Hj_kbn1, p.Hj_kbn2})}
         End Function
 
         ''' <summary>
-        ''' Inshk_flg が一致し補助区分が Hj_kbn1 ～ Hj_kbn2 の科目をコード順に取得する
+        ''' Inshk_flg が一致し表示区分が Hj_kbn1 または Hj_kbn2 の科目をコード順に取得する
         ''' </summary>
         Public Function SelectT002knjkmk20List(ByVal p As T002knjkmkDLayer_SelectT002knjkmk20ListIn) As T002knjkmkDLayer_SelectT002knjkmk20ListOut
-            Return New T002knjkmkDLayer_SelectT002knjkmk20ListOut With {.T002_knjkmklist = SelectList("Inshk_flg = @p0 AND Hj_kbn >= @p1 AND Hj_kbn <= @p2", "Kmk_main_cd, Kmk_sub_cd, Kmk_cd, Hj_kmk_cd", {p.Inshk_flg, p.Hj_kbn1, p.Hj_kbn2})}
+            Return New T002knjkmkDLayer_SelectT002knjkmk20ListOut With {.T002_knjkmklist = SelectList("Inshk_flg = @p0 AND Hj_kbn IN (@p1, @p2)", "Kmk_main_cd, Kmk_sub_cd, Kmk_cd, Hj_kmk_cd", {p.Inshk_flg, p.Hj_kbn1, p.Hj_kbn2})}
         End Function
 
         ''' <summary>
-        ''' Rbyo_flg が一致し補助区分が Hj_kbn1 ～ Hj_kbn2 の科目をコード順に取得する
+        ''' Rbyo_flg が一致し表示区分が Hj_kbn1 または Hj_kbn2 の科目をコード順に取得する
         ''' </summary>
         Public Function SelectT002knjkmk21List(ByVal p As T002knjkmkDLayer_SelectT002knjkmk21ListIn) As T002knjkmkDLayer_SelectT002knjkmk21ListOut
-            Return New T002knjkmkDLayer_SelectT002knjkmk21ListOut With {.T002_knjkmklist = SelectList("Rbyo_flg = @p0 AND Hj_kbn >= @p1 AND Hj_kbn <= @p2", "Kmk_main_cd, Kmk_sub_cd, Kmk_cd, Hj_kmk_cd", {p.Rbyo_flg, p.Hj_kbn1, p.Hj_kbn2})}
+            Return New T002knjkmkDLayer_SelectT002knjkmk21ListOut With {.T002_knjkmklist = SelectList("Rbyo_flg = @p0 AND Hj_kbn IN (@p1, @p2)", "Kmk_main_cd, Kmk_sub_cd, Kmk_cd, Hj_kmk_cd", {p.Rbyo_flg, p.Hj_kbn1, p.Hj_kbn2})}
         End Function
 
         ''' <summary>
-        ''' Unso_flg が一致し補助区分が Hj_kbn1 ～ Hj_kbn2 の科目をコード順に取得する
+        ''' Unso_flg が一致し表示区分が Hj_kbn1 または Hj_kbn2 の科目をコード順に取得する
         ''' </summary>
         Public Function SelectT002knjkmk22List(ByVal p As T002knjkmkDLayer_SelectT002knjkmk22ListIn) As T002knjkmkDLayer_SelectT002knjkmk22ListOut
-            Return New T002knjkmkDLayer_SelectT002knjkmk22ListOut With {.T002_knjkmklist = SelectList("Unso_flg = @p0 AND Hj_kbn >= @p1 AND Hj_kbn <= @p2", "Kmk_main_cd, Kmk_sub_cd, Kmk_cd, Hj_kmk_cd", {p.Unso_flg, p.Hj_kbn1, p.Hj_kbn2})}
+            Return New T002knjkmkDLayer_SelectT002knjkmk22ListOut With {.T002_knjkmklist = SelectList("Unso_flg = @p0 AND Hj_kbn IN (@p1, @p2)", "Kmk_main_cd, Kmk_sub_cd, Kmk_cd, Hj_kmk_cd", {p.Unso_flg, p.Hj_kbn1, p.Hj_kbn2})}
         End Function
 
         ''' <summary>
-        ''' Fdsnchnti_flg が一致し補助区分が Hj_kbn1 ～ Hj_kbn2 の科目をコード順に取得する
+        ''' Fdsnchnti_flg が一致し表示区分が Hj_kbn1 または Hj_kbn2 の科目をコード順に取得する
         ''' </summary>
         Public Function SelectT002knjkmk23List(ByVal p As T002knjkmkDLayer_SelectT002knjkmk23ListIn) As T002knjkmkDLayer_SelectT002knjkmk23ListOut
-            Return New T002knjkmkDLayer_SelectT002knjkmk23ListOut With {.T002_knjkmklist = SelectList("Fdsnchnti_flg = @p0 AND Hj_kbn >= @p1 AND Hj_kbn <= @p2", "Kmk_main_cd, Kmk_sub_cd, Kmk_cd, Hj_kmk_cd", {p.Fdsnchnti_flg, p.Hj_kbn1, p.Hj_kbn2})}
+            Return New T002knjkmkDLayer_SelectT002knjkmk23ListOut With {.T002_knjkmklist = SelectList("Fdsnchnti_flg = @p0 AND Hj_kbn IN (@p1, @p2)", "Kmk_main_cd, Kmk_sub_cd, Kmk_cd, Hj_kmk_cd", {p.Fdsnchnti_flg, p.Hj_kbn1, p.Hj_kbn2})}
         End Function
 
         ''' <summary>
-        ''' Nogy_flg が一致し補助区分が Hj_kbn1 ～ Hj_kbn2 の科目をコード順に取得する
+        ''' Nogy_flg が一致し表示区分が Hj_kbn1 または Hj_kbn2 の科目をコード順に取得する
         ''' </summary>
         Public Function SelectT002knjkmk24List(ByVal p As T002knjkmkDLayer_SelectT002knjkmk24ListIn) As T002knjkmkDLayer_SelectT002knjkmk24ListOut
-            Return New T002knjkmkDLayer_SelectT002knjkmk24ListOut With {.T002_knjkmklist = SelectList("Nogy_flg = @p0 AND Hj_kbn >= @p1 AND Hj_kbn <= @p2", "Kmk_main_cd, Kmk_sub_cd, Kmk_cd, Hj_kmk_cd", {p.Nogy_flg, p.Hj_kbn1, p.Hj_kbn2})}
+            Return New T002knjkmkDLayer_SelectT002knjkmk24ListOut With {.T002_knjkmklist = SelectList("Nogy_flg = @p0 AND Hj_kbn IN (@p1, @p2)", "Kmk_main_cd, Kmk_sub_cd, Kmk_cd, Hj_kmk_cd", {p.Nogy_flg, p.Hj_kbn1, p.Hj_kbn2})}
         End Function
 
         ''' <summary>
-        ''' Othe_flg が一致し補助区分が Hj_kbn1 ～ Hj_kbn2 の科目をコード順に取得する
+        ''' Othe_flg が一致し表示区分が Hj_kbn1 または Hj_kbn2 の科目をコード順に取得する
         ''' </summary>
         Public Function SelectT002knjkmk25List(ByVal p As T002knjkmkDLayer_SelectT002knjkmk25ListIn) As T002knjkmkDLayer_SelectT002knjkmk25ListOut
-            Return New T002knjkmkDLayer_SelectT002knjkmk25ListOut With {.T002_knjkmklist = SelectList("Othe_flg = @p0 AND Hj_kbn >= @p1 AND Hj_kbn <= @p2", "Kmk_main_cd, Kmk_sub_cd, Kmk_cd, Hj_kmk_cd", {p.Othe_flg, p.Hj_kbn1, p.Hj_kbn2})}
+            Return New T002knjkmkDLayer_SelectT002knjkmk25ListOut With {.T002_knjkmklist = SelectList("Othe_flg = @p0 AND Hj_kbn IN (@p1, @p2)", "Kmk_main_cd, Kmk_sub_cd, Kmk_cd, Hj_kmk_cd", {p.Othe_flg, p.Hj_kbn1, p.Hj_kbn2})}
         End Function
 
         ''' <summary>
-        ''' Fdsnchntikng_flg が一致し補助区分が Hj_kbn1 ～ Hj_kbn2 の科目をコード順に取得する
+        ''' Fdsnchntikng_flg が一致し表示区分が Hj_kbn1 または Hj_kbn2 の科目をコード順に取得する
         ''' </summary>
         Public Function SelectT002knjkmk26List(ByVal p As T002knjkmkDLayer_SelectT002knjkmk26ListIn) As T002knjkmkDLayer_SelectT002knjkmk26ListOut
-            Return New T002knjkmkDLayer_SelectT002knjkmk26ListOut With {.T002_knjkmklist = SelectList("Fdsnchntikng_flg = @p0 AND Hj_kbn >= @p1 AND Hj_kbn <= @p2", "Kmk_main_cd, Kmk_sub_cd, Kmk_cd, Hj_kmk_cd", {p.Fdsnchntikng_flg, p.Hj_kbn1, p.Hj_kbn2})}
+            Return New T002knjkmkDLayer_SelectT002knjkmk26ListOut With {.T002_knjkmklist = SelectList("Fdsnchntikng_flg = @p0 AND Hj_kbn IN (@p1, @p2)", "Kmk_main_cd, Kmk_sub_cd, Kmk_cd, Hj_kmk_cd", {p.Fdsnchntikng_flg, p.Hj_kbn1, p.Hj_kbn2})}
         End Function
 
         ''' <summary>
-        ''' Nogykng_flg が一致し補助区分が Hj_kbn1 ～ Hj_kbn2 の科目をコード順に取得する
+        ''' Nogykng_flg が一致し表示区分が Hj_kbn1 または Hj_kbn2 の科目をコード順に取得する
         ''' </summary>
         Public Function SelectT002knjkmk27List(ByVal p As T002knjkmkDLayer_SelectT002knjkmk27ListIn) As T002knjkmkDLayer_SelectT002knjkmk27ListOut
-            Return New T002knjkmkDLayer_SelectT002knjkmk27ListOut With {.T002_knjkmklist = SelectList("Nogykng_flg = @p0 AND Hj_kbn >= @p1 AND Hj_kbn <= @p2", "Kmk_main_cd, Kmk_sub_cd, Kmk_cd, Hj_kmk_cd", {p.Nogykng_flg, p.Hj_kbn1, p.Hj_kbn2})}
+            Return New T002knjkmkDLayer_SelectT002knjkmk27ListOut With {.T002_knjkmklist = SelectList("Nogykng_flg = @p0 AND Hj_kbn IN (@p1, @p2)", "Kmk_main_cd, Kmk_sub_cd, Kmk_cd, Hj_kmk_cd", {p.Nogykng_flg, p.Hj_kbn1, p.Hj_kbn2})}
         End Function
 
         ''' <summary>
-        ''' Szgenkaksn_flg が一致し補助区分が Hj_kbn1 ～ Hj_kbn2 の科目をコード順に取得する
+        ''' Szgenkaksn_flg が一致し表示区分が Hj_kbn1 または Hj_kbn2 の科目をコード順に取得する
         ''' </summary>
         Public Function SelectT002knjkmk28List(ByVal p As T002knjkmkDLayer_SelectT002knjkmk28ListIn) As T002knjkmkDLayer_SelectT002knjkmk28ListOut
-            Return New T002knjkmkDLayer_SelectT002knjkmk28ListOut With {.T002_knjkmklist = SelectList("Szgenkaksn_flg = @p0 AND Hj_kbn >= @p1 AND Hj_kbn <= @p2", "Kmk_main_cd, Kmk_sub_cd, Kmk_cd, Hj_kmk_cd", {p.Szgenkaksn_flg, p.Hj_kbn1, p.Hj_kbn2})}
+            Return New T002knjkmkDLayer_SelectT002knjkmk28ListOut With {.T002_knjkmklist = SelectList("Szgenkaksn_flg = @p0 AND Hj_kbn IN (@p1, @p2)", "Kmk_main_cd, Kmk_sub_cd, Kmk_cd, Hj_kmk_cd", {p.Szgenkaksn_flg, p.Hj_kbn1, p.Hj_kbn2})}
         End Function
 
         ''' <summary>
