@@ -232,6 +232,7 @@ Namespace Player
             Dim knjkmk As List(Of T002_knjkmk)
             Try
                 _logger.WriteInfoLog(methodName, "METHOD_START", Nothing, Nothing)
+                SetCheckedKmk(kmkCd, hjkmkCd)
 
                 '科目の中に存在するなら
                 Dim knjkmks As List(Of T002_knjkmk) = CType(BRASession.GetAttribute("NCJ.IF_KnjkmkTbl"), List(Of T002_knjkmk))
