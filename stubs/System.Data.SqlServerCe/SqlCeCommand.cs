@@ -98,8 +98,8 @@ namespace System.Data.SqlServerCe
         }
 
         /// <summary>
-        /// Rewrites the statement, then runs ALTER TABLE / DROP INDEX here and anything else through
-        /// <paramref name="work"/> on an SQLite command; SQLite's errors become SqlCeException.
+        /// Rewrites each statement of the text, runs ALTER TABLE / DROP INDEX here and the others on SQLite,
+        /// the last one through <paramref name="work"/>; SQLite's errors become SqlCeException.
         /// </summary>
         private T Run<T>(Func<SqliteCommand, T> work, bool dispose = true)
         {
@@ -108,26 +108,29 @@ namespace System.Data.SqlServerCe
             SqliteCommand cmd = null;
             try
             {
-                List<Token> tokens = TSqlDialect.Rewrite(TSqlDialect.Tokenize(CommandText ?? ""), IsText);
-                if (tokens.Count > 0 && (tokens[0].Is("ALTER") || tokens[0].Is("CREATE") || tokens[0].Is("DROP"))) Connection.SchemaChanged();
-                if (tokens.Count > 2 && tokens[0].Is("ALTER") && tokens[1].Is("TABLE"))
+                List<List<Token>> statements = Statements(TSqlDialect.Tokenize(CommandText ?? ""));
+                for (int s = 0; s < statements.Count; s++)
                 {
-                    SchemaEditor.Alter(sqlite, tokens);
-                    return work(null);
+                    bool last = s == statements.Count - 1;
+                    List<Token> tokens = TSqlDialect.Rewrite(statements[s], IsText);
+                    if (tokens[0].Is("ALTER") || tokens[0].Is("CREATE") || tokens[0].Is("DROP")) Connection.SchemaChanged();
+                    if (tokens.Count > 2 && tokens[0].Is("ALTER") && tokens[1].Is("TABLE")) SchemaEditor.Alter(sqlite, tokens);
+                    else if (tokens.Count > 2 && tokens[0].Is("DROP") && tokens[1].Is("INDEX")) SchemaEditor.DropIndex(sqlite, tokens);
+                    else
+                    {
+                        if (tokens.Count > 2 && tokens[0].Is("CREATE") && tokens[1].Is("TABLE")) tokens = TSqlDialect.CreateTable(tokens);
+                        cmd = Statement(TSqlDialect.Join(tokens));
+                        foreach (SqlCeParameter p in _parameters.Items)
+                        {
+                            string name = p.ParameterName.StartsWith("@", StringComparison.Ordinal) ? p.ParameterName : "@" + p.ParameterName;
+                            if (tokens.Exists(k => k.Is(name))) cmd.Parameters.Add(new SqliteParameter(name, Bind(p.Value)));
+                        }
+                        if (last) return work(cmd);
+                        using (cmd) cmd.ExecuteNonQuery();
+                        cmd = null;
+                    }
                 }
-                if (tokens.Count > 2 && tokens[0].Is("DROP") && tokens[1].Is("INDEX"))
-                {
-                    SchemaEditor.DropIndex(sqlite, tokens);
-                    return work(null);
-                }
-                if (tokens.Count > 2 && tokens[0].Is("CREATE") && tokens[1].Is("TABLE")) tokens = TSqlDialect.CreateTable(tokens);
-                cmd = Statement(TSqlDialect.Join(tokens));
-                foreach (SqlCeParameter p in _parameters.Items)
-                {
-                    string name = p.ParameterName.StartsWith("@", StringComparison.Ordinal) ? p.ParameterName : "@" + p.ParameterName;
-                    cmd.Parameters.Add(new SqliteParameter(name, Bind(p.Value)));
-                }
-                return work(cmd);
+                return work(null);
             }
             catch (SqliteException ex)
             {
@@ -137,6 +140,22 @@ namespace System.Data.SqlServerCe
             {
                 if (dispose) cmd?.Dispose();
             }
+        }
+
+        /// <summary>The statements of a text, split at the semicolons between them.</summary>
+        private static List<List<Token>> Statements(List<Token> tokens)
+        {
+            var list = new List<List<Token>> { new List<Token>() };
+            int depth = 0;
+            foreach (Token k in tokens)
+            {
+                if (k.IsSymbol("(")) depth++;
+                else if (k.IsSymbol(")")) depth--;
+                if (depth == 0 && k.IsSymbol(";")) list.Add(new List<Token>());
+                else list[list.Count - 1].Add(k);
+            }
+            list.RemoveAll(s => s.Count == 0);
+            return list;
         }
 
         private bool IsText(Token token)

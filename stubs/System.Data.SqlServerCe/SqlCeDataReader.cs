@@ -63,7 +63,12 @@ namespace System.Data.SqlServerCe
         }
 
         public override string GetName(int ordinal) => _reader.GetName(ordinal);
-        public override int GetOrdinal(string name) => _reader.GetOrdinal(name);
+        public override int GetOrdinal(string name)
+        {
+            int ordinal = _reader.GetOrdinal(name);
+            if (ordinal < 0) throw new IndexOutOfRangeException(name);
+            return ordinal;
+        }
         public override string GetDataTypeName(int ordinal) => _reader.GetDataTypeName(ordinal);
         public override DataTable GetSchemaTable() => _reader.GetSchemaTable();
         public override IEnumerator GetEnumerator() => new DbEnumerator(this);
