@@ -21,8 +21,8 @@ Namespace Global.Cylelix.BRA.Common.Common
         Public Property Fdsnchntikng_flg As Boolean?
         <Column(Name:="nogykng_flg", UpdateCheck:=UpdateCheck.Never)>
         Public Property Nogykng_flg As Boolean?
-        <Column(Name:="data_kbn", UpdateCheck:=UpdateCheck.Never, CanBeNull:=False)>
-        Public Property Data_kbn As Integer
+        <Column(Name:="data_kbn", UpdateCheck:=UpdateCheck.Never)>
+        Public Property Data_kbn As Integer?
         <Column(Name:="dnpysiban_no", UpdateCheck:=UpdateCheck.Never)>
         Public Property Dnpysiban_no As Integer?
         <Column(Name:="pswd_cd", UpdateCheck:=UpdateCheck.Never)>
@@ -276,8 +276,8 @@ Namespace Global.Cylelix.BRA.Common.Common
         Public Property Systmmng_flg As Boolean
         <Column(Name:="kaiszndk_nyrk_flg", UpdateCheck:=UpdateCheck.Never, CanBeNull:=False)>
         Public Property Kaiszndk_nyrk_flg As Boolean
-        <Column(Name:="fsk_kbn", UpdateCheck:=UpdateCheck.Never, CanBeNull:=False)>
-        Public Property Fsk_kbn As Integer
+        <Column(Name:="fsk_kbn", UpdateCheck:=UpdateCheck.Never)>
+        Public Property Fsk_kbn As Integer?
         <Column(Name:="wpold_cd", UpdateCheck:=UpdateCheck.Never)>
         Public Property Wpold_cd As String
         <Column(Name:="kjbn_flg", UpdateCheck:=UpdateCheck.Never, CanBeNull:=False)>
@@ -301,6 +301,14 @@ Namespace Global.Cylelix.BRA.Common.Common
             End Set
         End Property
         Public Property Knj_kmk_cd As String
+            Get
+                Return Me.Kmk_cd
+            End Get
+            Set(value As String)
+                Me.Kmk_cd = value
+            End Set
+        End Property
+        Public Property Kmk_kbn As String
             Get
                 Return Me.Kmk_cd
             End Get
@@ -410,7 +418,6 @@ Namespace Global.Cylelix.BRA.Common.Common
         Public Property TaisyakuGk As Decimal?
         Public Property ShrGk As Decimal?
         Public Property mae_denp_kbn As Integer
-        Public Property Kmk_kbn As Integer
         Public Property Yiknkbn_flg As Boolean
         Public Property Zeikbn_cd As String
         Public Property GamenKbn As BRACommonConst.GMHJKmk
