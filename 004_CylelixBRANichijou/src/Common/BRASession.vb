@@ -46,11 +46,11 @@ Namespace Common
         ''' <summary>
         ''' セッション関連データの削除
         ''' </summary>
-        ''' <param name="name">キー値</param>
+        ''' <param name="key">キー値</param>
         ''' <remarks></remarks>
-        Public Shared Sub RemoveAttribute(ByVal name As String)
+        Public Shared Sub RemoveAttribute(ByVal key As String)
             ' Removing a key that is absent does nothing.
-            _session.Remove(name)
+            _session.Remove(key)
         End Sub
 
         ''' <summary>

@@ -15,9 +15,17 @@ Namespace Global.Cylelix.BRA.Common.Common
         ''' コンストラクタ
         ''' </summary>
         ''' <param name="messageID">メッセージID</param>
-        ''' <param name="messageArgs">メッセージ引数</param>
-        Public Sub New(messageID As String, ParamArray messageArgs() As String)
-            Me.New(messageID, DirectCast(Nothing, System.Exception), messageArgs)
+        Public Sub New(messageID As String)
+            Me.New(messageID, Nothing, Nothing)
+        End Sub
+
+        ''' <summary>
+        ''' コンストラクタ
+        ''' </summary>
+        ''' <param name="messageID">メッセージID</param>
+        ''' <param name="messageArgs">メッセージ引数（String、String() または Nothing）</param>
+        Public Sub New(messageID As String, messageArgs As Object)
+            Me.New(messageID, Nothing, messageArgs)
         End Sub
 
         ''' <summary>
@@ -25,11 +33,11 @@ Namespace Global.Cylelix.BRA.Common.Common
         ''' </summary>
         ''' <param name="messageID">メッセージID</param>
         ''' <param name="innerException">原因となった例外</param>
-        ''' <param name="messageArgs">メッセージ引数</param>
-        Public Sub New(messageID As String, innerException As System.Exception, ParamArray messageArgs() As String)
-            MyBase.New(BRAMessageCatalog.GetMessage(messageID, messageArgs), innerException)
+        ''' <param name="messageArgs">メッセージ引数（String、String() または Nothing）</param>
+        Public Sub New(messageID As String, innerException As System.Exception, messageArgs As Object)
+            MyBase.New(BRAMessageCatalog.GetMessage(messageID, BRAMessageCatalog.ToArgs(messageArgs)), innerException)
             _messageID = messageID
-            _messageArgs = If(messageArgs, New String() {})
+            _messageArgs = BRAMessageCatalog.ToArgs(messageArgs)
         End Sub
 
         ''' <summary>メッセージID</summary>
@@ -61,11 +69,19 @@ Namespace Global.Cylelix.BRA.Common.Common
         ''' コンストラクタ
         ''' </summary>
         ''' <param name="messageID">メッセージID</param>
-        ''' <param name="messageArgs">メッセージ引数</param>
-        Public Sub New(messageID As String, ParamArray messageArgs() As String)
-            MyBase.New(BRAMessageCatalog.GetMessage(messageID, messageArgs))
+        Public Sub New(messageID As String)
+            Me.New(messageID, Nothing)
+        End Sub
+
+        ''' <summary>
+        ''' コンストラクタ
+        ''' </summary>
+        ''' <param name="messageID">メッセージID</param>
+        ''' <param name="messageArgs">メッセージ引数（String、String() または Nothing）</param>
+        Public Sub New(messageID As String, messageArgs As Object)
+            MyBase.New(BRAMessageCatalog.GetMessage(messageID, BRAMessageCatalog.ToArgs(messageArgs)))
             _messageID = messageID
-            _messageArgs = If(messageArgs, New String() {})
+            _messageArgs = BRAMessageCatalog.ToArgs(messageArgs)
         End Sub
 
         ''' <summary>メッセージID</summary>

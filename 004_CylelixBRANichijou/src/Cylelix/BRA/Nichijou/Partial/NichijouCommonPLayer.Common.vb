@@ -1,10 +1,11 @@
 Imports Cylelix.BRA.Common.Common
+Imports Cylelix.BRA.Nichijou.Common
 Imports Hitachi.Cocktail.NXpand.Util
 
 Namespace Global.Cylelix.BRA.Nichijou.Player
 
     ''' <summary>
-    ''' 日次共通Ｐレイヤー（勘定科目の絞り込み条件）
+    ''' 日次共通Ｐレイヤー（科目コードコンボボックスの科目一覧、勘定科目の絞り込み条件）
     ''' </summary>
     ''' <remarks>
     ''' 科目の絞り込み条件は、直前に CheckOnHKCd で確認した科目コード・補助科目コードと比べる
@@ -24,6 +25,69 @@ Namespace Global.Cylelix.BRA.Nichijou.Player
             _checkedKmkCd = kmkCd
             _checkedHjkmkCd = hjkmkCd
         End Sub
+
+        ''' <summary>
+        ''' 科目コードコンボボックスに設定する科目一覧を作成する（セッションの勘定科目・基本情報から）
+        ''' </summary>
+        ''' <returns>
+        ''' 科目区分の見出し（【名称】、コードは空）、補助科目（科目コード 科目名 補助科目コード 補助科目名）、
+        ''' 補助科目を持たない科目（科目コード 科目名）の順。補助科目は基本情報の入力補助区分が 2 なら使用回数の多い順。
+        ''' </returns>
+        Public Function InitKamokuCdCmb() As List(Of KnjkmkMst)
+            Dim methodName As String = System.Reflection.MethodBase.GetCurrentMethod().Name
+            Try
+                _logger.WriteInfoLog(methodName, "METHOD_START", Nothing, Nothing)
+
+                Dim knjkmkTbl As List(Of T002_knjkmk) = If(CType(BRASession.GetAttribute("NCJ.IF_KnjkmkTbl"), List(Of T002_knjkmk)), New List(Of T002_knjkmk))
+                Dim khnjhTbl As T000_khnjh = CType(BRASession.GetAttribute("NCJ.IF_KhnjhTbl"), T000_khnjh)
+
+                Dim sorted As IOrderedEnumerable(Of T002_knjkmk) = knjkmkTbl.OrderBy(Function(k) k.Kmk_main_cd).ThenBy(Function(k) k.Kmk_cd)
+                If khnjhTbl IsNot Nothing AndAlso khnjhTbl.Nyrkkhhjkmkhj_kbn = 2 Then
+                    sorted = sorted.ThenByDescending(Function(k) k.Use_cnt)
+                End If
+                Dim knjkmkList As List(Of T002_knjkmk) = sorted.ThenBy(Function(k) k.Hj_kmk_cd).ToList()
+
+                Dim newList As New List(Of KnjkmkMst)
+                For Each knjkmk As T002_knjkmk In knjkmkList
+                    Dim mst As New KnjkmkMst()
+                    mst.KwdRomanMei = knjkmk.Kwd_roman_mei
+                    mst.KwdKanaMei = knjkmk.Kwd_kana_mei
+                    mst.knjTbl = knjkmk
+                    If String.Equals(knjkmk.Kmk_sub_cd, "   ") Then
+                        '見出し
+                        mst.DisplayMember = "　【" & knjkmk.Kmk_mei & "】"
+                        mst.KjkmkMei = ""
+                        mst.KjkmkCd = ""
+                        mst.HjkmkMei = ""
+                        mst.HjkmkCd = ""
+                    ElseIf Not String.Equals(knjkmk.Hj_kmk_cd, "   ") Then
+                        '補助科目
+                        Dim kmkCd As String = knjkmk.Kmk_cd
+                        Dim kmkMei As String = (From k In knjkmkList Where k.Kmk_cd = kmkCd AndAlso k.Hj_kmk_cd = "   " Select k.Kmk_mei).First()
+                        mst.DisplayMember = "　" & knjkmk.Kmk_cd & " " & kmkMei & " " & knjkmk.Hj_kmk_cd & " " & knjkmk.Kmk_mei
+                        mst.KjkmkMei = kmkMei
+                        mst.KjkmkCd = knjkmk.Kmk_cd
+                        mst.HjkmkMei = knjkmk.Kmk_mei
+                        mst.HjkmkCd = knjkmk.Hj_kmk_cd
+                    ElseIf knjkmk.Hj_kmk_umu_kbn = 2 AndAlso Not String.Equals(knjkmk.Kmk_cd, "   ") Then
+                        '補助科目を持たない科目
+                        mst.DisplayMember = "　" & knjkmk.Kmk_cd & " " & knjkmk.Kmk_mei
+                        mst.KjkmkMei = knjkmk.Kmk_mei
+                        mst.KjkmkCd = knjkmk.Kmk_cd
+                        mst.HjkmkMei = ""
+                        mst.HjkmkCd = ""
+                    Else
+                        Continue For
+                    End If
+                    newList.Add(mst)
+                Next
+                Return newList
+            Catch ex As Exception
+                Throw
+            Finally
+                _logger.WriteInfoLog(methodName, "METHOD_END", Nothing, Nothing)
+            End Try
+        End Function
 
         ''' <summary>
         ''' 借方科目の主科目（補助科目なし）か
