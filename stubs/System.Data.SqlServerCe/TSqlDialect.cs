@@ -372,6 +372,7 @@ namespace System.Data.SqlServerCe
             if (close < 0) return t;
             var o = t.GetRange(0, open + 1);
             var parts = Split(t, open + 1, close);
+            Identity(parts);
             for (int p = 0; p < parts.Count; p++)
             {
                 if (p > 0) o.Add(new Token(TokenKind.Symbol, ","));
@@ -379,6 +380,29 @@ namespace System.Data.SqlServerCe
             }
             o.AddRange(t.Skip(close));
             return o;
+        }
+
+        /// <summary>
+        /// A column "c INT IDENTITY(1,1)" that is the primary key becomes SQLite's numbered key
+        /// "c INTEGER PRIMARY KEY AUTOINCREMENT" (@@IDENTITY gives the number last given).
+        /// </summary>
+        private static void Identity(List<List<Token>> parts)
+        {
+            List<Token> col = parts.FirstOrDefault(d => d.Count > 1 && d.Any(k => k.Is("IDENTITY")));
+            if (col == null) return;
+            int at = col.FindIndex(k => k.Is("IDENTITY"));
+            col.RemoveRange(at, at + 1 < col.Count && col[at + 1].IsSymbol("(") ? Close(col, at + 1) - at + 1 : 1);
+            List<Token> key = parts.FirstOrDefault(d => d.Count > 0 && (d[0].Is("PRIMARY") || d[0].Is("CONSTRAINT")) && d.Any(k => k.Is("PRIMARY")));
+            bool inline = col.Any(k => k.Is("PRIMARY"));
+            bool alone = key != null && key.Count(k => k.Kind == TokenKind.Word || k.Kind == TokenKind.Quoted) == (key[0].Is("CONSTRAINT") ? 5 : 3)
+                && key.Any(k => k.Name.Equals(col[0].Name, StringComparison.OrdinalIgnoreCase));
+            if (!inline && !alone) return;
+            int length = col.Count > 2 && col[2].IsSymbol("(") ? Close(col, 2) : 1;
+            col.RemoveRange(1, length);
+            col.Insert(1, new Token(TokenKind.Word, "INTEGER"));
+            col.RemoveAll(k => k.Is("PRIMARY") || k.Is("KEY"));
+            col.Add(new Token(TokenKind.Word, "PRIMARY KEY AUTOINCREMENT"));
+            if (alone) parts.Remove(key);
         }
 
         private static readonly string[] DateFormats =
