@@ -36,6 +36,12 @@ Namespace Global.Cylelix.BRA.Common.Dlayer
         ''' <summary>エンティティのテーブル名</summary>
         Private Shared ReadOnly _entityTableName As String = GetTableName()
 
+        ''' <summary>エンティティのキー列（Column(IsPrimaryKey) 属性）</summary>
+        Private Shared ReadOnly _entityKeys As String() = (From p In _members.Values
+                                                            Let c = ColumnOf(p)
+                                                            Where c IsNot Nothing AndAlso c.IsPrimaryKey
+                                                            Select ColumnNameOf(p, c)).Distinct().ToArray()
+
 #End Region
 
 #Region "コンストラクタ"
@@ -70,10 +76,7 @@ Namespace Global.Cylelix.BRA.Common.Dlayer
         ''' </summary>
         Protected Overridable ReadOnly Property KeyColumns As String()
             Get
-                Return (From p In _members.Values
-                        Let c = ColumnOf(p)
-                        Where c IsNot Nothing AndAlso c.IsPrimaryKey
-                        Select ColumnNameOf(p, c)).Distinct().ToArray()
+                Return _entityKeys
             End Get
         End Property
 
