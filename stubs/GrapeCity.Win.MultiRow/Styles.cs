@@ -61,7 +61,7 @@ namespace GrapeCity.Win.MultiRow
             if (r.SelectionForeColor.IsEmpty) r.SelectionForeColor = SelectionForeColor;
             if (r.Font == null) r.Font = Font;
             if (r.TextAlign == null) r.TextAlign = _textAlign;
-            if (r.Format == null) r.Format = Format;
+            if (string.IsNullOrEmpty(r.Format)) r.Format = Format;
             if (r.ImeMode == null) r.ImeMode = _imeMode;
         }
     }
