@@ -34,6 +34,8 @@ namespace System.Data.SqlServerCe
                     Rebuild(cn, table, cols => { }, keys);
                     return;
                 }
+                if (t[i].Is("FOREIGN") || t[i].Is("UNIQUE") || t[i].Is("CHECK"))
+                    throw new SqlCeException("This ALTER TABLE statement is not supported: " + TSqlDialect.Join(t));
                 if (t[i].Is("COLUMN")) i++;
                 foreach (var def in TSqlDialect.Split(t, i, end)) AddColumn(cn, table, def);
             }
@@ -86,7 +88,7 @@ namespace System.Data.SqlServerCe
             {
                 Execute(cn, "ALTER TABLE [" + table + "] ADD COLUMN " + TSqlDialect.Join(TSqlDialect.ColumnDefinition(def)));
             }
-            catch (SqliteException)
+            catch (SqliteException) when (def.Exists(k => k.Is("NOT") || k.Is("DEFAULT")))
             {
                 // SQLite adds no NOT NULL column without a default, nor one whose default is not constant,
                 // which SQL Server accepts on an empty table: the table is rebuilt with the new column.

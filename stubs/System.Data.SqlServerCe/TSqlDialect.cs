@@ -187,6 +187,11 @@ namespace System.Data.SqlServerCe
                 {
                     o.Add(new Token(TokenKind.Word, "last_insert_rowid()"));
                 }
+                else if (k.Is("@@DATEFIRST"))
+                {
+                    // Sunday first, as SQL Server's default (us_english).
+                    o.Add(new Token(TokenKind.Number, "7"));
+                }
                 else if (k.Is("INFORMATION_SCHEMA") && i + 2 < t.Count && t[i + 1].IsSymbol(".") && SchemaViews.ContainsKey(t[i + 2].Name))
                 {
                     o.Add(new Token(TokenKind.Word, "(" + SchemaViews[t[i + 2].Name] + ") AS " + t[i + 2].Name.ToUpperInvariant()));
@@ -214,6 +219,16 @@ namespace System.Data.SqlServerCe
                     var part = new List<Token>();
                     AddCall(part, "strftime", new Token(TokenKind.Text, "'" + DateParts[Join(args[0])] + "'"), Rewrite(args[1], isText));
                     AddCast(o, part, "INTEGER");
+                    i = close;
+                }
+                else if (k.Is("DATEPART") && args != null && args.Count == 2 && (Join(args[0]).Equals("dw", StringComparison.OrdinalIgnoreCase) || Join(args[0]).Equals("weekday", StringComparison.OrdinalIgnoreCase)))
+                {
+                    // 1 for Sunday to 7 for Saturday.
+                    var day = new List<Token>();
+                    AddCall(day, "strftime", new Token(TokenKind.Text, "'%w'"), Rewrite(args[1], isText));
+                    o.Add(new Token(TokenKind.Symbol, "("));
+                    AddCast(o, day, "INTEGER");
+                    o.Add(new Token(TokenKind.Word, "+ 1 )"));
                     i = close;
                 }
                 else if (k.Is("DATEPART") && args != null && args.Count == 2 && (Join(args[0]).Equals("ms", StringComparison.OrdinalIgnoreCase) || Join(args[0]).Equals("millisecond", StringComparison.OrdinalIgnoreCase)))
