@@ -171,44 +171,44 @@ Public Class HA01Form
     ''' </remarks>
     Private Sub MnuIB01A_Click(ByVal sender As Object, ByVal e As EventArgs) Handles MnuIB01A.Click
         BRASession.SetAttribute("NCJ.IF_GamenID", NCJGamenId.IT01)
-        ShowDialogForm(New IB01AForm())
+        ShowDialogForm(Function() New IB01AForm())
     End Sub
 
     ''' <summary>
     ''' データ更新（IB01B）
     ''' </summary>
     Private Sub MnuIB01B_Click(ByVal sender As Object, ByVal e As EventArgs) Handles MnuIB01B.Click
-        ShowDialogForm(New IB01BForm())
+        ShowDialogForm(Function() New IB01BForm())
     End Sub
 
     ''' <summary>
     ''' 新規作成（AA01）
     ''' </summary>
-    ''' <remarks>画面ID が HA01 以外の場合、AA01 は新規作成になる。</remarks>
+    ''' <remarks>呼出元の画面ID が HA01 以外の場合、AA01 は新規作成になる。</remarks>
     Private Sub MnuAA01_Click(ByVal sender As Object, ByVal e As EventArgs) Handles MnuAA01.Click
         BRASession.SetAttribute("NCJ.IF_GamenID", NCJGamenId.IT01)
-        ShowDialogForm(New AA01Form())
+        ShowDialogForm(Function() New AA01Form())
     End Sub
 
     ''' <summary>
     ''' 決算書新規作成（AA03）
     ''' </summary>
     Private Sub MnuAA03_Click(ByVal sender As Object, ByVal e As EventArgs) Handles MnuAA03.Click
-        ShowDialogForm(New AA03Form())
+        ShowDialogForm(Function() New AA03Form())
     End Sub
 
     ''' <summary>
     ''' 一括ファイル検索（EA01）
     ''' </summary>
     Private Sub MnuEA01_Click(ByVal sender As Object, ByVal e As EventArgs) Handles MnuEA01.Click
-        ShowDialogForm(New EA01Form())
+        ShowDialogForm(Function() New EA01Form())
     End Sub
 
     ''' <summary>
     ''' 参照・印刷（一括印刷）（IB01F）
     ''' </summary>
     Private Sub MnuIB01F_Click(ByVal sender As Object, ByVal e As EventArgs) Handles MnuIB01F.Click
-        ShowDialogForm(New IB01FForm(Me))
+        ShowDialogForm(Function() New IB01FForm(Me))
     End Sub
 #End Region
 
@@ -217,37 +217,28 @@ Public Class HA01Form
     ''' 振替伝票入力（BA01）
     ''' </summary>
     Private Sub BtnBA01_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BtnBA01.Click
-        Dim coll As SortedZeikubunCodeCollection = CreateZeikubunCodeCollection()
-        If coll IsNot Nothing Then
-            ShowMdiForm(BA01Form.CreateFuridenTanitsu(NCJConst.NCJBA01DisplayMode.Shinki, CON_PGID, coll))
-        End If
+        ShowMdiForm(Function() BA01Form.CreateFuridenTanitsu(NCJConst.NCJBA01DisplayMode.Shinki, CON_PGID, CreateZeikubunCodeCollection()))
     End Sub
 
     ''' <summary>
     ''' 決算整理仕訳入力（BA01）
     ''' </summary>
     Private Sub BtnBA01Kessan_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BtnBA01Kessan.Click
-        Dim coll As SortedZeikubunCodeCollection = CreateZeikubunCodeCollection()
-        If coll IsNot Nothing Then
-            ShowMdiForm(BA01Form.CreateKessanshiwakeTanitsu(NCJConst.NCJBA01DisplayMode.Shinki, CON_PGID, coll))
-        End If
+        ShowMdiForm(Function() BA01Form.CreateKessanshiwakeTanitsu(NCJConst.NCJBA01DisplayMode.Shinki, CON_PGID, CreateZeikubunCodeCollection()))
     End Sub
 
     ''' <summary>
     ''' 仕訳帳入力（BB01）
     ''' </summary>
     Private Sub BtnBB01_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BtnBB01.Click
-        Dim coll As SortedZeikubunCodeCollection = CreateZeikubunCodeCollection()
-        If coll IsNot Nothing Then
-            ShowMdiForm(New BB01Form(coll))
-        End If
+        ShowMdiForm(Function() New BB01Form(CreateZeikubunCodeCollection()))
     End Sub
 
     ''' <summary>
     ''' 重複仕訳の検索（IP01）
     ''' </summary>
     Private Sub BtnIP01_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BtnIP01.Click
-        ShowDialogForm(New IP01Form())
+        ShowDialogForm(Function() New IP01Form())
     End Sub
 
     ''' <summary>
@@ -256,11 +247,8 @@ Public Class HA01Form
     ''' <remarks>押したボタンの名前で帳簿を選ぶ（NCJ.IF_BC01ButtonKbnFlag）。</remarks>
     Private Sub BtnBC01_Click(ByVal sender As Object, ByVal e As EventArgs) _
         Handles Btn22_1BC01.Click, Btn22_2BC01.Click, Btn22_3BC01.Click, Btn22_4BC01.Click, Btn22_5BC01.Click
-        Dim coll As SortedZeikubunCodeCollection = CreateZeikubunCodeCollection()
-        If coll IsNot Nothing Then
-            BRASession.SetAttribute("NCJ.IF_BC01ButtonKbnFlag", DirectCast(sender, Control).Name)
-            ShowMdiForm(New BC01Form(coll))
-        End If
+        BRASession.SetAttribute("NCJ.IF_BC01ButtonKbnFlag", DirectCast(sender, Control).Name)
+        ShowMdiForm(Function() New BC01Form(CreateZeikubunCodeCollection()))
     End Sub
 
     ''' <summary>
@@ -268,65 +256,50 @@ Public Class HA01Form
     ''' </summary>
     ''' <remarks>Init で科目を選んだ場合のみ表示する。</remarks>
     Private Sub BtnBG01_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BtnBG01.Click
-        Dim coll As SortedZeikubunCodeCollection = CreateZeikubunCodeCollection()
-        If coll IsNot Nothing Then
-            Dim frmBG01 As New BG01Form(coll)
-            If frmBG01.Init() Then
-                ShowMdiForm(frmBG01)
-            Else
-                frmBG01.Dispose()
-            End If
-        End If
+        ShowMdiForm(Function()
+                        Dim frmBG01 As New BG01Form(CreateZeikubunCodeCollection())
+                        If frmBG01.Init() Then
+                            Return frmBG01
+                        End If
+                        frmBG01.Dispose()
+                        Return Nothing
+                    End Function)
     End Sub
 
     ''' <summary>
     ''' メニュー入力（BI02）
     ''' </summary>
     Private Sub BtnBI02_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BtnBI02.Click
-        Dim coll As SortedZeikubunCodeCollection = CreateZeikubunCodeCollection()
-        If coll IsNot Nothing Then
-            ShowMdiForm(New BI02Form(coll))
-        End If
+        ShowMdiForm(Function() New BI02Form(CreateZeikubunCodeCollection()))
     End Sub
 
     ''' <summary>
     ''' 合計残高試算表（CA01 → CA02）
     ''' </summary>
     Private Sub BtnCA02_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BtnCA02.Click
-        If ShowStkForm(New CA01Form(Me), NCJGamenId.CA02) Then
-            ShowMdiForm(New CA02Form())
-        End If
+        ShowMdiForm(Function() If(ShowStkForm(New CA01Form(Me), NCJGamenId.CA02), New CA02Form(), Nothing))
     End Sub
 
     ''' <summary>
     ''' 月別総括集計表（CB01 → CB02）
     ''' </summary>
     Private Sub BtnCB02_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BtnCB02.Click
-        If ShowStkForm(New CB01Form(Me), Nothing) Then
-            ShowMdiForm(New CB02Form())
-        End If
+        ShowMdiForm(Function() If(ShowStkForm(New CB01Form(Me), Nothing), New CB02Form(), Nothing))
     End Sub
 
     ''' <summary>
     ''' 月別合計残高試算表（CA01 → CC02）
     ''' </summary>
     Private Sub BtnCC02_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BtnCC02.Click
-        If ShowStkForm(New CA01Form(Me), NCJGamenId.CC02) Then
-            ShowMdiForm(New CC02Form())
-        End If
+        ShowMdiForm(Function() If(ShowStkForm(New CA01Form(Me), NCJGamenId.CC02), New CC02Form(), Nothing))
     End Sub
 
     ''' <summary>
     ''' 消費税等区分計算書（CD01 → CD02）
     ''' </summary>
     Private Sub BtnCD02_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BtnCD02.Click
-        Dim coll As SortedZeikubunCodeCollection = CreateZeikubunCodeCollection()
-        If coll IsNot Nothing Then
-            BRASession.SetAttribute("NCJ.IF_SenisakiGameId", NCJGamenId.CD02)
-            If ShowStkForm(New CD01Form(Me), Nothing) Then
-                ShowMdiForm(New CD02Form(coll))
-            End If
-        End If
+        BRASession.SetAttribute("NCJ.IF_SenisakiGameId", NCJGamenId.CD02)
+        ShowMdiForm(Function() If(ShowStkForm(New CD01Form(Me), Nothing), New CD02Form(CreateZeikubunCodeCollection()), Nothing))
     End Sub
 
     ''' <summary>
@@ -334,56 +307,49 @@ Public Class HA01Form
     ''' </summary>
     Private Sub BtnCE01_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BtnCE01.Click
         BRASession.SetAttribute("NCJ.IF_SenisakiGameId", NCJGamenId.CE01)
-        If ShowStkForm(New CD01Form(Me), Nothing) Then
-            ShowMdiForm(New CE01Form())
-        End If
+        ShowMdiForm(Function() If(ShowStkForm(New CD01Form(Me), Nothing), New CE01Form(), Nothing))
     End Sub
 
     ''' <summary>
     ''' 貸借対照表（CA01 → CF01）
     ''' </summary>
     Private Sub BtnCF01_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BtnCF01.Click
-        If ShowStkForm(New CA01Form(Me), NCJGamenId.CF01) Then
-            ShowMdiForm(New CF01Form())
-        End If
+        ShowMdiForm(Function() If(ShowStkForm(New CA01Form(Me), NCJGamenId.CF01), New CF01Form(), Nothing))
     End Sub
 
     ''' <summary>
     ''' 年次対比表（CG01）
     ''' </summary>
     Private Sub BtnCG01_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BtnCG01.Click
-        ShowMdiForm(New CG01Form())
+        ShowMdiForm(Function() New CG01Form())
     End Sub
 
     ''' <summary>
     ''' データのバックアップ（DA01）
     ''' </summary>
     Private Sub BtnDA01_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BtnDA01.Click
-        ShowDialogForm(New DA01Form())
+        ShowDialogForm(Function() New DA01Form())
     End Sub
 
     ''' <summary>
     ''' データの取込み・復元（IB01D）
     ''' </summary>
     Private Sub BtnIB01D_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BtnIB01D.Click
-        ShowDialogForm(New IB01DForm())
+        ShowDialogForm(Function() New IB01DForm())
     End Sub
 
     ''' <summary>
     ''' 家事按分の設定（IN01）
     ''' </summary>
     Private Sub BtnIN01_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BtnIN01.Click
-        Dim coll As SortedZeikubunCodeCollection = CreateZeikubunCodeCollection()
-        If coll IsNot Nothing Then
-            ShowMdiForm(New IN01Form(coll))
-        End If
+        ShowMdiForm(Function() New IN01Form(CreateZeikubunCodeCollection()))
     End Sub
 
     ''' <summary>
     ''' 事業情報設定（AA01：開いているデータファイルの変更）
     ''' </summary>
     Private Sub BtnAA01_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BtnAA01.Click
-        ShowDialogForm(New AA01Form())
+        ShowDialogForm(Function() New AA01Form())
     End Sub
 
     ''' <summary>
@@ -391,77 +357,71 @@ Public Class HA01Form
     ''' </summary>
     Private Sub BtnAB01_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BtnAB01.Click
         BRASession.SetAttribute("NCJ.IF_AB01DelkeyDiplay", True)
-        Try
-            ShowDialogForm(New AB01Form())
-        Finally
-            BRASession.RemoveAttribute("NCJ.IF_AB01DelkeyDiplay")
-        End Try
+        ShowDialogForm(Function() New AB01Form())
+        BRASession.RemoveAttribute("NCJ.IF_AB01DelkeyDiplay")
     End Sub
 
     ''' <summary>
     ''' 開始残高設定（AC01）
     ''' </summary>
     Private Sub BtnAC01_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BtnAC01.Click
-        ShowMdiForm(New AC01Form())
+        ShowMdiForm(Function() New AC01Form())
     End Sub
 
     ''' <summary>
     ''' 会計期間の設定（IH01）
     ''' </summary>
     Private Sub BtnIH01_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BtnIH01.Click
-        ShowDialogForm(New IH01Form())
+        ShowDialogForm(Function() New IH01Form())
     End Sub
 
     ''' <summary>
     ''' 入力ロック（II01）
     ''' </summary>
     Private Sub BtnII01_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BtnII01.Click
-        ShowDialogForm(New II01Form())
+        ShowDialogForm(Function() New II01Form())
     End Sub
 
     ''' <summary>
     ''' パスワード設定（IJ01）
     ''' </summary>
     Private Sub BtnIJ01_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BtnIJ01.Click
-        ShowDialogForm(New IJ01Form())
+        ShowDialogForm(Function() New IJ01Form())
     End Sub
 
     ''' <summary>
     ''' 仕訳事例の設定（IK01）
     ''' </summary>
     Private Sub BtnIK01_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BtnIK01.Click
-        Dim coll As SortedZeikubunCodeCollection = CreateZeikubunCodeCollection()
-        If coll IsNot Nothing Then
-            ShowMdiForm(New IK01Form(coll))
-        End If
+        ShowMdiForm(Function() New IK01Form(CreateZeikubunCodeCollection()))
     End Sub
 
     ''' <summary>
     ''' 摘要辞書の設定（IL01）
     ''' </summary>
     Private Sub BtnIL01_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BtnIL01.Click
-        ShowMdiForm(New IL01Form())
+        ShowMdiForm(Function() New IL01Form())
     End Sub
 
     ''' <summary>
     ''' メニュー入力の設定（IM01）
     ''' </summary>
     Private Sub BtnIM01_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BtnIM01.Click
-        ShowMdiForm(New IM01Form())
+        ShowMdiForm(Function() New IM01Form())
     End Sub
 
     ''' <summary>
     ''' 動作環境設定（IG01）
     ''' </summary>
     Private Sub BtnIG01_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BtnIG01.Click
-        ShowDialogForm(New IG01Form())
+        ShowDialogForm(Function() New IG01Form())
     End Sub
 
     ''' <summary>
     ''' 申告書動作設定（EH01）
     ''' </summary>
     Private Sub BtnEH01_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BtnEH01.Click
-        ShowDialogForm(New EH01Form())
+        ShowDialogForm(Function() New EH01Form())
     End Sub
 
     ''' <summary>
@@ -469,47 +429,49 @@ Public Class HA01Form
     ''' </summary>
     ''' <remarks>Init で表示するデータが無い場合は開かない。</remarks>
     Private Sub BtnDD01_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BtnDD01.Click
-        Dim frmDD01 As New DD01Form()
-        If frmDD01.Init() Then
-            ShowMdiForm(frmDD01)
-        Else
-            frmDD01.Dispose()
-        End If
+        ShowMdiForm(Function()
+                        Dim frmDD01 As New DD01Form()
+                        If frmDD01.Init() Then
+                            Return frmDD01
+                        End If
+                        frmDD01.Dispose()
+                        Return Nothing
+                    End Function)
     End Sub
 
     ''' <summary>
     ''' 保守（EC01）
     ''' </summary>
     Private Sub BtnEC01_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BtnEC01.Click
-        ShowDialogForm(New EC01Form())
+        ShowDialogForm(Function() New EC01Form())
     End Sub
 
     ''' <summary>
     ''' ネットワーク共有設定（EF01）
     ''' </summary>
     Private Sub BtnEF01_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BtnEF01.Click
-        ShowDialogForm(New EF01Form())
+        ShowDialogForm(Function() New EF01Form())
     End Sub
 
     ''' <summary>
     ''' バージョン情報（IS01）
     ''' </summary>
     Private Sub BtnIS01_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BtnIS01.Click
-        ShowDialogForm(New IS01Form())
+        ShowDialogForm(Function() New IS01Form())
     End Sub
 
     ''' <summary>
     ''' 翌年への繰り越し（DB01）
     ''' </summary>
     Private Sub BtnDB01_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BtnDB01.Click
-        ShowDialogForm(New DB01Form())
+        ShowDialogForm(Function() New DB01Form())
     End Sub
 
     ''' <summary>
     ''' 一括繰越（IB01E）
     ''' </summary>
     Private Sub BtnIB01E_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BtnIB01E.Click
-        ShowDialogForm(New IB01EForm(Me))
+        ShowDialogForm(Function() New IB01EForm(Me))
     End Sub
 #End Region
 
@@ -520,9 +482,9 @@ Public Class HA01Form
     ''' <summary>
     ''' 子画面（MDI）として表示する（メニューへ戻るまでメニューは隠れる）
     ''' </summary>
-    ''' <param name="frm">表示する画面</param>
+    ''' <param name="createForm">表示する画面を作成する処理（Nothing を返した場合は表示しない）</param>
     ''' <remarks></remarks>
-    Private Sub ShowMdiForm(ByVal frm As Form)
+    Private Sub ShowMdiForm(ByVal createForm As Func(Of Form))
 
         ' メソッド名取得
         Dim methodName As String = MethodBase.GetCurrentMethod().Name
@@ -530,10 +492,13 @@ Public Class HA01Form
         Try
             _logger.WriteInfoLog(methodName, "METHOD_START", Nothing, Nothing)
 
+            Dim frm As Form = createForm()
+            If frm Is Nothing Then
+                Return
+            End If
             frm.MdiParent = Me
             frm.WindowState = FormWindowState.Maximized
             frm.Show()
-            UpdateMenu()
 
         Catch ex As Exception
             ' ロジック例外
@@ -543,6 +508,7 @@ Public Class HA01Form
             BRAExceptionHandler.Execute(Me, ex)
 
         Finally
+            UpdateMenu()
             _logger.WriteInfoLog(methodName, "METHOD_END", Nothing, Nothing)
         End Try
     End Sub
@@ -553,9 +519,9 @@ Public Class HA01Form
     ''' <summary>
     ''' ダイアログとして表示し、閉じた後にメニューを更新する
     ''' </summary>
-    ''' <param name="frm">表示する画面</param>
+    ''' <param name="createForm">表示する画面を作成する処理</param>
     ''' <remarks></remarks>
-    Private Sub ShowDialogForm(ByVal frm As Form)
+    Private Sub ShowDialogForm(ByVal createForm As Func(Of Form))
 
         ' メソッド名取得
         Dim methodName As String = MethodBase.GetCurrentMethod().Name
@@ -563,7 +529,7 @@ Public Class HA01Form
         Try
             _logger.WriteInfoLog(methodName, "METHOD_START", Nothing, Nothing)
 
-            Using frm
+            Using frm As Form = createForm()
                 frm.ShowDialog(Me)
             End Using
 
@@ -603,13 +569,8 @@ Public Class HA01Form
                 Return frm.ShowDialog(Me) = DialogResult.OK
             End Using
 
-        Catch ex As Exception
-            ' ロジック例外
-            _logger.WriteErrorLog(methodName, ex, "ZZM499E", Nothing)
-
-            'エラーハンドラー呼出
-            BRAExceptionHandler.Execute(Me, ex)
-            Return False
+        Catch
+            Throw
 
         Finally
             _logger.WriteInfoLog(methodName, "METHOD_END", Nothing, Nothing)
@@ -622,7 +583,7 @@ Public Class HA01Form
     ''' <summary>
     ''' 開いているデータファイルで使える税区分のコレクションを作成する（AB01 と同じ）
     ''' </summary>
-    ''' <returns>税区分コレクション（エラーの場合 Nothing）</returns>
+    ''' <returns>税区分コレクション</returns>
     ''' <remarks></remarks>
     Private Function CreateZeikubunCodeCollection() As SortedZeikubunCodeCollection
 
@@ -645,20 +606,14 @@ Public Class HA01Form
 
             Return New SortedZeikubunCodeCollection(T000_khnjh, T014_zeikubun_seigyoList)
 
-        Catch ex As Exception
-            ' ロジック例外
-            _logger.WriteErrorLog(methodName, ex, "ZZM499E", Nothing)
-
-            'エラーハンドラー呼出
-            BRAExceptionHandler.Execute(Me, ex)
-            Return Nothing
+        Catch
+            Throw
 
         Finally
             _logger.WriteInfoLog(methodName, "METHOD_END", Nothing, Nothing)
         End Try
     End Function
 #End Region
-
 #Region "メニューの更新"
     '==========================================================================
     '   メニューの更新
