@@ -111,6 +111,11 @@ Public Class HA01Form
         Try
             _logger.WriteInfoLog(methodName, "METHOD_START", Nothing, Nothing)
 
+            ' 子画面が閉じるのをやめた場合
+            If e.Cancel Then
+                Return
+            End If
+
             Dim frmIE01 As New IE01Form
             frmIE01.CloseDiaglog()
 
@@ -614,6 +619,7 @@ Public Class HA01Form
         End Try
     End Function
 #End Region
+
 #Region "メニューの更新"
     '==========================================================================
     '   メニューの更新
@@ -693,11 +699,8 @@ Public Class HA01Form
                 Return
             End If
 
-            ' コードテーブル（読み込むと NCJ.IF_CdTbl に置かれる）
-            Dim ib01FLayer As New IB01FLayer(CON_PGID)
-            If ib01FLayer.CdTbl Is Nothing Then
-                Return
-            End If
+            ' コードテーブル（IB01FLayer.CdTbl がデータファイルから読み、NCJ.IF_CdTbl に置く）
+            Dim cdTbl As List(Of T006_cd) = New IB01FLayer(CON_PGID).CdTbl
 
             ' 過去の不具合の影響を修正する（一括処理と同じ）
             FixLegacyBugEffect(DBConnection.GetConnection, CON_PGID)
