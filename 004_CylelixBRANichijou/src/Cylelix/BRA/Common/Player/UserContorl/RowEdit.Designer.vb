@@ -42,9 +42,11 @@ Namespace Global.Cylelix.BRA.Common.Player.UserContorl
             'BtnClose
             '
             Me.BtnClose.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-            Me.BtnClose.Location = New System.Drawing.Point(104, 0)
+            Me.BtnClose.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+            Me.BtnClose.Font = New System.Drawing.Font("MS UI Gothic", 7.5!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+            Me.BtnClose.Location = New System.Drawing.Point(102, 0)
             Me.BtnClose.Name = "BtnClose"
-            Me.BtnClose.Size = New System.Drawing.Size(16, 16)
+            Me.BtnClose.Size = New System.Drawing.Size(18, 18)
             Me.BtnClose.TabIndex = 1
             Me.BtnClose.TabStop = False
             Me.BtnClose.Text = "×"
