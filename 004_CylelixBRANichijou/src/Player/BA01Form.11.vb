@@ -339,12 +339,12 @@ Partial Public Class BA01Form
             gnkssnList = CType(BRASession.GetAttribute("NCJ.IF_GnkssnTbl"), List(Of T114_gnkssn))
             khnjh = CType(BRASession.GetAttribute("NCJ.IF_KhnjhTbl"), T000_khnjh)
             knjkmkList = (From kmk In knjkmkList
-                          Where kmk.Kmk_cd = "710"
+                          Where kmk.Kmk_cd = "710" AndAlso kmk.Hj_kmk_umu_kbn = 1
                           Select kmk).ToList()
             Dim jd02FLayer As JD02FLayer
             If knjkmkList.Count > 0 Then
-                ' If account code 710 is present in the session account list, the depreciation
-                ' posting is blocked and the code is named in the message.
+                ' If account code 710 keeps sub-accounts, the depreciation entries (debit 710
+                ' without a sub-account) cannot be registered, so the posting is blocked.
                 BRAMsgBox.Show(Me, "BAM012E", "710")
                 Return False
             End If

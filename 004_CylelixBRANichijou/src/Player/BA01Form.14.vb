@@ -168,7 +168,7 @@ Partial Public Class BA01Form
             ' Takes the first account row that matches. If nothing matches, indexing the empty
             ' list throws, and the Catch passes that exception on to the caller.
             Dim tmpKrktKnikz As T002_knjkmk
-            If IsNumeric(HjKmkCode) = False Then
+            If IsNumeric(HjKmkCode) Then
                 tmpKrktKnikz = tmpkmkTblList.Where( _
                                             Function(t) t.Knjkmk_code = KrktKmkCode _
                                             AndAlso t.Hjkmk_code = HjKmkCode).ToList()(0)
@@ -284,7 +284,7 @@ Partial Public Class BA01Form
             ' If no account row matches, indexing the empty list throws and the exception is
             ' passed on.
             Dim tmpKsktKnikz As T002_knjkmk
-            If IsNumeric(HjKmkCode) = False Then
+            If IsNumeric(HjKmkCode) Then
                 tmpKsktKnikz = tmpkmkTblList.Where( _
                                             Function(t) t.Knjkmk_code = KsktKmkCode _
                                             AndAlso t.Hjkmk_code = HjKmkCode).ToList()(0)

@@ -50,17 +50,7 @@ Partial Public Class BA01Form
             If swkTbls Is Nothing Then
                 Exit Sub
             End If
-            ' ToList runs the query before the assignment, so the Where still reads the old list
-            ' at the already lowered index. No Distinct is applied, so the new list holds one
-            ' entry per matching row, not one per voucher.
-            Me._dnpymainnoList = (From swkTbl As T001_swk
-                             In swkTbls
-                             Where _
-                                 swkTbl.Dnpymainno = _dnpymainnoList(_dnpymainnoIndex) _
-                                 And swkTbl.Kizu_flg = 0
-                             Order By swkTbl.Dnpymainno).Select(Function(x) x.Dnpymainno).ToList()
-
-            ' This guards the index against the rebuilt list. When it is out of range, the
+            ' This guards the index against the voucher list. When it is out of range, the
             ' per-voucher session key stays removed and swkTbls still holds every stored row.
             If Me._dnpymainnoIndex >= 0 AndAlso Me._dnpymainnoIndex < _dnpymainnoList.Count Then
 

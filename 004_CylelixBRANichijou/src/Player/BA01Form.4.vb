@@ -57,10 +57,10 @@ Partial Public Class BA01Form
             ' voucher number and all three sub numbers match the first entry of _swkList are kept.
             If (Not _preBefore AndAlso Not _preNext) Then    '前後ボタンーに遷移時
                 _swkTbl = (From dr1 In _swkTbl _
-                     Where dr1.Dnpy_main_no = _swkList(0).Dnpy_main_no _
-                                 AndAlso dr1.last_high_dnpy_sub_no = _swkList(0).last_high_dnpy_sub_no _
-                                 AndAlso dr1.last_med_dnpy_sub_no = _swkList(0).last_med_dnpy_sub_no _
-                                 AndAlso dr1.last_low_dnpy_sub_no = _swkList(0).last_low_dnpy_sub_no).ToList
+                     Where dr1.Dnpy_main_no = swkList(0).Dnpy_main_no _
+                                 AndAlso dr1.last_high_dnpy_sub_no = swkList(0).last_high_dnpy_sub_no _
+                                 AndAlso dr1.last_med_dnpy_sub_no = swkList(0).last_med_dnpy_sub_no _
+                                 AndAlso dr1.last_low_dnpy_sub_no = swkList(0).last_low_dnpy_sub_no).ToList
             End If
             ' LINQ Order By is stable, so entries with the same date keep their earlier order.
             _swkTbl = (From dr In _swkTbl
