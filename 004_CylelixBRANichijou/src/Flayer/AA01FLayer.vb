@@ -12,7 +12,7 @@ Namespace Flayer
     ''' when a BRASystemException is caught. The end log is written in Finally, so it appears even
     ''' when the method fails.
     ''' </summary>
-    Public Class AA01FLayer
+    Partial Public Class AA01FLayer
 
         ''' <summary>
         ''' ログ出力オブジェクト

@@ -10,7 +10,7 @@ Namespace Flayer
     ''' <summary>
     ''' リストコントロールのデータソースを作成するFlayerクラスです。
     ''' </summary>
-    Public Class AB01FLayer
+    Partial Public Class AB01FLayer
 
         ''' <summary>
         ''' ロガー

@@ -9,7 +9,7 @@ Namespace Flayer
 ''' 説明　　: 
 ''' 作成日　: 2010/07/20
 ''' </summary>
-Public Class AC01Flayer
+Partial Public Class AC01Flayer
 
 #Region "変数宣言"
     'DBアクセスログ(エラーログ/操作ログ用)

@@ -533,11 +533,11 @@ Namespace Player
 
                     '個別税区分100の対応
                     'NCJ_M002_ZKBTB
-                    zeikubunIdList.Add(ZeikubunIDBaseNumber.税区分10pc)
+                    zeikubunIdList.Add(ZeikubunIDBaseNumber.税率10pc)
 
                     '個別税区分180の対応
                     'NCJ_M002_ZKBTB
-                    zeikubunIdList.Add(ZeikubunIDBaseNumber.個別税区分180)
+                    zeikubunIdList.Add(ZeikubunIDBaseNumber.税率軽減8pc)
 
                 End If
 

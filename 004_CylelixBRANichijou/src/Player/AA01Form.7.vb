@@ -78,12 +78,12 @@ Partial Public Class AA01Form
                         ' The 8% entry goes in always.
                         If ZeikubunCode.StartDateOf税率10pc <= DateTime.Now Then
                             '１０％
-                            Zeikbn.Add(ZeikubunIDBaseNumber.Tekiyort10HikeiivnMike)
+                            Zeikbn.Add(ZeikubunIDBaseNumber.税率10pc)
                             '税率切り替え前
-                            Zeikbn.Add(ZeikubunIDBaseNumber.Tekiyort10m8Keikgo3m24m6)
+                            Zeikbn.Add(ZeikubunIDBaseNumber.税率軽減8pc)
                         End If
                         '税率8%
-                        Zeikbn.Add(ZeikubunIDBaseNumber.Tekiyorts)
+                        Zeikbn.Add(ZeikubunIDBaseNumber.税率8pc)
                         '新規業務の適用税分をセッションに保存
                         BRASession.SetAttribute("NCJ.NCJ_IF_AA01_SHINKI_ZEIKUBUN_LIST", Zeikbn)
 
@@ -97,24 +97,24 @@ Partial Public Class AA01Form
 
                     '10％保存税分反映
                     If _khnjhTbl.Kaik_nend >= ZeikubunCode.StartDateOf税率10pc.Year AndAlso NowDay >= ZeikubunCode.StartDateOf税率10pc Then
-                        If Not NewZeikbn.Contains(ZeikubunIDBaseNumber.Tekiyort10HikeiivnMike) Then
+                        If Not NewZeikbn.Contains(ZeikubunIDBaseNumber.税率10pc) Then
                             '１０％
-                            NewZeikbn.Add(ZeikubunIDBaseNumber.Tekiyort10HikeiivnMike)
+                            NewZeikbn.Add(ZeikubunIDBaseNumber.税率10pc)
                         End If
-                        If Not NewZeikbn.Contains(ZeikubunIDBaseNumber.Tekiyort10m8Keikgo3m24m6) Then
+                        If Not NewZeikbn.Contains(ZeikubunIDBaseNumber.税率軽減8pc) Then
                             '税率切り替え前
-                            NewZeikbn.Add(ZeikubunIDBaseNumber.Tekiyort10m8Keikgo3m24m6)
+                            NewZeikbn.Add(ZeikubunIDBaseNumber.税率軽減8pc)
                         End If
 
                     Else
 
-                        If NewZeikbn.Contains(ZeikubunIDBaseNumber.Tekiyort10HikeiivnMike) Then
+                        If NewZeikbn.Contains(ZeikubunIDBaseNumber.税率10pc) Then
                             '１０％
-                            NewZeikbn.Remove(ZeikubunIDBaseNumber.Tekiyort10HikeiivnMike)
+                            NewZeikbn.Remove(ZeikubunIDBaseNumber.税率10pc)
                         End If
-                        If NewZeikbn.Contains(ZeikubunIDBaseNumber.Tekiyort10m8Keikgo3m24m6) Then
+                        If NewZeikbn.Contains(ZeikubunIDBaseNumber.税率軽減8pc) Then
                             '税率切り替え前
-                            NewZeikbn.Remove(ZeikubunIDBaseNumber.Tekiyort10m8Keikgo3m24m6)
+                            NewZeikbn.Remove(ZeikubunIDBaseNumber.税率軽減8pc)
                         End If
 
                     End If
