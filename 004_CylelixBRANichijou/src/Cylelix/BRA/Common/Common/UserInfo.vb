@@ -33,7 +33,7 @@ Namespace Global.Cylelix.BRA.Common.Common
         Public Shared Property UserDirPath As String
             Get
                 If _userDirPath Is Nothing Then
-                    UserDirPath = Path.Combine(Path.Combine(
+                    UserInfo.UserDirPath = Path.Combine(Path.Combine(
                         Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments), APP_FOLDER_NAME),
                         PackageEnv.InstalledEdition.ID)
                 End If

@@ -935,7 +935,7 @@ Namespace Global.Cylelix.BRA.Common.Common
     Partial Public Class T014_zeikubun_seigyo
 
         <Column(Name:="zeiritsu_kubun", IsPrimaryKey:=True, CanBeNull:=False)>
-        Public Property Zeiritsu_kubun As Integer
+        Public Property Zeiritsu_kubun As Byte
         <Column(Name:="zeiritsu_name", UpdateCheck:=UpdateCheck.Never)>
         Public Property Zeiritsu_name As String
         <Column(Name:="zeikubun_code_range_from", UpdateCheck:=UpdateCheck.Never)>
