@@ -42,17 +42,17 @@ Partial Public Class BG01Form
 
 #Region "　独自のメンバー定義"
     ''' <summary>ログ</summary>
-    Private _logger As BRALogger = New BRALogger(System.Reflection.MethodBase.GetCurrentMethod().DeclaringType.Name)
+    Protected _logger As BRALogger = New BRALogger(System.Reflection.MethodBase.GetCurrentMethod().DeclaringType.Name)
     ''' <summary>科目名検索による画面起動の場合　True</summary>
     Private _keyWordKmkFlg As Boolean = False
     ''' <summary>初期表示フラグ</summary>
-    Private _shokiHyoji As Boolean = True
+    Protected _shokiHyoji As Boolean = True
     ''' <summary>摘要（比較項目）選択モード用フラグ</summary>
-    Private _skjmtHsMoto As Integer = 1
+    Protected _skjmtHsMoto As Integer = 1
     ''' <summary>Load完了フラグ</summary>
-    Private _isLoad As Boolean = True
+    Protected _isLoad As Boolean = True
     ''' <summary>ガイダンス表示用フラグ</summary>
-    Private _gamenLoaded As Boolean = True
+    Protected _gamenLoaded As Boolean = True
     ''' <summary>チェック実行結果フラグ</summary>
     Private _checkResult As String = "1"
 
@@ -60,19 +60,19 @@ Partial Public Class BG01Form
     ''' 明細出力　：変更後（借方）
     ''' </summary>
     ''' <remarks></remarks>
-    Private _printKrktKngk As String = "借　　　方"
+    Protected _printKrktKngk As String = "借　　　方"
 
     ''' <summary>
     ''' 明細出力　：変更後（貸方）
     ''' </summary>
     ''' <remarks></remarks>
-    Private _printKsktKngk As String = "貸　　　方"
+    Protected _printKsktKngk As String = "貸　　　方"
 
     ''' <summary>選択されている行の伝票番号</summary>
     Private _preSelectDenpNo As String = ""
 
     ''' <summary>キャンセルを押した時にtrue</summary>
-    Private _hasCanceled As Boolean = False
+    Protected _hasCanceled As Boolean = False
 
     'Add-S ↓↓↓FB_勘定奉行クラウド連携機能開発_新システムフェーズ０６期
     ''' <summary>

@@ -40,8 +40,8 @@ Partial Public Class FB01Form
     ''' <summary>
     ''' ReadOnly fixes only the reference. The list starts empty and its contents can still change.
     ''' </summary>
-    Private ReadOnly _knjKmkTbl As New List(Of T002_knjkmk)()    '勘定科目表情報
-    Private ReadOnly _khnJhTbl As New T000_khnjh() '環境情報
+    Private _knjKmkTbl As New List(Of T002_knjkmk)()    '勘定科目表情報
+    Private _khnJhTbl As New T000_khnjh() '環境情報
     Private ReadOnly _swkTbl As New List(Of T001_swk)()             '仕訳テーブルデータリスト
 
     ''' <summary>
