@@ -35,23 +35,23 @@ Namespace Global.Cylelix.BRA.Common.Player
             Me.CrvPreview.Font = New System.Drawing.Font("MS Gothic", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
             Me.CrvPreview.Location = New System.Drawing.Point(0, 0)
             Me.CrvPreview.Name = "CrvPreview"
-            Me.CrvPreview.Size = New System.Drawing.Size(984, 614)
+            Me.CrvPreview.Size = New System.Drawing.Size(784, 496)
             Me.CrvPreview.TabIndex = 0
             '
             'PnlButton
             '
             Me.PnlButton.Controls.Add(Me.BtnEsc)
             Me.PnlButton.Dock = System.Windows.Forms.DockStyle.Bottom
-            Me.PnlButton.Location = New System.Drawing.Point(0, 614)
+            Me.PnlButton.Location = New System.Drawing.Point(0, 496)
             Me.PnlButton.Name = "PnlButton"
-            Me.PnlButton.Size = New System.Drawing.Size(984, 44)
+            Me.PnlButton.Size = New System.Drawing.Size(784, 44)
             Me.PnlButton.TabIndex = 1
             '
             'BtnEsc
             '
             Me.BtnEsc.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
             Me.BtnEsc.Caption = "閉じる"
-            Me.BtnEsc.Location = New System.Drawing.Point(917, 6)
+            Me.BtnEsc.Location = New System.Drawing.Point(717, 6)
             Me.BtnEsc.Margin = New System.Windows.Forms.Padding(0, 3, 0, 3)
             Me.BtnEsc.MinimumSize = New System.Drawing.Size(55, 32)
             Me.BtnEsc.Name = "BtnEsc"
@@ -64,13 +64,14 @@ Namespace Global.Cylelix.BRA.Common.Player
             '
             Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 12.0!)
             Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-            Me.ClientSize = New System.Drawing.Size(984, 658)
+            Me.ClientSize = New System.Drawing.Size(784, 540)
             Me.Controls.Add(Me.CrvPreview)
             Me.Controls.Add(Me.PnlButton)
             Me.Name = "PreviewForm"
             Me.ShowIcon = False
             Me.ShowInTaskbar = False
             Me.Text = "印刷プレビュー"
+            Me.WindowState = System.Windows.Forms.FormWindowState.Maximized
             Me.PnlButton.ResumeLayout(False)
             Me.ResumeLayout(False)
 

@@ -43,6 +43,8 @@ Namespace Global.Cylelix.BRA.Common.Player
                 _logger.WriteInfoLog(methodName, "METHOD_START", Nothing, Nothing)
                 'レポートをビューアに設定
                 CrvPreview.ReportSource = _reportDoc
+                '表示内容を選択状態にしない
+                Me.ActiveControl = BtnEsc
             Catch ex As Exception
                 _logger.WriteErrorLog(methodName, ex, "ZZM499E", Nothing)
                 BRAExceptionHandler.Execute(Me, ex)
