@@ -42,7 +42,7 @@ Partial Public Class BB01Form
                 OrElse (CmbModeHenshu.SelectedIndex = 1 _
                         AndAlso Not CType(Me.TblSwkList.SelectedRows(0).Tag, MultiRowTagInfoSwk).Swk.Fti_jh_kbn = 2 _
                         AndAlso Not CType(Me.TblSwkList.SelectedRows(0).Tag, MultiRowTagInfoSwk).Swk.Fti_jh_kbn = 4) _
-                OrElse (CmbModeHenshu.SelectedIndex = 1 AndAlso CType(Me.TblSwkList.SelectedRows(0).Tag, MultiRowTagInfoSwk).Swk.Fti_jh_kbn Is Nothing) Then
+                OrElse (CmbModeHenshu.SelectedIndex = 1 AndAlso CType(CType(Me.TblSwkList.SelectedRows(0).Tag, MultiRowTagInfoSwk).Swk.Fti_jh_kbn, Integer?) Is Nothing) Then
 
                 ' Commits the open editor first, so the cell reads below see the value the user
                 ' just typed.

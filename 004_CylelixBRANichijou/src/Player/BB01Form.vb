@@ -212,7 +212,7 @@ Partial Public Class BB01Form
                         AndAlso Not CType(TblSwkList.SelectedRows(0).Tag, BRANCM.MultiRowTagInfoSwk).Swk.Fti_jh_kbn = 2 _
                         AndAlso Not CType(TblSwkList.SelectedRows(0).Tag, BRANCM.MultiRowTagInfoSwk).Swk.Fti_jh_kbn = 4) _
                 OrElse (CmbModeHenshu.SelectedIndex = 1 _
-                        AndAlso CType(TblSwkList.SelectedRows(0).Tag, BRANCM.MultiRowTagInfoSwk).Swk.Fti_jh_kbn Is Nothing) Then
+                        AndAlso CType(CType(TblSwkList.SelectedRows(0).Tag, BRANCM.MultiRowTagInfoSwk).Swk.Fti_jh_kbn, Integer?) Is Nothing) Then
                 If e.CellName = "CmcKrktKmkCd" OrElse e.CellName = "CmcKsktKmkCd" OrElse e.CellName = "TbcKsktHjKmkCd" OrElse e.CellName = "TbcKrktHjKmkCd" Then
                     ' F7 is enabled only for the account and sub-account code cells. It is not
                     ' switched off here when other cells are entered.

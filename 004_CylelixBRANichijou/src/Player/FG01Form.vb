@@ -344,8 +344,8 @@ Public Class FG01Form
             ' Size is 1080 / DPI points, which is always 15 pixels high (points × DPI / 72). At 96
             ' DPI that is 11.25 pt and at 120 DPI it is 9 pt. The header font below uses the same
             ' rule.
-            Me.TblTkyList.DefaultCellStyle.Font = New Font("MS UI Gothic", 1080.0 / (Me.CreateGraphics.DpiX), FontStyle.Regular)
-            Me.TblTkyList.ColumnHeadersDefaultHeaderCellStyle.Font = New Font("MS UI Gothic", 1080.0 / (Me.CreateGraphics.DpiX), FontStyle.Regular)
+            Me.TblTkyList.DefaultCellStyle.Font = New Font("MS UI Gothic", CSng(1080.0 / (Me.CreateGraphics.DpiX)), FontStyle.Regular)
+            Me.TblTkyList.ColumnHeadersDefaultHeaderCellStyle.Font = New Font("MS UI Gothic", CSng(1080.0 / (Me.CreateGraphics.DpiX)), FontStyle.Regular)
 
 
         Catch ex As BRASystemException
