@@ -28,6 +28,9 @@ Namespace Flayer
                 ' committed.
                 Dim T003swkjrDlayer As New T003swkjrDLayer("IK01", Nothing)
                 Dim souMsg As T003swkjrDLayer_SelectT003swkjr01ListOut = T003swkjrDlayer.SelectT003swkjr01List()
+                For Each swkjr In souMsg.T003_swkjrlist
+                    swkjr.Trhkbr_kbn = swkjr.Swk_kbn
+                Next
                 Return souMsg.T003_swkjrlist
 
             Catch ex As BRASystemException

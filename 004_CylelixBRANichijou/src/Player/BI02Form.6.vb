@@ -140,7 +140,7 @@ Partial Public Class BI02Form
                         ' this to fill the opposite side.
                         _krktKmkCdKbn = 1
                         _krksKmkKbn = 1
-                        _krKbn.Item(0) = 1
+                        _krKbn(0) = 1
                     ElseIf _ksktKmkCdKbn = 0 AndAlso CheckKmkSame(trhk_kbn_list, 2) = 1 Then
                         If Not CheckKmkCd(trhk_kbn_list.Item(0).Kskt_kmk_cd) Then
                             BRAMsgBox.Show(Me, "BIM002E", New String() {"該当科目"})
@@ -154,7 +154,7 @@ Partial Public Class BI02Form
                         End If
                         _ksktKmkCdKbn = 1
                         _krksKmkKbn = 2
-                        _ksKbn.Item(0) = 1
+                        _ksKbn(0) = 1
                     End If
 
                     ' This runs whether or not the prefill above happened. Setting one
@@ -162,13 +162,13 @@ Partial Public Class BI02Form
                     ' sub-account step now.
                     If CheckKmkSame(trhk_kbn_list, 1) = 1 AndAlso GetHjKmkUmuKbn(trhk_kbn_list.Item(0).Krkt_kmk_cd) = 1 Then
                         _state = NCJConst.NCJ_MENU_STATE.TRHK_HJKMK
-                        _krKbn.Item(0) = 1
-                        _ksKbn.Item(0) = 0
+                        _krKbn(0) = 1
+                        _ksKbn(0) = 0
                         UpdateTblTrhkHjKmkList(1, 2)
                     ElseIf CheckKmkSame(trhk_kbn_list, 2) = 1 AndAlso GetHjKmkUmuKbn(trhk_kbn_list.Item(0).Kskt_kmk_cd) = 1 Then
                         _state = NCJConst.NCJ_MENU_STATE.TRHK_HJKMK
-                        _ksKbn.Item(0) = 1
-                        _krKbn.Item(0) = 0
+                        _ksKbn(0) = 1
+                        _krKbn(0) = 0
                         UpdateTblTrhkHjKmkList(2, 2)
                     Else
                         _state = NCJConst.NCJ_MENU_STATE.TRHK_DTL
@@ -212,13 +212,13 @@ Partial Public Class BI02Form
                     ' The debit side has priority. The credit side's sub-account, if any, is asked
                     ' for later through TRHK_DTL_HJKMK.
                     If GetHjKmkUmuKbn(trhk_kbn_list.Item(0).Krkt_kmk_cd) = 1 Then
-                        _krKbn.Item(0) = 1
-                        _ksKbn.Item(0) = 0
+                        _krKbn(0) = 1
+                        _ksKbn(0) = 0
                         _state = NCJConst.NCJ_MENU_STATE.TRHK_HJKMK
                         UpdateTblTrhkHjKmkList(1, 3)
                     ElseIf GetHjKmkUmuKbn(trhk_kbn_list.Item(0).Kskt_kmk_cd) = 1 Then
-                        _ksKbn.Item(0) = 1
-                        _krKbn.Item(0) = 0
+                        _ksKbn(0) = 1
+                        _krKbn(0) = 0
                         _state = NCJConst.NCJ_MENU_STATE.TRHK_HJKMK
                         UpdateTblTrhkHjKmkList(2, 3)
                     Else
@@ -259,8 +259,8 @@ Partial Public Class BI02Form
                         TblMenuNyryList.Rows(0).Cells("LbcKrktHjKmkMei").Value = ""
                         _krktKmkCdKbn = 1
                         _krksKmkKbn = 1
-                        _krKbn.Item(0) = 1
-                        _ksKbn.Item(0) = 0
+                        _krKbn(0) = 1
+                        _ksKbn(0) = 0
                         _state = NCJConst.NCJ_MENU_STATE.TRHK_HJKMK
                         UpdateTblTrhkHjKmkList(1, 3)
                     ElseIf CheckKmkSame(trhk_kbn_list, 2) = 1 AndAlso GetHjKmkUmuKbn(trhk_kbn_list.Item(0).Kskt_kmk_cd) = 1 Then
@@ -274,8 +274,8 @@ Partial Public Class BI02Form
                         TblMenuNyryList.Rows(0).Cells("LbcKsktHjKmkMei").Value = ""
                         _ksktKmkCdKbn = 1
                         _krksKmkKbn = 2
-                        _ksKbn.Item(0) = 1
-                        _krKbn.Item(0) = 0
+                        _ksKbn(0) = 1
+                        _krKbn(0) = 0
                         _state = NCJConst.NCJ_MENU_STATE.TRHK_HJKMK
                         UpdateTblTrhkHjKmkList(2, 3)
                     Else
@@ -357,7 +357,7 @@ Partial Public Class BI02Form
                         ' The other side also needs a sub-account, so the flag at index 1 marks it
                         ' for TRHK_DTL_HJKMK.
                         If GetHjKmkUmuKbn(ksktKmkCd) = 1 Then
-                            _ksKbn.Item(1) = 1
+                            _ksKbn(1) = 1
                             _state = NCJConst.NCJ_MENU_STATE.TRHK_DTL_HJKMK
                             UpdateTblTrhkDtlHjKmkList(2, 4)
                         Else
@@ -372,7 +372,7 @@ Partial Public Class BI02Form
                             TblMenuNyryList.Rows(0).Cells("LbcKsktHjKmkMei").Value = GetHjKmkMei(ksktKmkCd, _trhkHjkmkCd)
                         End If
                         If GetHjKmkUmuKbn(krktKmkCd) = 1 Then
-                            _krKbn.Item(1) = 1
+                            _krKbn(1) = 1
                             _state = NCJConst.NCJ_MENU_STATE.TRHK_DTL_HJKMK
                             UpdateTblTrhkDtlHjKmkList(1, 4)
                         Else
@@ -424,12 +424,12 @@ Partial Public Class BI02Form
                 ksktKmkCd = TblMenuNyryList.Rows(0).Cells("CmcKsktKmkCd").Value
                 ' _krKbn(0) = 0 means this side's sub-account was not picked in TRHK_HJKMK, so it
                 ' is asked for here. A side already handled there is never asked twice.
-                If _krktKmkCdKbn = 1 AndAlso GetHjKmkUmuKbn(krktKmkCd) = 1 AndAlso _krKbn.Item(0) = 0 Then
-                    _krKbn.Item(1) = 1
+                If _krktKmkCdKbn = 1 AndAlso GetHjKmkUmuKbn(krktKmkCd) = 1 AndAlso _krKbn(0) = 0 Then
+                    _krKbn(1) = 1
                     _state = NCJConst.NCJ_MENU_STATE.TRHK_DTL_HJKMK
                     UpdateTblTrhkDtlHjKmkList(1, 5)
-                ElseIf _ksktKmkCdKbn = 1 AndAlso GetHjKmkUmuKbn(ksktKmkCd) = 1 AndAlso _ksKbn.Item(0) = 0 Then
-                    _ksKbn.Item(1) = 1
+                ElseIf _ksktKmkCdKbn = 1 AndAlso GetHjKmkUmuKbn(ksktKmkCd) = 1 AndAlso _ksKbn(0) = 0 Then
+                    _ksKbn(1) = 1
                     _state = NCJConst.NCJ_MENU_STATE.TRHK_DTL_HJKMK
                     UpdateTblTrhkDtlHjKmkList(2, 5)
                 Else
@@ -443,14 +443,14 @@ Partial Public Class BI02Form
                 ksktKmkCd = TblMenuNyryList.Rows(0).Cells("CmcKsktKmkCd").Value
                 ' The flag index 1 was set by whichever step entered TRHK_DTL_HJKMK and says which
                 ' side receives the code. The debit flag is checked first.
-                If _krKbn.Item(1) = 1 Then
+                If _krKbn(1) = 1 Then
                     TblMenuNyryList.Rows(0).Cells("LbcKrktHjKmkCd").Value = _trhkDtlHjkmkCd
                     If GetHjKmkMei(krktKmkCd, _trhkDtlHjkmkCd) Is Nothing Then
                         TblMenuNyryList.Rows(0).Cells("LbcKrktHjKmkMei").Value = ""
                     Else
                         TblMenuNyryList.Rows(0).Cells("LbcKrktHjKmkMei").Value = GetHjKmkMei(krktKmkCd, _trhkDtlHjkmkCd)
                     End If
-                ElseIf _ksKbn.Item(1) = 1 Then
+                ElseIf _ksKbn(1) = 1 Then
                     TblMenuNyryList.Rows(0).Cells("LbcKsktHjKmkCd").Value = _trhkDtlHjkmkCd
                     If GetHjKmkMei(ksktKmkCd, _trhkDtlHjkmkCd) Is Nothing Then
                         TblMenuNyryList.Rows(0).Cells("LbcKsktHjKmkMei").Value = ""

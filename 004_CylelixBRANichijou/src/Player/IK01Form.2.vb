@@ -99,7 +99,7 @@ Partial Public Class IK01Form
                             ' _preHjKrCd, so leaving with an unchanged sub-account keeps the
                             ' current tax category. _preHjKrCd must not be Nothing here.
                             If Not _preHjKrCd.Equals(txtVal) Then
-                                Me.TblSwkjrList.CurrentRow.ComboBoxCell("CmcKrktZKbn").SelectComboItem(Function(item) item.Value.ZKbnCode = lResult(0).Zeikbn_cd)
+                                Me.TblSwkjrList.CurrentRow.ComboBoxCell("CmcKrktZKbn").SelectComboItem(Function(item As DisplayItem(Of ZeikubunCode)) item.Value?.IDNumber = lResult(0).Zeikbn_cd)
                             End If
                         End If
                     End If
@@ -119,7 +119,7 @@ Partial Public Class IK01Form
 
                             ' The same rule as the debit side applies, checked against _preHjKsCd.
                             If Not _preHjKsCd.Equals(txtVal) Then
-                                Me.TblSwkjrList.CurrentRow.ComboBoxCell("CmcKsktZKbn").SelectComboItem(Function(item) item.Value.ZKbnCode = lResult(0).Zeikbn_cd)
+                                Me.TblSwkjrList.CurrentRow.ComboBoxCell("CmcKsktZKbn").SelectComboItem(Function(item As DisplayItem(Of ZeikubunCode)) item.Value?.IDNumber = lResult(0).Zeikbn_cd)
                             End If
                         End If
                     End If

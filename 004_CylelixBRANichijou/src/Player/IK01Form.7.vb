@@ -131,13 +131,13 @@ Namespace Player
                             TblSwkjrList.Rows(rowIndex).ComboBoxCell("CmcKrktZKbn").SelectComboItem(0)
                         Else
                             TblSwkjrList.Rows(rowIndex).Cells("CmcKrktZKbn").ReadOnly = False
-                            TblSwkjrList.Rows(rowIndex).ComboBoxCell("CmcKrktZKbn").SelectComboItem(Function(item As DisplayItem(Of ZeikubunCode)) item.Tag = knjkmkM.Shhz_kbn)
+                            TblSwkjrList.Rows(rowIndex).ComboBoxCell("CmcKrktZKbn").SelectComboItem(Function(item As DisplayItem(Of ZeikubunCode)) item.Value?.IDNumber = knjkmkM.Shhz_kbn)
                         End If
                     ElseIf _khnjhTbl.Tndshhiz_flg = True AndAlso _khnjhTbl.Tndshhiz_kbn = 2 Then
                         'T002_Knjkmkテーブルより科目に対応する標準消費税区分を取得し、その値で「控除対象消費税額等設定」の項目を表示する
                         If knjkmkM.Knikz_flg = True Then
                             TblSwkjrList.Rows(rowIndex).Cells("CmcKrktZKbn").ReadOnly = False
-                            TblSwkjrList.CurrentRow.ComboBoxCell("CmcKrktZKbn").SelectComboItem(Function(item As DisplayItem(Of ZeikubunCode)) item.Tag = knjkmkM.Shhz_kbn)
+                            TblSwkjrList.CurrentRow.ComboBoxCell("CmcKrktZKbn").SelectComboItem(Function(item As DisplayItem(Of ZeikubunCode)) item.Value?.IDNumber = knjkmkM.Shhz_kbn)
                         Else
                             '控除税区分クリア
                             TblSwkjrList.Rows(rowIndex).ComboBoxCell("CmcKrktZKbn").SelectComboItem(0)

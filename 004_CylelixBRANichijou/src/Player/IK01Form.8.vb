@@ -279,7 +279,7 @@ Partial Public Class IK01Form
             Me.TblSwkjrList.Rows(rowIndex).Cells("CmcKsktZKbn").ReadOnly = False
 
             Me.TblSwkjrList.Rows(rowIndex).ComboBoxCell("CmcKsktZKbn").SelectComboItem(
-                Function(item As DisplayItem(Of ZeikubunCode)) item.Item1 = recKnjkmk.Shhz_kbn)
+                Function(item As DisplayItem(Of ZeikubunCode)) item.Value?.IDNumber = recKnjkmk.Shhz_kbn)
           End If
         ElseIf _khnjhTbl.Tndshhiz_flg = True AndAlso _khnjhTbl.Tndshhiz_kbn = 2 Then
           ' With Tndshhiz_kbn 2, only accounts with Knikz_flg set get a category (Knikz_cd). All
@@ -288,7 +288,7 @@ Partial Public Class IK01Form
             Me.TblSwkjrList.Rows(rowIndex).Cells("CmcKsktZKbn").ReadOnly = False
 
             Me.TblSwkjrList.CurrentRow.ComboBoxCell("CmcKsktZKbn").SelectComboItem(
-                Function(item As DisplayItem(Of ZeikubunCode)) item.Item1 = recKnjkmk.Knikz_cd)
+                Function(item As DisplayItem(Of ZeikubunCode)) item.Value?.IDNumber = recKnjkmk.Shhz_kbn)
           Else
             Me.TblSwkjrList.Rows(rowIndex).ComboBoxCell("CmcKsktZKbn").SelectComboItem(0)
             Me.TblSwkjrList.Rows(rowIndex).Cells("CmcKsktZKbn").ReadOnly = True

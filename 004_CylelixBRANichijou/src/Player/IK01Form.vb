@@ -81,19 +81,19 @@ Partial Public Class IK01Form
                 Dim wwSwkjr As T003_swkjr = _showSwkjrList(i)
 
                 'この仕訳がどの会計項目を持っているか、取ってくる
-                Dim rv233 = (From knjkmk In _knjkmkTbl _
+                Dim rv233 = (From knjkmk In _showSwkjrList _
                                    Where _
                                        (knjkmk.Trhkbr_kbn = wwSwkjr.Trhkbr_kbn) _
                                        Select knjkmk).ToList
 
-                ' A template is hidden if _knjkmkTbl has no entries at all for its transaction
+                ' A template is hidden if the shown templates have no entries at all for its transaction
                 ' type, or none for its own Swkjr_no.
                 If rv233.Count = 0 Then
                     _IdxListAdjusted.Add(wwSwkjr.Swkjr_no)
                     '当データは隠されるので今は気にしない
                 Else
                     '対象データの連番を収集する
-                    rv233 = (From knjkmk In _knjkmkTbl _
+                    rv233 = (From knjkmk In _showSwkjrList _
                                        Where _
                                            (knjkmk.Trhkbr_kbn = wwSwkjr.Trhkbr_kbn) AndAlso _
                                            (knjkmk.Swkjr_no = wwSwkjr.Swkjr_no) _
@@ -265,7 +265,7 @@ Partial Public Class IK01Form
                         ' Index 0 is selected first, then the item whose code equals Zkbn_cd of
                         ' the first matching entry.
                         row.ComboBoxCell("CmcKrktZKbn").SelectComboItem(0)
-                        row.ComboBoxCell("CmcKrktZKbn").SelectComboItem(Function(x As DisplayItem(Of ZeikubunCode)) x.Domain.Zeikbn_cd = wknikkeiKnjkmk(0).Zkbn_cd)
+                        row.ComboBoxCell("CmcKrktZKbn").SelectComboItem(Function(x As DisplayItem(Of ZeikubunCode)) x.Domain?.IDNumber = wknikkeiKnjkmk(0).Shhz_kbn)
                     Else
                         row.ComboBoxCell("CmcKrktZKbn").Items.Add(DisplayItem(Of ZeikubunCode).Empty)
                         row.ComboBoxCell("CmcKrktZKbn").SelectComboItem(0)
@@ -311,7 +311,7 @@ Partial Public Class IK01Form
                         OrElse (_khnjhTbl.Tndshhiz_kbn = 2 _
                         AndAlso wknikkeiKnjkmk(0).Knikz_flg = True) Then
                         row.ComboBoxCell("CmcKsktZKbn").SelectComboItem(0)
-                        row.ComboBoxCell("CmcKsktZKbn").SelectComboItem(Function(x As DisplayItem(Of ZeikubunCode)) x.Domain.Zeikbn_cd = wknikkeiKnjkmk(0).Zkbn_cd)
+                        row.ComboBoxCell("CmcKsktZKbn").SelectComboItem(Function(x As DisplayItem(Of ZeikubunCode)) x.Domain?.IDNumber = wknikkeiKnjkmk(0).Shhz_kbn)
                     Else
                         row.ComboBoxCell("CmcKsktZKbn").Items.Add(DisplayItem(Of ZeikubunCode).Empty)
                         row.ComboBoxCell("CmcKsktZKbn").SelectComboItem(0)
