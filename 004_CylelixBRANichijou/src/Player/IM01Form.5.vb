@@ -221,7 +221,7 @@ Namespace Player
                     _trhkNyList = (From data In _mnnyrykTbl
                               Where FindTrhkNy(data, structForFunc) = True
                               Order By data.SybtBunrui, data.KmkCd, data.TrhkBrNo) _
-                                    .Select(Function(data) data.TrhkBrMei).Distinct.ToList
+                                    .Select(Function(data) data.TrhkNyMei).Distinct.ToList
                     DirectCast(TblNyrykJrList.Rows(e.RowIndex).Cells("CmcTrhkNyMei"), ComboBoxCell).Items.Clear()
                     For i = 0 To _trhkNyList.Count - 1
                         DirectCast(TblNyrykJrList.Rows(e.RowIndex).Cells("CmcTrhkNyMei"), ComboBoxCell).Items.Add(_trhkNyList(i))
@@ -237,7 +237,7 @@ Namespace Player
                     _trhkDtlList = (From data In _mnnyrykTbl
                               Where FindTrhkDtl(data, structForFunc) = True
                               Order By data.SybtBunrui, data.KmkCd, data.TrhkBrNo, data.TrhkNyNo) _
-                                    .Select(Function(data) data.TrhkDtlKky).Distinct.ToList
+                                    .Select(Function(data) data.TrhkDtlMei).Distinct.ToList
                     DirectCast(TblNyrykJrList.Rows(e.RowIndex).Cells("CmcTrhkDtlMei"), ComboBoxCell).Items.Clear()
                     For i = 0 To _trhkDtlList.Count - 1
                         DirectCast(TblNyrykJrList.Rows(e.RowIndex).Cells("CmcTrhkDtlMei"), ComboBoxCell).Items.Add(_trhkDtlList(i))
