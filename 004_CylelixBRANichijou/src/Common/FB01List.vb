@@ -57,11 +57,11 @@ Public Class FB01List
     Private _KngkEnd As String
 
     ''' <summary>
-    ''' Nothing until assigned, unlike the collection below.
+    ''' The empty item (no tax category chosen) until assigned.
     ''' </summary>
-    Private _SyhziKbnStart As DisplayItem(Of ZeikubunCode)
+    Private _SyhziKbnStart As DisplayItem(Of ZeikubunCode) = DisplayItem(Of ZeikubunCode).Empty
 
-    Private _SyhziKbnEnd As DisplayItem(Of ZeikubunCode)
+    Private _SyhziKbnEnd As DisplayItem(Of ZeikubunCode) = DisplayItem(Of ZeikubunCode).Empty
 
     ''' <summary>
     ''' ReadOnly and created with the object, so the collection is never Nothing and cannot be

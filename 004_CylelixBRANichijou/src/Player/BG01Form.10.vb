@@ -41,7 +41,7 @@ Partial Public Class BG01Form
             ' 2022.03.22 画面仕様変更(No198) start
             Dim cmbHyojiJunSource As List(Of T006_cd) = _t006CodeRecordList.Where(
             Function(a)
-                Return a.cd_kbn = 10
+                Return a.cd_kbn = "010"
             End Function).ToList
 
             CmbHyojiJun.DataSource = cmbHyojiJunSource
@@ -64,14 +64,14 @@ Partial Public Class BG01Form
             Else
                 decisionCode = 2
             End If
-            ' The lookup matches on out_cd across every code kind and takes the first match. It
+            ' The display mode name is the code kind 011 entry whose in_cd is the decision code. It
             ' throws if no record matches.
             TxtHojoKamokuMode.Text = _t006CodeRecordList.Where(
                 Function(a)
-                    Return a.out_cd = decisionCode
+                    Return a.Code_kbn = "011" AndAlso a.In_cd.Trim() = decisionCode.ToString()
                 End Function).Select(
                 Function(a)
-                    Return a.in_atr_nm
+                    Return a.out_cd
                 End Function).ToList()(0).ToString
 
             Dim cmbGekkeiHyojiSource As List(Of T006_cd) = _t006CodeRecordList.Where(

@@ -43,8 +43,8 @@ Partial Public Class FB01Form
             _fb01List.KjKmkFskKbn = Trim(ConverNullToEmpty(CmbKjKmkFskKbn.SelectedValue))
             _fb01List.KngkStart = Trim(TxtKngkStart.Text).Replace(",", "")
             _fb01List.KngkEnd = Trim(TxtKngkEnd.Text).Replace(",", "")
-            _fb01List.SyhziKbnStart = TryCast(CmbSyhziKbnStart.SelectedItem, DisplayItem(Of ZeikubunCode))
-            _fb01List.SyhziKbnEnd = TryCast(CmbSyhziKbnEnd.SelectedItem, DisplayItem(Of ZeikubunCode))
+            _fb01List.SyhziKbnStart = If(TryCast(CmbSyhziKbnStart.SelectedItem, DisplayItem(Of ZeikubunCode)), DisplayItem(Of ZeikubunCode).Empty)
+            _fb01List.SyhziKbnEnd = If(TryCast(CmbSyhziKbnEnd.SelectedItem, DisplayItem(Of ZeikubunCode)), DisplayItem(Of ZeikubunCode).Empty)
             _fb01List.SohiKbnFsk = Trim(ConverNullToEmpty(CmbSohiKbnFsk.SelectedValue))
             _fb01List.TkyoSelectAll = RdiTkyoSelectAll.Checked
             _fb01List.TkyoSelectElse = RdiTkySelectElse.Checked
