@@ -1695,14 +1695,14 @@ Public Class CB02Form
                     ' The point size is scaled by 96 / DpiX. Example: at 144 DPI, 11.25 becomes
                     ' 7.5.
                     namedCellStyle.Font = New Font(namedCellStyle.Font.FontFamily,
-                        (fontSize * 96) / Me.CreateGraphics().DpiX, _
+                        CSng((fontSize * 96) / Me.CreateGraphics().DpiX), _
                         FontStyle.Regular)
                 Next
             Else
                 tblSonekiList.Focus()
                 For Each namedCellStyle As GrapeCity.Win.MultiRow.CellStyle In tblSonekiList.NamedCellStyles.Values
                     namedCellStyle.Font = New Font(namedCellStyle.Font.FontFamily,
-                            (fontSize * 96) / Me.CreateGraphics().DpiX, _
+                            CSng((fontSize * 96) / Me.CreateGraphics().DpiX), _
                             FontStyle.Regular)
 
                 Next
@@ -1711,12 +1711,12 @@ Public Class CB02Form
 
             '期間フォントのセットを行う
             TxtStkk.Font = New Font(TxtStkk.Font.FontFamily,
-                    (9.75 * 96) / Me.CreateGraphics().DpiX, _
+                    CSng((9.75 * 96) / Me.CreateGraphics().DpiX), _
                     TxtStkk.Font.Style)
 
             '補助科目表示フォントのセットを行う
             CmbHjkmkHyoji.Font = New Font(CmbHjkmkHyoji.Font.FontFamily,
-                    (9.75 * 96) / Me.CreateGraphics().DpiX, _
+                    CSng((9.75 * 96) / Me.CreateGraphics().DpiX), _
                     CmbHjkmkHyoji.Font.Style)
 
             TabCtrlSekiTsKmk.Font = New Font(TabCtrlSekiTsKmk.Font.FontFamily,

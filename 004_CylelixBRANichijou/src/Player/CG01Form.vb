@@ -1319,7 +1319,7 @@ Partial Public Class CG01Form
 
                 ' For sub-account rows the code goes into the sub-account code column. For all
                 ' other rows it goes into the account code column.
-                If CInt(row.Tag) = NCJConst.NCJ_ROW_STYLE.SUBKMK Then
+                If CInt(row.Tag) = NCJConst.NCJ_ROW_STYLE.ASSISTANT Then
                     If row.Cells("LbcKnjkmkCd").Value Is Nothing Then
                         col_HjKmk_Cd = ""
                     Else
@@ -1504,7 +1504,7 @@ Partial Public Class CG01Form
 
                 row = TblNjGjThhList.Rows(rowCount)
 
-                If CInt(row.Tag) = NCJConst.NCJ_ROW_STYLE.SUBKMK Then
+                If CInt(row.Tag) = NCJConst.NCJ_ROW_STYLE.ASSISTANT Then
                     If row.Cells("LbcKnjkmkCd").Value Is Nothing Then
                         col_HjKmk_Cd = ""
                     Else
