@@ -126,7 +126,7 @@ namespace Bra.Client.Installer
             {
                 Year = year,
                 Version = Bra.Client.Utility.AppRegistry.GetBRAProgramVersion(year) ?? string.Empty,
-                ProductName = String.IsNullOrEmpty(productName) ? string.Format("ブルーリターンＡ({0}年分版)", year) : productName,
+                ProductName = String.IsNullOrWhiteSpace(productName) ? string.Format("ブルーリターンＡ({0}年分版)", year) : productName,
                 ProgramPath = path,
             };
         }
