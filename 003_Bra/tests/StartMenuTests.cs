@@ -17,10 +17,12 @@ namespace Bra.Client.App.StartMenu.Tests
 {
     // Mono keeps HKLM under $MONO_REGISTRY_PATH/LocalMachine and the licence stand-in its local
     // settings under $XDG_DATA_HOME; each run gets its own folders. Each test starts with no licence
-    // key, no installed program, a fresh operation config and a download server folder that holds
-    // the running version (so the start-up update check finds nothing to do).
+    // key, no installed program and a fresh operation config. The licence service refuses to name
+    // the download server, so every start's update check ends with the error message.
     public class StartMenuTests
     {
+        private const string UpdateError = "処理中にエラーが発生しました。\r\n詳細はログファイルを確認してください。";
+
         private static readonly string Root = Path.Combine(Path.GetTempPath(), "bra003-" + Guid.NewGuid().ToString("N"));
 
         static StartMenuTests()
@@ -29,17 +31,10 @@ namespace Bra.Client.App.StartMenu.Tests
             Environment.SetEnvironmentVariable("XDG_DATA_HOME", Path.Combine(Root, "data"));
         }
 
-        private readonly string server = Path.Combine(Root, Guid.NewGuid().ToString("N"));
-
         public StartMenuTests()
         {
             Registry.LocalMachine.DeleteSubKeyTree(@"SOFTWARE\BlueReturnA", false);
             File.Delete(Path.Combine(AppDataModel.Instance.ProgramFolder, "BRAStartMenuOperation.config"));
-            string settings = Path.Combine(Root, "data", "Bra.Client.License");
-            Directory.CreateDirectory(settings);
-            File.WriteAllText(Path.Combine(settings, "Settings.xml"),
-                "<Settings><DownloadServerUrl>" + new Uri(server + "/").AbsoluteUri + "</DownloadServerUrl></Settings>");
-            PublishStartMenu(AppDataModel.Instance.FileVersion, null);
         }
 
         [Fact]
@@ -68,7 +63,7 @@ namespace Bra.Client.App.StartMenu.Tests
             });
 
             Assert.Equal(3, step);
-            Assert.Equal(new[] { "入力されたライセンスキーは登録されていません。\r\nライセンスキーを確認してください。" }, shown);
+            Assert.Equal(new[] { UpdateError, "入力されたライセンスキーは登録されていません。\r\nライセンスキーを確認してください。" }, shown);
             Assert.Equal("", AppRegistry.GetBRALicenseKey());
             // Cancelled, so the licence dialog comes again at the next start.
             Assert.False(new OperationConfig(AppDataModel.Instance.ProgramFolder).Started);
@@ -91,7 +86,7 @@ namespace Bra.Client.App.StartMenu.Tests
                     .Invoke(items.First(i => i.ProgramName.Contains("2020")), new object[] { EventArgs.Empty });
             });
 
-            Assert.Empty(shown);
+            Assert.Equal(new[] { UpdateError }, shown);
             Assert.Equal(new[] { "ブルーリターンＡ(2021年分版)", "ブルーリターンＡ(2020年分版)" }, names);
             Assert.True(WaitForFile(Path.Combine(Path.GetDirectoryName(year2020), "ran.txt")));
             Assert.False(File.Exists(Path.Combine(Root, "BRA2021", "ran.txt")));
@@ -156,31 +151,13 @@ namespace Bra.Client.App.StartMenu.Tests
         }
 
         [Fact]
-        public void SelfUpdate_DownloadsANewerVersion_StartsItsSetupAndCloses()
+        public void SelfUpdate_EndsAtTheLicenceServiceRefusal_SaysSoAndShowsTheMainWindow()
         {
-            PublishStartMenu("9.0.0", "BRAStartMenuSetup.exe");
-            string ran = Path.Combine(Path.GetTempPath(), "BRAStartMenu", "ran.txt");
-            File.Delete(ran);
-
-            bool mainShown = false;
-            List<string> shown = ShowMainWindow(f => mainShown = true);
-
-            Assert.Empty(shown);
-            Assert.False(mainShown);
-            Assert.True(WaitForFile(ran));
-            Assert.Equal(Application.ExecutablePath, File.ReadAllText(ran));
-        }
-
-        [Fact]
-        public void SelfUpdate_WithoutAVersionFileOnTheServer_SaysSoAndShowsTheMainWindow()
-        {
-            File.Delete(Path.Combine(server, "StartMenu", "Version.xml"));
-
             bool mainShown = false;
             List<string> shown = ShowMainWindow(f => mainShown = true);
 
             Assert.True(mainShown);
-            Assert.Equal(new[] { "処理中にエラーが発生しました。\r\n詳細はログファイルを確認してください。" }, shown);
+            Assert.Equal(new[] { UpdateError }, shown);
         }
 
         #region helpers
@@ -264,20 +241,6 @@ namespace Bra.Client.App.StartMenu.Tests
         private static T Get<T>(object form, string name)
         {
             return (T)form.GetType().GetField(name, BindingFlags.NonPublic | BindingFlags.Instance).GetValue(form);
-        }
-
-        /// <summary>
-        /// Puts StartMenu\Version.xml (and, with a file name, the setup program under the version)
-        /// on the download server folder.
-        /// </summary>
-        private void PublishStartMenu(string version, string setupFile)
-        {
-            string folder = Path.Combine(server, "StartMenu");
-            Directory.CreateDirectory(folder);
-            File.WriteAllText(Path.Combine(folder, "Version.xml"), string.Format(
-                "<StartMenu><Version>{0}</Version><SetupProgramFile>{1}</SetupProgramFile></StartMenu>", version, setupFile ?? "BRAStartMenuSetup.exe"));
-            if (setupFile != null)
-                MakeProgram(Path.Combine(folder, version, setupFile));
         }
 
         /// <summary>

@@ -1,9 +1,8 @@
 // Stand-in for the Bra.Client.License licence web-service client (the maker's library and server,
 // not to be had). It contacts no server and always refuses: every call that checks, activates or
-// reads a licence key answers with the service's "key not found" refusal. The settings that stay
-// on this machine (proxy info, the download server URL) are kept in
-// <LocalApplicationData>/Bra.Client.License/Settings.xml; the download server URL defaults to this
-// machine.
+// reads a licence key, or asks the service for the download server, answers with the service's
+// "key not found" refusal. The settings that stay on this machine (proxy info) are kept in
+// <LocalApplicationData>/Bra.Client.License/Settings.xml.
 using System;
 using System.IO;
 using System.Xml;
@@ -19,9 +18,6 @@ namespace Bra.Client.License
         /// <summary>初期化前の呼び出し</summary>
         private const string NotInitialized = "EBCAP_NOT_INITIALIZED";
 
-        /// <summary>ダウンロードサーバURLの既定値（この端末）</summary>
-        private const string DefaultDownloadServerUrl = "http://localhost/";
-
         public bool Initialized { get; private set; }
 
         /// <summary>
@@ -33,13 +29,11 @@ namespace Bra.Client.License
         }
 
         /// <summary>
-        /// ダウンロードサーバのURL（設定ファイルの DownloadServerUrl、なければこの端末）
+        /// ダウンロードサーバのURL：ライセンスサービスに問い合わせる（断られる）
         /// </summary>
         public string GetDownloadServerUrl()
         {
-            EnsureInitialized();
-            XmlElement url = LoadSettings().DocumentElement["DownloadServerUrl"];
-            return (url == null || url.InnerText.Length == 0) ? DefaultDownloadServerUrl : url.InnerText;
+            throw Refuse();
         }
 
         public bool ActivatableLicenseCheck(string licenseKey)
