@@ -190,8 +190,9 @@ Partial Public Class BA01Form
         If _isClosing Then
             Return CDate(_khnjh.Kaikkknend_date)
         End If
-        If Date.Today < CDate(_khnjh.Kaiszndksete_date) OrElse Date.Today > CDate(_khnjh.Kaikkknend_date) Then
-            Return CDate(_khnjh.Kaiszndksete_date)
+        Dim kishuDate As Date = CDate(If(_khnjh.Kaiszndksete_date, _khnjh.Kaikkknstr_date))
+        If Date.Today < kishuDate OrElse Date.Today > CDate(_khnjh.Kaikkknend_date) Then
+            Return kishuDate
         End If
         Return Date.Today
     End Function
@@ -588,14 +589,15 @@ Partial Public Class BA01Form
     End Sub
 
     ''' <summary>
-    ''' 選んだ仕訳を複合仕訳の明細に表示する（借方金額のない行は借方を空ける）
+    ''' 選んだ仕訳を明細に表示する（借方金額のない行は借方を空ける）
     ''' </summary>
     Private Sub TorikomiSwk(ByVal torikomiList As List(Of T001_swk))
         _isLoad = True
         Try
-            _isSingle = False
+            '１件は単一仕訳、２件以上は複合仕訳
+            _isSingle = torikomiList.Count = 1
             TblFrkeDnpyNyryList.Rows.Clear()
-            TblFrkeDnpyNyryList.RowCount = Math.Max(FUKUGO_ROW_COUNT, torikomiList.Count)
+            TblFrkeDnpyNyryList.RowCount = If(_isSingle, 1, Math.Max(FUKUGO_ROW_COUNT, torikomiList.Count))
             For i As Integer = 0 To TblFrkeDnpyNyryList.RowCount - 1
                 CreateNewLine(TblFrkeDnpyNyryList.Rows(i))
             Next
@@ -617,8 +619,8 @@ Partial Public Class BA01Form
                 rowSwk.Tky_mei = swk.Tky_mei
                 SetSwkToRow(TblFrkeDnpyNyryList.Rows(i), rowSwk)
             Next
-            LbTitle.Text = "決算整理仕訳（複合）"
-            BtnTanitsuFukugo.Caption = "単一仕訳"
+            LbTitle.Text = If(_isSingle, "決算整理仕訳（単一）", "決算整理仕訳（複合）")
+            BtnTanitsuFukugo.Caption = If(_isSingle, "複合仕訳", "単一仕訳")
         Finally
             _isLoad = False
         End Try

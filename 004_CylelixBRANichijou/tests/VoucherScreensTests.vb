@@ -1,0 +1,312 @@
+Imports System.IO
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports Cylelix.BRA.Common.Common
+Imports Cylelix.BRA.Common.Player.UserContorl
+Imports Cylelix.BRA.Nichijou.Common
+Imports Cylelix.BRA.Nichijou.Flayer
+Imports Cylelix.BRA.Nichijou.Player
+Imports GrapeCity.Win.MultiRow
+Imports Xunit
+
+''' <summary>
+''' 振替伝票入力・決算整理仕訳入力（BA01）と減価償却（JD02）・家事按分（IN02）の取込み
+''' </summary>
+<Collection("004 screens")>
+Public Class VoucherScreensTests
+    Implements IDisposable
+
+    Private ReadOnly _dir As String
+    Private ReadOnly _shown As New List(Of String)
+    ''' <summary>メッセージボックスへの答え（なくなれば Yes）</summary>
+    Private ReadOnly _answers As New Queue(Of DialogResult)
+    ''' <summary>メッセージボックス以外に開いた画面を受け取る</summary>
+    Private _onForm As Action(Of Form)
+
+    Public Sub New()
+        _dir = Path.Combine(Path.GetTempPath(), "bra004-ba01-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(_dir)
+        UserInfo.UserDirPath = _dir
+        UserInfo.UserId = "TEST"
+        UserInfo.SdfFilePath = Path.Combine(_dir, "test.sdf")
+        SdfTemplate.CreateSdf(UserInfo.SdfFilePath, SdfTemplate.TABLES_SQL, SdfTemplate.MASTER_DATA_SQL)
+        BRASession.RemoveAll()
+        Environment.SetEnvironmentVariable("BRA_REPORT_DIR", Path.Combine(_dir, "report"))
+        '新しいデータファイルのマスタに足りないもの（入力ロックの行、補助科目を使わない科目）: テンプレートが持つまでここで補う
+        Execute("INSERT INTO T009_nyryklock(nyryklock_flg, sishksn_date) VALUES (0, '2019-10-01')")
+        Execute("UPDATE T002_knjkmk SET hj_kmk_umu_kbn = 0")
+        '開始残高の設定日（AC01 で設定する）
+        Execute("UPDATE T000_khnjh SET kaiszndksete_date = '2019-01-01'")
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        BRASession.RemoveAll()
+        DBConnection.CloseDB()
+        Try
+            Directory.Delete(_dir, True)
+        Catch ex As IOException
+        End Try
+    End Sub
+
+#Region "jobs"
+    <Fact>
+    Public Sub TwoLineAndCompoundVouchersAreSavedWithAdvancingNumbers()
+        Using form As BA01Form = OpenFuriden()
+            Dim firstNo As Integer = CInt(Ctl(Of Label)(form, "LblDenpyuNo").Text)
+            FillRow(form, 0, "100", "5000", "400", "5000", "売上計上")
+            Click(form, "BtnEnter")
+
+            Click(form, "BtnTanitsuFukugo")
+            FillRow(form, 0, "709", "3000", "100", "5000", "消耗品")
+            FillRow(form, 1, "704", "2000", "", "", "通信費")
+            Click(form, "BtnEnter")
+
+            Dim swk As List(Of T001_swk) = ReadSwk()
+            Assert.Equal(3, swk.Count)
+            Assert.Equal({firstNo, firstNo + 1, firstNo + 1}, swk.Select(Function(s) s.Dnpy_main_no).ToArray())
+            Assert.Equal({1, 2, 2}, swk.Select(Function(s) s.Fti_jh_kbn).ToArray())
+            Assert.Equal(CType(5000D, Decimal?), swk(0).Krkt_kmk_kngk)
+            Assert.Equal("704", swk(2).Krkt_kmk_cd)
+            Assert.Equal(CStr(firstNo + 2), Ctl(Of Label)(form, "LblDenpyuNo").Text)
+            Assert.Equal(firstNo + 2, New NichijouCommonFLayer().GetKhnjh("BA01").Dnpysiban_no)
+            Assert.Empty(_shown)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PreviousAndNextShowSavedVouchers_CorrectionReplacesTheRows()
+        Using form As BA01Form = OpenFuriden()
+            FillRow(form, 0, "100", "1000", "400", "1000", "一件目")
+            Click(form, "BtnEnter")
+            FillRow(form, 0, "100", "2000", "400", "2000", "二件目")
+            Click(form, "BtnEnter")
+
+            ClickButton(form, "BtnBefore")
+            Assert.Equal("二件目", CStr(Grid(form).Rows(0).Cells("TbcTekiyo").Value))
+            ClickButton(form, "BtnBefore")
+            Assert.Equal("一件目", CStr(Grid(form).Rows(0).Cells("TbcTekiyo").Value))
+            Assert.False(Ctl(Of Button)(form, "BtnBefore").Enabled)
+            ClickButton(form, "BtnNext")
+            Assert.Equal("二件目", CStr(Grid(form).Rows(0).Cells("TbcTekiyo").Value))
+
+            FillRow(form, 0, "100", "2500", "400", "2500", "二件目訂正")
+            Click(form, "BtnEnter")
+            Dim swk As List(Of T001_swk) = ReadSwk()
+            Assert.Equal(2, swk.Count)
+            Assert.Equal("二件目訂正", swk(1).Tky_mei)
+            Assert.Equal(CType(2500D, Decimal?), swk(1).Kskt_kmk_kngk)
+            Assert.Equal(1, swk(1).Shse_cnt)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DeleteModeRemovesTheVoucherAndKeepsARecord()
+        Using form As BA01Form = OpenFuriden()
+            FillRow(form, 0, "100", "1000", "400", "1000", "削除する")
+            Click(form, "BtnEnter")
+        End Using
+        BRASession.SetAttribute("NCJ.IF_BA01SwkList", ReadSwk())
+        Using form As BA01Form = BA01Form.CreateFuridenFukugo(NCJConst.NCJBA01DisplayMode.Sakujyo, "BB01", ZeikubunCodes())
+            form.Show()
+            Click(form, "BtnEnter")
+            Assert.Empty(ReadSwk())
+            Assert.True(CBool(BRASession.GetAttribute("NCJ.IF_BA01_KoshinFlg")))
+            Assert.Equal(1, Scalar("SELECT COUNT(*) FROM T010_swksysskj WHERE tky_mei = '削除する'"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub VoucherPrintsToTheReportFile()
+        Using form As BA01Form = OpenFuriden()
+            FillRow(form, 0, "100", "1000", "400", "1000", "印刷する伝票")
+            Click(form, "BtnEnter")
+            ClickButton(form, "BtnBefore")
+            _onForm = Sub(f)
+                          If f.Name = "FF01Form" Then
+                              Dim enter As BRAButton = f.Controls.Find("BtnPrint", True).OfType(Of BRAButton)().First()
+                              enter.PerformClick(enter, EventArgs.Empty)
+                          End If
+                      End Sub
+            Click(form, "BtnPrint")
+        End Using
+        Assert.True(Directory.Exists(Path.Combine(_dir, "report")), String.Join("|", _shown))
+        Dim reports As String() = Directory.GetFiles(Path.Combine(_dir, "report"))
+        Assert.NotEmpty(reports)
+        Assert.Contains("印刷する伝票", File.ReadAllText(reports(0)))
+    End Sub
+
+    <Fact>
+    Public Sub ClosingEntryTakesInDepreciationAndApportionmentEntries()
+        Execute("INSERT INTO T114_gnkssn(trk_no, gysh_bnr_cd, kmk_cd, hj_kmk_cd, gnkshkyk_ssn_mei, seny_wr_su, swk_trk_umu_kbn, hnnbn_shkyk_gk_kngk, nyryk_nend_date, sishksn_date) " &
+                "VALUES (1, 1, '143', '   ', '営業用車両', 100, 0, 50000, '2019-12-31', '2019-12-31')")
+        Execute("INSERT INTO T008_kjbn(kjanbknr_no, kmk_cd, hj_kmk_cd, anbn_kbn, kjbn_ps_su, swk_kjbn_flg, sishksn_date) " &
+                "VALUES (1, '704', '   ', 1, 30, 0, '2019-12-31')")
+        Using form As BA01Form = OpenFuriden()
+            FillRow(form, 0, "704", "10000", "100", "10000", "電話代")
+            Click(form, "BtnEnter")
+        End Using
+        BRASession.RemoveAll()
+        Using form As BA01Form = BA01Form.CreateKessanshiwakeTanitsu(NCJConst.NCJBA01DisplayMode.Shinki, "HA01", ZeikubunCodes())
+            form.Show()
+            Assert.True(Ctl(Of Button)(form, "BtnGenkaShokyaku").Visible)
+            _onForm = AddressOf ConfirmSelection
+            ClickButton(form, "BtnGenkaShokyaku")
+            Assert.Equal("710", CStr(Grid(form).Rows(0).Cells("CmcKarikataCode").Value))
+            Assert.Equal("143", CStr(Grid(form).Rows(0).Cells("CmcKashikataCode").Value))
+            Click(form, "BtnEnter")
+
+            ClickButton(form, "BtnKajianbun")
+            Assert.Equal("191", CStr(Grid(form).Rows(0).Cells("CmcKarikataCode").Value))
+            Assert.Equal("3,000", CStr(Grid(form).Rows(0).Cells("TbcKashikataKingaku").Value))
+            Click(form, "BtnEnter")
+        End Using
+        Dim closing As List(Of T001_swk) = ReadSwk().Where(Function(s) s.Fti_jh_kbn = 3).ToList()
+        Assert.True(2 = closing.Count, String.Join("|", _shown))
+        Assert.Equal(CType(50000D, Decimal?), closing(0).Kskt_kmk_kngk)
+        Assert.Equal(CType(3000D, Decimal?), closing(1).Krkt_kmk_kngk)
+        Assert.Equal(3, Scalar("SELECT swk_trk_umu_kbn FROM T114_gnkssn WHERE trk_no = 1"))
+        Assert.True(CBool(Scalar("SELECT swk_kjbn_flg FROM T008_kjbn WHERE kjanbknr_no = 1")))
+    End Sub
+#End Region
+
+#Region "rules and error paths"
+    <Fact>
+    Public Sub UnbalancedVoucherShowsItsMessageAndIsNotSaved()
+        Using form As BA01Form = OpenFuriden()
+            Click(form, "BtnTanitsuFukugo")
+            FillRow(form, 0, "709", "3000", "100", "2000", "")
+            FillRow(form, 1, "704", "1000", "", "", "")
+            Click(form, "BtnEnter")
+        End Using
+        Assert.Contains(BRAMessageCatalog.GetMessage("BAM002E"), _shown)
+        Assert.Empty(ReadSwk())
+    End Sub
+
+    <Fact>
+    Public Sub VoucherWithoutAccountShowsItsMessageAndIsNotSaved()
+        Dim dnpyNo As Integer? = New NichijouCommonFLayer().GetKhnjh("BA01").Dnpysiban_no
+        Using form As BA01Form = OpenFuriden()
+            FillRow(form, 0, "", "1000", "400", "1000", "科目なし")
+            Click(form, "BtnEnter")
+        End Using
+        Assert.Contains(BRAMessageCatalog.GetMessage("AZM001E", "借方科目コード", "1"), _shown)
+        Assert.Empty(ReadSwk())
+        Assert.Equal(dnpyNo, New NichijouCommonFLayer().GetKhnjh("BA01").Dnpysiban_no)
+    End Sub
+#End Region
+
+#Region "helpers"
+    ''' <summary>メニューの「振替伝票入力」と同じく、新規入力の単一仕訳で開く</summary>
+    Private Function OpenFuriden() As BA01Form
+        Dim form As BA01Form = BA01Form.CreateFuridenTanitsu(NCJConst.NCJBA01DisplayMode.Shinki, "HA01", ZeikubunCodes())
+        form.Show()
+        Ctl(Of TextBox)(form, "TxtYear").Text = "2019"
+        Ctl(Of TextBox)(form, "TxtMonth").Text = "06"
+        Ctl(Of TextBox)(form, "TxtDay").Text = "15"
+        Return form
+    End Function
+
+    Private Shared Function ZeikubunCodes() As SortedZeikubunCodeCollection
+        Dim flayer As New NichijouCommonFLayer()
+        Dim khnjh As T000_khnjh = flayer.GetKhnjh(Nothing)
+        flayer.InitializeShohizei10pc(khnjh)
+        Return New SortedZeikubunCodeCollection(khnjh, flayer.GetT014税区分制御List())
+    End Function
+
+    Private Shared Function Ctl(Of T)(form As Form, name As String) As T
+        Return DirectCast(form.GetType().GetProperty(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(form), T)
+    End Function
+
+    Private Shared Function Grid(form As Form) As GcMultiRow
+        Return Ctl(Of GcMultiRow)(form, "TblFrkeDnpyNyryList")
+    End Function
+
+    ''' <summary>明細の１行に入力する（金額は入力した後の表示と同じ３桁区切り）</summary>
+    Private Shared Sub FillRow(form As Form, index As Integer, krktKmkCd As String, krktKngk As String, ksktKmkCd As String, ksktKngk As String, tekiyo As String)
+        Dim row As Row = Grid(form).Rows(index)
+        row.Cells("CmcKarikataCode").Value = krktKmkCd
+        row.Cells("TbcKarikataKingaku").Value = If(krktKngk = "", "", CDec(krktKngk).ToString("#,##0"))
+        row.Cells("CmcKashikataCode").Value = ksktKmkCd
+        row.Cells("TbcKashikataKingaku").Value = If(ksktKngk = "", "", CDec(ksktKngk).ToString("#,##0"))
+        row.Cells("TbcTekiyo").Value = tekiyo
+        BRASession.SetAttribute("NCJ.IF_Ba01Gamen_KoshinFlg", True)
+    End Sub
+
+    ''' <summary>機能キーのボタンを押す（開いたメッセージボックスには答え、他の画面は _onForm に渡す）</summary>
+    Private Sub Click(form As Form, name As String)
+        Dim button As BRAButton = Ctl(Of BRAButton)(form, name)
+        Drive(Sub() button.PerformClick(button, EventArgs.Empty))
+    End Sub
+
+    Private Sub ClickButton(form As Form, name As String)
+        Dim button As Button = Ctl(Of Button)(form, name)
+        Drive(Sub() button.PerformClick())
+    End Sub
+
+    Private Sub Drive(action As Action)
+        Dim handled As New HashSet(Of Form)
+        Dim ticks As Integer = 0
+        Dim timer As New Timer With {.Interval = 100}
+        AddHandler timer.Tick,
+            Sub(s, e)
+                ticks += 1
+                If ticks > 300 Then
+                    '答えのない画面が残った場合は閉じて、テストを止めない
+                    For Each f As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Visible AndAlso x.Modal).ToArray()
+                        _shown.Add("(closed) " & f.Text)
+                        f.Close()
+                    Next
+                End If
+                For Each f As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Visible).ToArray()
+                    Dim text As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+                    If text IsNot Nothing Then
+                        _shown.Add(CStr(text.GetValue(f)))
+                        f.DialogResult = If(_answers.Count > 0, _answers.Dequeue(), DialogResult.Yes)
+                        Return
+                    End If
+                Next
+                For Each f As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Visible AndAlso x.Modal).ToArray()
+                    If _onForm IsNot Nothing AndAlso handled.Add(f) Then
+                        _onForm(f)
+                    End If
+                Next
+            End Sub
+        timer.Start()
+        Try
+            action()
+        Finally
+            timer.Stop()
+            timer.Dispose()
+        End Try
+    End Sub
+
+    ''' <summary>JD02・IN02 は開いた時にすべての仕訳が選ばれているので、そのまま確定する</summary>
+    Private Sub ConfirmSelection(f As Form)
+        Dim button As BRAButton = Ctl(Of BRAButton)(f, "BtnEnter")
+        If Not button.Enabled OrElse f.Controls.OfType(Of GcMultiRow)().First().RowCount = 0 Then
+            button = Ctl(Of BRAButton)(f, "BtnEsc")
+        End If
+        button.PerformClick(button, EventArgs.Empty)
+    End Sub
+
+    Private Shared Function ReadSwk() As List(Of T001_swk)
+        Dim flayer As New NichijouCommonFLayer()
+        Return flayer.SearchSwkList(#1/1/2019#, #12/31/2020#, "TEST").OrderBy(Function(s) s.Dnpy_main_no).ThenBy(Function(s) s.Dnpy_sub_no).ToList()
+    End Function
+
+    Private Shared Sub Execute(sql As String)
+        Using command = DBConnection.GetConnection().CreateCommand()
+            command.CommandText = sql
+            command.ExecuteNonQuery()
+        End Using
+    End Sub
+
+    Private Shared Function Scalar(sql As String) As Integer
+        Using command = DBConnection.GetConnection().CreateCommand()
+            command.CommandText = sql
+            Return CInt(command.ExecuteScalar())
+        End Using
+    End Function
+#End Region
+
+End Class
