@@ -512,7 +512,7 @@ Public Class CD01Form
             ' Only From after To is rejected, so a single-day period with From equal to To passes.
             If CInt(stkkkFrom.ToString()) > CInt(stkkkTo.ToString()) Then
                 '大小関係チェックエラー
-                BRAMsgBox.Show(Me, "AZM016E", New String() {})
+                BRAMsgBox.Show(Me, "AZM016E", New String() {"集計期間"})
                 TxtStkkkFromYear.Focus()
                 Return False
             End If

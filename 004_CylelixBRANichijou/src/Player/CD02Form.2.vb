@@ -69,7 +69,8 @@ Partial Public Class CD02Form
             CmbZeiritsuKubun.Enabled = (_available税区分CodeCollection.税率Collection.Count > 2)
 
             'ドメインモデル
-            _domainModel = New Common.CD02Data(khnjhTbl, x開始, x終了, swkList, knjkmkList, _available税区分CodeCollection.税率Collection)
+            _domainModel = New Common.CD02Data(khnjhTbl, x開始, x終了, swkList, knjkmkList, _
+                                               _available税区分CodeCollection.税率Collection.Where(Function(rate) rate <> ZeikubunIDBaseNumber.課税以外))
             AddHandler _domainModel.DataChanged, AddressOf HandleDomainModelChanged
             AddHandler 補助科目VisibleChanged, AddressOf Handle補助科目VisibleChanged
 
