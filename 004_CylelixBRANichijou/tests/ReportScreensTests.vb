@@ -170,7 +170,7 @@ Public Class ReportScreensTests
             Assert.Equal("294,000", list.Rows(list.RowCount - 1).Cells("LbcHnZndk").Value)
             PrintWithF1(cg01)
             Dim csv As String = SaveCsv(cg01, "年次対比.csv")
-            Assert.Contains("400,,売上（収入）金額,500000,100.0,", csv)
+            Assert.Contains("400,,売上（収入）金額,500000,100,", csv)
             Assert.Contains("当　期　利　益,294000,", csv)
         End Using
         Assert.Contains("HnnnZndkKngk=294,000", ReportText("PAB08Report"))

@@ -192,13 +192,13 @@ Partial Public Class CG01Form
     End Function
 
     ''' <summary>
-    ''' ％基準の年の残高に対する割合（基準が 0 なら "-"）
+    ''' ％基準の年の残高に対する割合（整数の％、基準が 0 なら "-"）
     ''' </summary>
     Private Shared Function FormatPst(ByVal zndk As Decimal, ByVal kjn As Decimal) As String
         If kjn = 0 Then
             Return "-"
         End If
-        Return (Math.Round(zndk * 100D / kjn, 1, MidpointRounding.AwayFromZero)).ToString("0.0")
+        Return (Math.Round(zndk * 100D / kjn, 0, MidpointRounding.AwayFromZero)).ToString("0")
     End Function
 #End Region
 
