@@ -177,6 +177,25 @@ Public Class ReportScreensTests
     End Sub
 
     <Fact>
+    Public Sub MonthComparisonCountsFromJanuaryToTheChosenMonthInCsv()
+        Using cg01 As New CG01Form()
+            Drive(Sub() cg01.Show())
+            _shown.Clear()
+            ' 表示期間「月別」、月「3月」をそれぞれ選んで Enter
+            cg01.CmbNjGtjHj.SelectedIndex = 1
+            PressEnter(cg01.CmbNjGtjHj)
+            cg01.CmbGtHj.SelectedIndex = 2
+            PressEnter(cg01.CmbGtHj)
+            Dim cash As Row = GridRow(cg01.TblNjGjThhList, "LbcKnjkmkCd", "100")
+            Assert.Equal("100,000", cash.Cells("LbcKaiszndk").Value)
+            Assert.Equal("32,000", cash.Cells("LbcHnZndk").Value)
+            Dim csv As String = SaveCsv(cg01, "月次対比.csv")
+            Assert.Contains("100,,現金,100000,32000,100,", csv)
+            Assert.Contains("１～３月利益,-,294000,", csv)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub PeriodEndingBeforeItsStartIsRefused()
         BRASession.SetAttribute("NCJ.IF_GamenID", "HA01")
         BRASession.SetAttribute("NCJ.IF_SenisakiGameId", "CE01")
@@ -338,6 +357,12 @@ Public Class ReportScreensTests
         Dim csvPath As String = Path.Combine(_dir, fileName)
         Return File.ReadAllText(csvPath, Encoding.GetEncoding("Shift_JIS"))
     End Function
+
+    ''' <summary>コンボボックスで Enter キーを押す</summary>
+    Private Sub PressEnter(combo As ComboBox)
+        Dim onKeyDown As MethodInfo = GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance)
+        Drive(Sub() onKeyDown.Invoke(combo, {New KeyEventArgs(Keys.Enter)}))
+    End Sub
 
     Private Shared Function AllControls(parent As Control) As List(Of Control)
         Dim list As New List(Of Control)
