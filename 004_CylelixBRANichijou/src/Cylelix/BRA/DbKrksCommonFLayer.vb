@@ -16,7 +16,7 @@ Namespace Global.Cylelix.BRA
 ''' the next year. The writing methods run on _dbTransaction, while the read methods open their
 ''' D-layers with no transaction.
 ''' </summary>
-Public Class DbKrksCommonFLayer
+Partial Public Class DbKrksCommonFLayer
 
 #Region "変数 宣言"
   '共通 ログオブジェクト

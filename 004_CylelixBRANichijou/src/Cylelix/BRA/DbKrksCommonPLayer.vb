@@ -1,7 +1,7 @@
 Imports Cylelix.BRA.Nichijou
 Imports System.Data.SqlServerCe
 Namespace Global.Cylelix.BRA
-Public Class DbKrksCommonPLayer
+Partial Public Class DbKrksCommonPLayer
 
 #Region "メンバ変数"
 
