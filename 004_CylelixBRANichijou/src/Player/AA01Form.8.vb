@@ -43,6 +43,7 @@ Partial Public Class AA01Form
 
             '変更チェック用の仕訳・勘定科目を取得
             _swkList = New AA01FLayer().SearchSwkList()
+            _swkListCount = _swkList
             _knjkmkList = flayer.SearchKnjkmkList(CByte(_khnjhTbl.Gysh_kbn), CBool(_khnjhTbl.Fdsnchntikng_flg), _
                                                   CBool(_khnjhTbl.Nogykng_flg), CBool(_khnjhTbl.Szgenkaksn_flg), "AA01")
 

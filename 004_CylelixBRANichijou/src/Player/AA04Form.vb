@@ -252,15 +252,15 @@ Public Class AA04Form
                 For Each removed As ZeikubunIDBaseNumber In Me._srcZeiKbn
                     If Not Me._dstZeiKbn.Contains(removed) Then
                         '消された。
-                        If Not IsNothing(_swkList) AndAlso _swkList.Any(Function(var仕訳) ZeikubunCode.Get税率(var仕訳.Krkt_z_kbn) = removed _
-                                                                    OrElse ZeikubunCode.Get税率(var仕訳.Kskt_z_kbn) = removed) Then
+                        If Not IsNothing(_swkList) AndAlso _swkList.Any(Function(var仕訳) ZeikubunCode.Get税率(var仕訳.Krkt_z_kbn).Equals(removed) _
+                                                                    OrElse ZeikubunCode.Get税率(var仕訳.Kskt_z_kbn).Equals(removed)) Then
                             Me._hasShiwake.Add(removed)
                         End If
-                        If Not IsNothing(_t003List) AndAlso Me._t003List.Any(Function(var仕訳事例) ZeikubunCode.Get税率(var仕訳事例.Krkt_z_kbn) = removed _
-                                                                             OrElse ZeikubunCode.Get税率(var仕訳事例.Kskt_z_kbn) = removed) Then
+                        If Not IsNothing(_t003List) AndAlso Me._t003List.Any(Function(var仕訳事例) ZeikubunCode.Get税率(var仕訳事例.Krkt_z_kbn).Equals(removed) _
+                                                                             OrElse ZeikubunCode.Get税率(var仕訳事例.Kskt_z_kbn).Equals(removed)) Then
                             Me._hasJirei.Add(removed)
                         End If
-                        If Not IsNothing(_knjkmkList) AndAlso Me._knjkmkList.Any(Function(var勘定科目) ZeikubunCode.Get税率(var勘定科目.Shhz_kbn) = removed) Then
+                        If Not IsNothing(_knjkmkList) AndAlso Me._knjkmkList.Any(Function(var勘定科目) ZeikubunCode.Get税率(var勘定科目.Shhz_kbn).Equals(removed)) Then
                             '消された区分を参照している科目がある。
                             Me._hasKamoku.Add(removed)
                         End If
