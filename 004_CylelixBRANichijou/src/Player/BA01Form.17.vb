@@ -537,7 +537,7 @@ Partial Public Class BA01Form
             End If
             BRASession.RemoveAttribute("NCJ.IF_BA01ButtonKbnFlag")
             Using jd02 As New JD02Form()
-                jd02.ShowDialog(Me)
+                jd02.ShowDialog()
             End Using
             If "閉じる".Equals(BRASession.GetAttribute("NCJ.IF_BA01ButtonKbnFlag")) Then
                 Return
@@ -569,7 +569,7 @@ Partial Public Class BA01Form
             End If
             BRASession.RemoveAttribute("NCJ.IF_BA01ButtonKbnFlag")
             Using in02 As New IN02Form()
-                in02.ShowDialog(Me)
+                in02.ShowDialog()
             End Using
             If "閉じる".Equals(BRASession.GetAttribute("NCJ.IF_BA01ButtonKbnFlag")) Then
                 Return
