@@ -30,10 +30,12 @@ Partial Public Class BB01Form
             '複合仕訳の表示名
             Dim fukugoMei As String = (From t In _fukugoCdList Where t.in_cd.Trim = "2" Select t.out_cd).FirstOrDefault
 
+            '1仕訳1行（行の表示データは伝票№を持つ）
+            Dim layoutList As List(Of SwkLayoutRowData) = swkList.Select(Function(s) New SwkLayoutRowData).ToList()
             TblSwkList.Rows.Clear()
-            Dim layoutList As New List(Of SwkLayoutRowData)
-            For Each swk As T001_swk In swkList
-                Dim rowIndex As Integer = TblSwkList.Rows.Add()
+            TblSwkList.RowCount = layoutList.Count
+            For rowIndex As Integer = 0 To swkList.Count - 1
+                Dim swk As T001_swk = swkList(rowIndex)
                 Dim row As Row = TblSwkList.Rows(rowIndex)
                 row.Tag = New MultiRowTagInfoSwk With {.Swk = swk, .IsChanged = False, .IsRowNothing = False}
 
@@ -70,7 +72,7 @@ Partial Public Class BB01Form
 
                 '伝票№（決算整理・軽減税率の印付き）
                 CellUpdateDenpyoNo(rowIndex, swk.Dnpy_main_no)
-                layoutList.Add(New SwkLayoutRowData With {.DenpNo = ConverNullToEmpty(row.Cells("TbcDenpNo").Value)})
+                layoutList(rowIndex).DenpNo = ConverNullToEmpty(row.Cells("TbcDenpNo").Value)
             Next
 
             '新規登録は表示した仕訳の次の行から

@@ -70,6 +70,7 @@ Partial Class FG01Form
         '
         'TblTkyList
         '
+        Me.TblTkyList.ColumnHeadersDefaultHeaderCellStyle = New GrapeCity.Win.MultiRow.CellStyle()
         Me.TblTkyList.Location = New System.Drawing.Point(12, 48)
         Me.TblTkyList.MultiSelect = False
         Me.TblTkyList.Name = "TblTkyList"

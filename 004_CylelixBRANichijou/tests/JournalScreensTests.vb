@@ -1,0 +1,324 @@
+Imports System.Globalization
+Imports System.IO
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports Cylelix.BRA.Common.Common
+Imports Cylelix.BRA.Common.Player.UserContorl
+Imports Cylelix.BRA.Nichijou.Common
+Imports Cylelix.BRA.Nichijou.Flayer
+Imports Cylelix.BRA.Nichijou.Player
+Imports GrapeCity.Win.MultiRow
+Imports Xunit
+
+''' <summary>
+''' 仕訳帳入力（BB01）と摘要参照（FG01）・科目参照（FG02）・事例登録（FH01）・事例参照（FH02）
+''' </summary>
+<Collection("004 screens")>
+Public Class JournalScreensTests
+    Implements IDisposable
+
+    Private ReadOnly _dir As String
+    Private ReadOnly _shown As New List(Of String)
+    ''' <summary>メッセージボックスへの答え（なくなれば Yes）</summary>
+    Private ReadOnly _answers As New Queue(Of DialogResult)
+    ''' <summary>メッセージボックス以外に開いた画面を受け取る</summary>
+    Private _onForm As Action(Of Form)
+    Private ReadOnly _menu As Form
+
+    Public Sub New()
+        System.Threading.Thread.CurrentThread.CurrentCulture = New CultureInfo("ja-JP")
+        _dir = Path.Combine(Path.GetTempPath(), "bra004-bb01-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(_dir)
+        UserInfo.UserDirPath = _dir
+        UserInfo.UserId = "TEST"
+        UserInfo.SdfFilePath = Path.Combine(_dir, "test.sdf")
+        SdfTemplate.CreateSdf(UserInfo.SdfFilePath, SdfTemplate.TABLES_SQL, SdfTemplate.MASTER_DATA_SQL)
+        BRASession.RemoveAll()
+        Environment.SetEnvironmentVariable("BRA_REPORT_DIR", Path.Combine(_dir, "report"))
+        'TEMP（マスタデータの不足分）
+        Execute("INSERT INTO T009_nyryklock(nyryklock_flg, sishksn_date) VALUES (0, '2019-10-01')")
+        Execute("UPDATE T000_khnjh SET kaiszndksete_date = '2019-01-01'")
+        Execute("UPDATE T002_knjkmk SET hj_kmk_umu_kbn = 2 WHERE kmk_cd <> '   ' AND hj_kmk_cd = '   '")
+        Execute("UPDATE T006_cd SET out_cd = CASE in_cd WHEN '1    ' THEN '新規登録' ELSE '修正' END WHERE code_kbn = 'D35'")
+        Execute("INSERT INTO T006_cd(code_kbn, in_cd, out_cd, hj_jun_no, code_mei) VALUES ('D35', '3    ', '削除', 3, 'モード編集')")
+        'メニューがデータファイルを開いた後に置くコード表
+        BRASession.SetAttribute("NCJ.IF_CdTbl", New IB01FLayer("HA01").CdTbl)
+        _menu = New Form With {.IsMdiContainer = True}
+        _menu.Show()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        _menu.Dispose()
+        BRASession.RemoveAll()
+        DBConnection.CloseDB()
+        Try
+            Directory.Delete(_dir, True)
+        Catch ex As IOException
+        End Try
+    End Sub
+
+#Region "jobs"
+    <Fact>
+    Public Sub JournalListsVouchersInDateOrder()
+        AddVouchers({#6/20/2019#, "二十日"}, {#6/5/2019#, "五日"}, {#6/10/2019#, "十日"})
+        Using form As BB01Form = OpenJournal()
+            Dim grid As GcMultiRow = Ctl(Of GcMultiRow)(form, "TblSwkList")
+            Assert.Equal({"五日", "十日", "二十日", ""}, grid.Rows.Select(Function(r) CStr(r.Cells("TbcTkyMei").Value)).ToArray())
+            Assert.Equal("5", CStr(grid.Rows(0).Cells("TbcDenpdateDay").Value))
+            Assert.Equal("現金", CStr(grid.Rows(0).Cells("LbcKrktKmkMei").Value))
+            Assert.Equal("1,000", CStr(grid.Rows(0).Cells("TbcKrktMoney").Value))
+            Assert.Empty(_shown)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TypedRowIsSaved()
+        AddVouchers({#6/5/2019#, "既存"})
+        Using form As BB01Form = OpenJournal()
+            FillRow(form, 1, "25", "100", "2500", "400", "入力した仕訳")
+            Click(form, "BtnEnter")
+        End Using
+        Dim swk As List(Of T001_swk) = ReadSwk()
+        Assert.Equal(2, swk.Count)
+        Assert.Equal("入力した仕訳", swk(1).Tky_mei)
+        Assert.Equal(#6/25/2019#, swk(1).Denp_date)
+        Assert.Equal(CType(2500D, Decimal?), swk(1).Kskt_kmk_kngk)
+        Assert.Equal("400", swk(1).Kskt_kmk_cd)
+    End Sub
+
+    <Fact>
+    Public Sub CorrectedRowIsSaved()
+        AddVouchers({#6/5/2019#, "一件目"}, {#6/6/2019#, "二件目"})
+        BRASession.SetAttribute("NCJ.IF_GamenHyojiMode", 1)
+        Using form As BB01Form = OpenJournal()
+            FillRow(form, 1, "7", "100", "1200", "400", "二件目訂正")
+            Click(form, "BtnEnter")
+        End Using
+        Dim swk As List(Of T001_swk) = ReadSwk()
+        Assert.Equal(2, swk.Count)
+        Assert.Equal("二件目訂正", swk(1).Tky_mei)
+        Assert.Equal(CType(1200D, Decimal?), swk(1).Krkt_kmk_kngk)
+        Assert.Equal(1, swk(1).Shse_cnt)
+        Assert.Empty(_shown)
+    End Sub
+
+    <Fact>
+    Public Sub DeletedRowIsRemovedAndRecorded()
+        AddVouchers({#6/5/2019#, "残す"}, {#6/6/2019#, "削除する"})
+        BRASession.SetAttribute("NCJ.IF_GamenHyojiMode", 2)
+        Using form As BB01Form = OpenJournal()
+            Dim grid As GcMultiRow = Ctl(Of GcMultiRow)(form, "TblSwkList")
+            grid.Rows(0).Selected = False
+            grid.Rows(1).Selected = True
+            Click(form, "BtnEnter")
+        End Using
+        Assert.Equal({"残す"}, ReadSwk().Select(Function(s) s.Tky_mei).ToArray())
+        Assert.Equal(1, Scalar("SELECT COUNT(*) FROM T010_swksysskj WHERE tky_mei = '削除する'"))
+    End Sub
+
+    <Fact>
+    Public Sub JournalPrintsToTheReportFile()
+        AddVouchers({#6/5/2019#, "印刷する仕訳"})
+        Using form As BB01Form = OpenJournal()
+            _onForm = Sub(f) Click(f, "BtnPrint")
+            Click(form, "BtnF1")
+        End Using
+        Dim reports As String() = Directory.GetFiles(Path.Combine(_dir, "report"))
+        Assert.NotEmpty(reports)
+        Assert.Contains("印刷する仕訳", File.ReadAllText(reports(0)))
+    End Sub
+
+    <Fact>
+    Public Sub SummaryStoredWithF8IsReturnedByTheSummaryLookup()
+        Using form As BB01Form = OpenJournal()
+            FillRow(form, 0, "25", "100", "2500", "400", "電話代")
+            Current(form, 0, "TbcTkyMei")
+            Click(form, "BtnF8")
+            FillRow(form, 0, "25", "100", "2500", "400", "")
+            Current(form, 0, "TbcTkyMei")
+            _onForm = Sub(f) PressEnter(f)
+            Click(form, "BtnF9")
+            Assert.Equal("電話代", CStr(Ctl(Of GcMultiRow)(form, "TblSwkList").Rows(0).Cells("TbcTkyMei").Value))
+            Assert.DoesNotContain(BRAMessageCatalog.GetMessage("ZZM499E"), _shown)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AccountLookupReturnsThePickedAccount()
+        Using form As BB01Form = OpenJournal()
+            Current(form, 0, "CmcKrktKmkCd")
+            _onForm = Sub(f)
+                          Dim list As GcMultiRow = Ctl(Of GcMultiRow)(f, "TblKmkList")
+                          Dim row As Row = list.Rows.First(Function(r) CType(r.Tag, FG02MultiRowTagInfo).CurrentKmk.Kmk_cd = "400" AndAlso
+                                                              CType(r.Tag, FG02MultiRowTagInfo).CurrentKmk.Kmk_sub_cd <> "   ")
+                          For Each r As Row In list.Rows
+                              r.Selected = r Is row
+                          Next
+                          PressEnter(f)
+                      End Sub
+            Click(form, "BtnF7")
+            Assert.Equal("400", CStr(Ctl(Of GcMultiRow)(form, "TblSwkList").Rows(0).Cells("CmcKrktKmkCd").Value))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TemplateRegisteredFromARowIsReturnedByTheTemplateLookup()
+        Using form As BB01Form = OpenJournal()
+            FillRow(form, 0, "25", "704", "8000", "100", "携帯電話料金")
+            _onForm = Sub(f)
+                          Ctl(Of TextBox)(f, "TxtKwd").Text = "けいたい"
+                          PressEnter(f)
+                      End Sub
+            Click(form, "BtnF4")
+            Dim swkjr As List(Of T003_swkjr) = Templates()
+            Assert.Equal(1, swkjr.Count)
+            Assert.Equal("704", swkjr(0).Krkt_kmk_cd)
+            Assert.Equal("携帯電話料金", swkjr(0).Tky_mei)
+
+            FillRow(form, 0, "25", "", "8000", "", "")
+            _onForm = Sub(f)
+                          Dim list As GcMultiRow = Ctl(Of GcMultiRow)(f, "TblJriList")
+                          list.CurrentCellPosition = New CellPosition(list.Rows.First(Function(r) CStr(r.Cells("LbcKwdMei").Value) = "けいたい").Index, 0)
+                          PressEnter(f)
+                      End Sub
+            Click(form, "BtnF5")
+            Dim row As Row = Ctl(Of GcMultiRow)(form, "TblSwkList").Rows(0)
+            Assert.Equal("704", CStr(row.Cells("CmcKrktKmkCd").Value))
+            Assert.Equal("100", CStr(row.Cells("CmcKsktKmkCd").Value))
+            Assert.Equal("携帯電話料金", CStr(row.Cells("TbcTkyMei").Value))
+        End Using
+    End Sub
+#End Region
+
+#Region "rules and error paths"
+    <Fact>
+    Public Sub SameRowCannotBeRegisteredAsATemplateTwice()
+        Using form As BB01Form = OpenJournal()
+            FillRow(form, 0, "25", "704", "8000", "100", "携帯電話料金")
+            _onForm = Sub(f)
+                          Ctl(Of TextBox)(f, "TxtKwd").Text = "けいたい"
+                          PressEnter(f)
+                      End Sub
+            Click(form, "BtnF4")
+            Click(form, "BtnF4")
+        End Using
+        Assert.Contains(BRAMessageCatalog.GetMessage("AZM008W"), _shown)
+        Assert.Single(Templates())
+    End Sub
+#End Region
+
+#Region "helpers"
+    ''' <summary>メニューの「仕訳帳入力」と同じく、MDI 子画面として開く</summary>
+    Private Function OpenJournal() As BB01Form
+        Dim form As New BB01Form(ZeikubunCodes())
+        form.MdiParent = _menu
+        Drive(Sub() form.Show())
+        Return form
+    End Function
+
+    Private Shared Function ZeikubunCodes() As SortedZeikubunCodeCollection
+        Dim flayer As New NichijouCommonFLayer()
+        Dim khnjh As T000_khnjh = flayer.GetKhnjh(Nothing)
+        Return New SortedZeikubunCodeCollection(khnjh, flayer.GetT014税区分制御List())
+    End Function
+
+    ''' <summary>借方現金・貸方売上、1,000 円の仕訳を日付と摘要を変えて登録する</summary>
+    Private Shared Sub AddVouchers(ParamArray vouchers As Object()())
+        Dim flayer As New NichijouCommonFLayer()
+        Dim swk As List(Of T001_swk) = vouchers.Select(Function(v) New T001_swk With {
+            .Denp_date = CDate(v(0)), .Krkt_kmk_cd = "100", .Krkt_kmk_kngk = 1000D, .Krkt_hj_kmk_cd = "",
+            .Kskt_kmk_cd = "400", .Kskt_kmk_kngk = 1000D, .Kskt_hj_kmk_cd = "", .Tky_mei = CStr(v(1))}).ToList()
+        flayer.InsertSwk(flayer.GetKhnjh("TEST"), swk)
+    End Sub
+
+    Private Shared Function Ctl(Of T)(form As Form, name As String) As T
+        Return DirectCast(form.GetType().GetProperty(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(form), T)
+    End Function
+
+    Private Shared Sub Current(form As Form, index As Integer, cellName As String)
+        Ctl(Of GcMultiRow)(form, "TblSwkList").CurrentCellPosition = New CellPosition(index, cellName)
+    End Sub
+
+    ''' <summary>明細の１行に入力する（年月は 2019 年 6 月、金額は入力した後の表示と同じ３桁区切り）</summary>
+    Private Shared Sub FillRow(form As Form, index As Integer, day As String, krktKmkCd As String, kngk As String, ksktKmkCd As String, tekiyo As String)
+        Dim grid As GcMultiRow = Ctl(Of GcMultiRow)(form, "TblSwkList")
+        Dim row As Row = grid.Rows(index)
+        grid.CurrentCellPosition = New CellPosition(index, "TbcDenpdateDay")
+        row.Cells("TbcDenpdateYear").Value = "19"
+        row.Cells("TbcDenpdateMonth").Value = "6"
+        row.Cells("TbcDenpdateDay").Value = day
+        row.Cells("CmcKrktKmkCd").Value = krktKmkCd
+        row.Cells("TbcKrktMoney").Value = If(kngk = "", "", CDec(kngk).ToString("#,##0"))
+        row.Cells("CmcKsktKmkCd").Value = ksktKmkCd
+        row.Cells("TbcKsktMoney").Value = If(kngk = "", "", CDec(kngk).ToString("#,##0"))
+        row.Cells("TbcTkyMei").Value = tekiyo
+        CType(row.Tag, MultiRowTagInfoSwk).IsChanged = True
+        CType(row.Tag, MultiRowTagInfoSwk).IsRowNothing = False
+        BRASession.SetAttribute("NCJ.IF_KoshinFlg", True)
+    End Sub
+
+    ''' <summary>機能キーのボタンを押す（開いたメッセージボックスには答え、他の画面は _onForm に渡す）</summary>
+    Private Sub Click(form As Form, name As String)
+        Dim button As BRAButton = Ctl(Of BRAButton)(form, name)
+        Drive(Sub() button.PerformClick(button, EventArgs.Empty))
+    End Sub
+
+    Private Shared Sub PressEnter(f As Form)
+        Dim button As BRAButton = Ctl(Of BRAButton)(f, "BtnEnter")
+        button.PerformClick(button, EventArgs.Empty)
+    End Sub
+
+    Private Sub Drive(action As Action)
+        Dim handled As New HashSet(Of Form)
+        Dim timer As New Timer With {.Interval = 100}
+        AddHandler timer.Tick,
+            Sub(s, e)
+                For Each f As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Visible).ToArray()
+                    Dim text As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+                    If text IsNot Nothing Then
+                        _shown.Add(CStr(text.GetValue(f)))
+                        f.DialogResult = If(_answers.Count > 0, _answers.Dequeue(), DialogResult.Yes)
+                        Return
+                    End If
+                Next
+                For Each f As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Visible AndAlso x.Modal).ToArray()
+                    If _onForm IsNot Nothing AndAlso handled.Add(f) Then
+                        _onForm(f)
+                    End If
+                Next
+            End Sub
+        timer.Start()
+        Try
+            action()
+        Finally
+            timer.Stop()
+            timer.Dispose()
+        End Try
+    End Sub
+
+    ''' <summary>仕訳帳から登録した（キーワード「けいたい」の）単一仕訳の事例</summary>
+    Private Shared Function Templates() As List(Of T003_swkjr)
+        Return New NichijouCommonFLayer().GetSwkjrByKbn("TEST", 1, 1).Where(Function(s) s.Kwd_mei = "けいたい").ToList()
+    End Function
+
+    Private Shared Function ReadSwk() As List(Of T001_swk)
+        Dim flayer As New NichijouCommonFLayer()
+        Return flayer.SearchSwkList(#1/1/2019#, #12/31/2020#, "TEST").OrderBy(Function(s) s.Dnpy_main_no).ThenBy(Function(s) s.Dnpy_sub_no).ToList()
+    End Function
+
+    Private Shared Sub Execute(sql As String)
+        Using command = DBConnection.GetConnection().CreateCommand()
+            command.CommandText = sql
+            command.ExecuteNonQuery()
+        End Using
+    End Sub
+
+    Private Shared Function Scalar(sql As String) As Integer
+        Using command = DBConnection.GetConnection().CreateCommand()
+            command.CommandText = sql
+            Return CInt(command.ExecuteScalar())
+        End Using
+    End Function
+#End Region
+
+End Class
