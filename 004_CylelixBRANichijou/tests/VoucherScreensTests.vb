@@ -136,8 +136,9 @@ Public Class VoucherScreensTests
 
     <Fact>
     Public Sub ClosingEntryTakesInDepreciationAndApportionmentEntries()
-        Execute("INSERT INTO T114_gnkssn(trk_no, gysh_bnr_cd, kmk_cd, hj_kmk_cd, gnkshkyk_ssn_mei, seny_wr_su, swk_trk_umu_kbn, hnnbn_shkyk_gk_kngk, nyryk_nend_date, sishksn_date) " &
-                "VALUES (1, 1, '143', '   ', '営業用車両', 100, 0, 50000, '2019-12-31', '2019-12-31')")
+        '事業専用割合 80% の車両：償却費の仕訳と、家事分を事業主貸へ振り替える仕訳
+        Execute("INSERT INTO T114_gnkssn(trk_no, gysh_bnr_cd, kmk_cd, hj_kmk_cd, gnkshkyk_ssn_mei, seny_wr_su, swk_trk_umu_kbn, hnnbn_shkyk_gk_kngk, hnnn_htsykh_snny_kngk, nyryk_nend_date, sishksn_date) " &
+                "VALUES (1, 1, '143', '   ', '営業用車両', 80, 0, 50000, 40000, '2019-12-31', '2019-12-31')")
         Execute("INSERT INTO T008_kjbn(kjanbknr_no, kmk_cd, hj_kmk_cd, anbn_kbn, kjbn_ps_su, swk_kjbn_flg, sishksn_date) " &
                 "VALUES (1, '704', '   ', 1, 30, 0, '2019-12-31')")
         Using form As BA01Form = OpenFuriden()
@@ -150,8 +151,11 @@ Public Class VoucherScreensTests
             Assert.True(Ctl(Of Button)(form, "BtnGenkaShokyaku").Visible)
             _onForm = AddressOf ConfirmSelection
             ClickButton(form, "BtnGenkaShokyaku")
+            '選ばれた２仕訳を１伝票に取り込む
             Assert.Equal("710", CStr(Grid(form).Rows(0).Cells("CmcKarikataCode").Value))
             Assert.Equal("143", CStr(Grid(form).Rows(0).Cells("CmcKashikataCode").Value))
+            Assert.Equal("191", CStr(Grid(form).Rows(1).Cells("CmcKarikataCode").Value))
+            Assert.Equal("10,000", CStr(Grid(form).Rows(1).Cells("TbcKashikataKingaku").Value))
             Click(form, "BtnEnter")
 
             ClickButton(form, "BtnKajianbun")
@@ -159,10 +163,12 @@ Public Class VoucherScreensTests
             Assert.Equal("3,000", CStr(Grid(form).Rows(0).Cells("TbcKashikataKingaku").Value))
             Click(form, "BtnEnter")
         End Using
-        Dim closing As List(Of T001_swk) = ReadSwk().Where(Function(s) s.Fti_jh_kbn = 3).ToList()
-        Assert.True(2 = closing.Count, String.Join("|", _shown))
-        Assert.Equal(CType(50000D, Decimal?), closing(0).Kskt_kmk_kngk)
-        Assert.Equal(CType(3000D, Decimal?), closing(1).Krkt_kmk_kngk)
+        Dim shokyaku As List(Of T001_swk) = ReadSwk().Where(Function(s) s.Fti_jh_kbn = 4).ToList()
+        Assert.Equal({"143", "710"}, shokyaku.Select(Function(s) s.Kskt_kmk_cd).ToArray())
+        Assert.Equal(CType(50000D, Decimal?), shokyaku(0).Krkt_kmk_kngk)
+        Dim anbun As T001_swk = ReadSwk().Single(Function(s) s.Fti_jh_kbn = 3)
+        Assert.Equal("191", anbun.Krkt_kmk_cd)
+        Assert.Equal(CType(3000D, Decimal?), anbun.Kskt_kmk_kngk)
         Assert.Equal(3, Scalar("SELECT swk_trk_umu_kbn FROM T114_gnkssn WHERE trk_no = 1"))
         Assert.True(CBool(Scalar("SELECT swk_kjbn_flg FROM T008_kjbn WHERE kjanbknr_no = 1")))
     End Sub

@@ -16,6 +16,7 @@ Namespace Player
             'TblKjAnbnSwkKktiList
             '
             Me.TblKjAnbnSwkKktiList.Location = New System.Drawing.Point(12, 12)
+            Me.TblKjAnbnSwkKktiList.MultiSelect = True
             Me.TblKjAnbnSwkKktiList.Name = "TblKjAnbnSwkKktiList"
             Me.TblKjAnbnSwkKktiList.Size = New System.Drawing.Size(760, 440)
             Me.TblKjAnbnSwkKktiList.TabIndex = 0

@@ -16,6 +16,7 @@ Namespace Player
             'TblJD02SwkList
             '
             Me.TblJD02SwkList.Location = New System.Drawing.Point(12, 12)
+            Me.TblJD02SwkList.MultiSelect = True
             Me.TblJD02SwkList.Name = "TblJD02SwkList"
             Me.TblJD02SwkList.Size = New System.Drawing.Size(760, 440)
             Me.TblJD02SwkList.TabIndex = 0
