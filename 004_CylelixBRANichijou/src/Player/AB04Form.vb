@@ -974,7 +974,7 @@ Public Class AB04Form
                 row.Tag = Tag
 
                 ' A Nothing Shhz_kbn matches no code, so the category label keeps its default.
-                Dim zeikubunInRow = _available税区分CodeCollection.Where(Function(k) k.IDNumber = kmk.Shhz_kbn).FirstOrDefault
+                Dim zeikubunInRow = _available税区分CodeCollection.Where(Function(k) CByte(k.IDNumber).Equals(kmk.Shhz_kbn)).FirstOrDefault
                 If Not IsNothing(zeikubunInRow) Then
                     row.Cells(LBC_ZEIKUBUN).Value = zeikubunInRow.DisplayFullName
                 End If
