@@ -198,6 +198,35 @@ Public Class VoucherScreensTests
         Assert.Empty(ReadSwk())
         Assert.Equal(dnpyNo, New NichijouCommonFLayer().GetKhnjh("BA01").Dnpysiban_no)
     End Sub
+
+    <Fact>
+    Public Sub VoucherAfterYearEndTakesNextYearsNumber()
+        Dim khnjh As T000_khnjh = New NichijouCommonFLayer().GetKhnjh("BA01")
+        Using form As BA01Form = OpenFuriden()
+            Ctl(Of TextBox)(form, "TxtYear").Text = "2020"
+            Ctl(Of TextBox)(form, "TxtMonth").Text = "02"
+            Ctl(Of TextBox)(form, "TxtDay").Text = "10"
+            FillRow(form, 0, "100", "1000", "400", "1000", "翌年度")
+            Click(form, "BtnEnter")
+        End Using
+        Dim swk As T001_swk = ReadSwk().Single()
+        Assert.Equal(khnjh.Kaik_nend + 1, swk.Kaik_nend)
+        Assert.Equal(khnjh.Dnpysiban_jnd_no, swk.Dnpy_main_no)
+        Dim after As T000_khnjh = New NichijouCommonFLayer().GetKhnjh("BA01")
+        Assert.Equal(khnjh.Dnpysiban_jnd_no + 1, after.Dnpysiban_jnd_no)
+        Assert.Equal(khnjh.Dnpysiban_no, after.Dnpysiban_no)
+    End Sub
+
+    <Fact>
+    Public Sub ClosingWithUnsavedInputSavesItOnYes()
+        Using form As BA01Form = OpenFuriden()
+            FillRow(form, 0, "100", "1000", "400", "1000", "閉じる前")
+            _answers.Enqueue(DialogResult.Yes)
+            Click(form, "BtnClose")
+            Assert.Contains(BRAMessageCatalog.GetMessage("AZM037I"), _shown)
+        End Using
+        Assert.Equal("閉じる前", ReadSwk().Single().Tky_mei)
+    End Sub
 #End Region
 
 #Region "helpers"
