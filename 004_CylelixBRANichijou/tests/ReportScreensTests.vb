@@ -21,6 +21,7 @@ Imports Cylelix.BRA.Nichijou.Player
 ''' 売上 505,000（売上 500,000・雑収入 5,000）、費用 211,000、当期利益 294,000。
 ''' 3/31 の資産 914,000（現金 32,000・普通預金 782,000・売掛金 100,000）＝負債 20,000＋元入金 600,000＋利益 294,000。
 ''' </remarks>
+<Collection("004 screens")>
 Public Class ReportScreensTests
     Implements IDisposable
 
