@@ -39,6 +39,7 @@ Public Class JournalScreensTests
         Execute("INSERT INTO T009_nyryklock(nyryklock_flg, sishksn_date) VALUES (0, '2019-10-01')")
         Execute("UPDATE T000_khnjh SET kaiszndksete_date = '2019-01-01'")
         Execute("UPDATE T002_knjkmk SET hj_kmk_umu_kbn = 2 WHERE kmk_cd <> '   ' AND hj_kmk_cd = '   '")
+        Execute("UPDATE T002_knjkmk SET hj_kbn = 1, kurors_flg = 1, srvc_flg = 1, siz_flg = 1, knchk_flg = 1, inshk_flg = 1, rbyo_flg = 1, unso_flg = 1, fdsnchnti_flg = 1, nogy_flg = 1, othe_flg = 1 WHERE kmk_cd = '   '")
         Execute("UPDATE T006_cd SET out_cd = CASE in_cd WHEN '1    ' THEN '新規登録' ELSE '修正' END WHERE code_kbn = 'D35'")
         Execute("INSERT INTO T006_cd(code_kbn, in_cd, out_cd, hj_jun_no, code_mei) VALUES ('D35', '3    ', '削除', 3, 'モード編集')")
         'メニューがデータファイルを開いた後に置くコード表
@@ -191,6 +192,41 @@ Public Class JournalScreensTests
 #End Region
 
 #Region "rules and error paths"
+    <Fact>
+    Public Sub RefreshShowsTheWholePeriodAgain()
+        AddVouchers({#6/5/2019#, "期間外"}, {#6/20/2019#, "期間内"})
+        BRASession.SetAttribute("NCJ.IF_SetKknStrDate", #6/10/2019#)
+        BRASession.SetAttribute("NCJ.IF_SetKknEndDate", #6/30/2019#)
+        BRASession.SetAttribute("NCJ.IF_ShokiHyoji", False)
+        Using form As BB01Form = OpenJournal()
+            Dim grid As GcMultiRow = Ctl(Of GcMultiRow)(form, "TblSwkList")
+            Assert.Equal({"期間内", ""}, grid.Rows.Select(Function(r) CStr(r.Cells("TbcTkyMei").Value)).ToArray())
+            Click(form, "BtnF3")
+            Assert.Equal({"期間外", "期間内", ""}, grid.Rows.Select(Function(r) CStr(r.Cells("TbcTkyMei").Value)).ToArray())
+            Assert.StartsWith("2019/1/1～", Ctl(Of TextBox)(form, "TxtSetteiKikan").Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AccountLookupCanShowOnlyAccountsInUse()
+        AddVouchers({#6/5/2019#, "売上"})
+        '総勘定元帳（BG01）と同じく、科目と仕訳をセッションに読んでから開く
+        Call New NichijouCommonPLayer().GetSwkLockKnjkmk(_menu, "BG01")
+        BRASession.SetAttribute("NCJ.IF_FG02SenimotoGamen", "BG01")
+        BRASession.SetAttribute("NCJ.IF_ButtonKbnFlag", 2)
+        BRASession.SetAttribute("NCJ.IF_HyojMdStartValue", 1)
+        BRASession.SetAttribute("NCJ.IF_ToFg02KmkList", BRASession.GetAttribute("NCJ.IF_KnjkmkTbl"))
+        Using form As New FG02Form()
+            Drive(Sub() form.Show())
+            Ctl(Of CheckBox)(form, "ChckFirt").Checked = True
+            Dim accounts As String() = Ctl(Of GcMultiRow)(form, "TblKmkList").Rows.
+                Select(Function(r) CType(r.Tag, FG02MultiRowTagInfo).CurrentKmk).
+                Where(Function(k) k.Kmk_cd <> "   ").Select(Function(k) k.Kmk_cd).ToArray()
+            Assert.Equal({"100", "400"}, accounts)
+            Assert.Empty(_shown)
+        End Using
+    End Sub
+
     <Fact>
     Public Sub SameRowCannotBeRegisteredAsATemplateTwice()
         Using form As BB01Form = OpenJournal()
