@@ -208,6 +208,28 @@ Public Class JournalScreensTests
     End Sub
 
     <Fact>
+    Public Sub RowSavedAfterASearchKeepsTheSearchedList()
+        AddVouchers({#6/5/2019#, "売上"})
+        Using form As BB01Form = OpenJournal()
+            FillRow(form, 1, "6", "704", "3000", "100", "電話")
+            Click(form, "BtnEnter")
+        End Using
+        '検索条件（FB01）で通信費の仕訳に絞った後（F11 が残すセッション）
+        Dim conditions As New FB01List With {.KjKmkCodeStart = "704", .KjKmkCodeEnd = "704", .KsSwkSelect = "1", .TkyoSelectAll = True, .TkyoSelectJken = "1"}
+        BRASession.SetAttribute("NCJ.IF_FB01List", conditions)
+        BRASession.SetAttribute("NCJ.IF_SbrkmzmSwkTbl", New FB01FLayer().SearchAllSwkDateList(conditions, #1/1/2019#, #12/31/2019#, Nothing))
+        BRASession.SetAttribute("NCJ.IF_SwkHenshumotoFlg", 0)
+        Using form As BB01Form = OpenJournal()
+            Dim grid As GcMultiRow = Ctl(Of GcMultiRow)(form, "TblSwkList")
+            Assert.Equal({"電話", ""}, grid.Rows.Select(Function(r) CStr(r.Cells("TbcTkyMei").Value)).ToArray())
+            FillRow(form, 1, "7", "704", "4000", "100", "電話２")
+            Click(form, "BtnEnter")
+            Assert.Equal({"電話", "電話２", ""}, grid.Rows.Select(Function(r) CStr(r.Cells("TbcTkyMei").Value)).ToArray())
+        End Using
+        Assert.Equal(3, ReadSwk().Count)
+    End Sub
+
+    <Fact>
     Public Sub AccountLookupCanShowOnlyAccountsInUse()
         AddVouchers({#6/5/2019#, "売上"})
         '総勘定元帳（BG01）と同じく、科目と仕訳をセッションに読んでから開く

@@ -128,7 +128,8 @@ Partial Public Class BB01Form
                 Dim selFb01List As FB01List = CType(BRASession.GetAttribute("NCJ.IF_FB01List"), FB01List)
 
                 Dim swkFLayer As New FB01FLayer
-                Me._swkList = swkFLayer.SearchAllSwkDateList(selFb01List, Convert.ToDateTime(_khnjhTbl.Kaiszndksete_date), Convert.ToDateTime(_khnjhTbl.Kaikkknend_date), Me._khnjhTbl)
+                '表示中の期間（検索条件の期間）で検索し直す
+                Me._swkList = swkFLayer.SearchAllSwkDateList(selFb01List, _stkkFrom, _stkkTo, Me._khnjhTbl)
 
                 BRASession.SetAttribute("NCJ.IF_SbrkmzmSwkTbl", Me._swkList)
             End If
