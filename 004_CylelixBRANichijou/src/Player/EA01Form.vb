@@ -955,7 +955,7 @@ C05:
                     tmp = New FileKhInfoData()
                     tmp.Sishksn_date = File.GetLastWriteTime(fName)
                     ' ファイル名を設定
-                    tmp.File_mei = fName.Substring(fName.LastIndexOf("\") + 1)
+                    tmp.File_mei = Path.GetFileName(fName)
                     ' フォルダパスを設定
                     tmp.File_path = fName.Substring(0, fName.Length - tmp.File_mei.Length - 1)
                     _fileKhInfoList.Add(tmp)
