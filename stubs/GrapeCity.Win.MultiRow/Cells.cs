@@ -67,10 +67,12 @@ namespace GrapeCity.Win.MultiRow
             set { Size = new Size(value, Size.Height); }
         }
 
-        /// <summary>The value exactly as it was set; a change raises CellValueChanged on a grid row.</summary>
+        internal virtual object ComputedValue(object stored) { return stored; }
+
+        /// <summary>The value exactly as it was set (a summary cell's is its total); a change raises CellValueChanged on a grid row.</summary>
         public object Value
         {
-            get { return _value; }
+            get { return ComputedValue(_value); }
             set
             {
                 object old = _value;
@@ -94,7 +96,7 @@ namespace GrapeCity.Win.MultiRow
         /// <summary>The value as it is shown: formatted by the style's Format where the value takes one.</summary>
         public virtual object FormattedValue
         {
-            get { return FormatValue(_value); }
+            get { return FormatValue(Value); }
         }
 
         public string DisplayText
@@ -260,23 +262,21 @@ namespace GrapeCity.Win.MultiRow
         public SummaryCell() { ReadOnly = true; }
         public MathStatistics Calculation { get; set; }
 
-        public override object FormattedValue
+        /// <summary>The total of the calculated cell over the grid's rows.</summary>
+        internal override object ComputedValue(object stored)
         {
-            get
+            var g = Grid;
+            if (g == null || Calculation == null || string.IsNullOrEmpty(Calculation.CellName)) return stored;
+            decimal sum = 0;
+            foreach (Row row in g.Rows)
             {
-                var g = Grid;
-                if (g == null || Calculation == null || string.IsNullOrEmpty(Calculation.CellName)) return FormatValue(Value);
-                decimal sum = 0;
-                foreach (Row row in g.Rows)
-                {
-                    Cell c = row.Cells.Find(Calculation.CellName);
-                    decimal d;
-                    if (c != null && c.Value != null
-                        && decimal.TryParse(Convert.ToString(c.Value, CultureInfo.CurrentCulture), NumberStyles.Number, CultureInfo.CurrentCulture, out d))
-                        sum += d;
-                }
-                return FormatValue(sum);
+                Cell c = row.Cells.Find(Calculation.CellName);
+                decimal d;
+                if (c != null && c.Value != null
+                    && decimal.TryParse(Convert.ToString(c.Value, CultureInfo.CurrentCulture), NumberStyles.Number, CultureInfo.CurrentCulture, out d))
+                    sum += d;
             }
+            return sum;
         }
     }
 

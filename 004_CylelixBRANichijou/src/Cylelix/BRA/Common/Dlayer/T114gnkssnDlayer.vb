@@ -35,10 +35,10 @@ Namespace Global.Cylelix.BRA.Common.Dlayer
         End Function
 
         ''' <summary>
-        ''' 仕訳登録有無区分が一致し本年分償却額が指定額以外の資産を登録番号順に取得する
+        ''' 仕訳登録有無区分が指定以外で本年分償却額が指定額以外の資産を登録番号順に取得する
         ''' </summary>
         Public Function SelectT114gnkssn03List(ByVal p As T114gnkssnDLayer_SelectT114gnkssn03ListIn) As T114gnkssnDlayer_SelectT114gnkssn03ListOut
-            Return New T114gnkssnDlayer_SelectT114gnkssn03ListOut With {.T114_gnkssnlist = SelectList("Swk_trk_umu_kbn = @p0 AND Hnnbn_shkyk_gk_kngk <> @p1", "Trk_no", {p.Swk_trk_umu_kbn, p.Hnnbn_shkyk_gk_kngk})}
+            Return New T114gnkssnDlayer_SelectT114gnkssn03ListOut With {.T114_gnkssnlist = SelectList("Swk_trk_umu_kbn <> @p0 AND Hnnbn_shkyk_gk_kngk <> @p1", "Trk_no", {p.Swk_trk_umu_kbn, p.Hnnbn_shkyk_gk_kngk})}
         End Function
 
         ''' <summary>
