@@ -196,8 +196,8 @@ Namespace Global.Cylelix.BRA.Common.Common
         Public Property swkarino_no As Object
         Public Property Dnpy_eda_no As Object
         Public Property Kizu_flg As Integer
-        Public Property Pcs_cls As Object = BRACommonConst.PCS_CLS_CHU
-        Public Property Pcs_flg As Boolean = BRACommonConst.PCS_FLG_SAKUSEI
+        Public Property Pcs_cls As Object = CommonConst.PCS_CLS_CHU
+        Public Property Pcs_flg As Boolean = CommonConst.PCS_FLG_SAKUSEI
         Public Property Tantos_cd As String
         Public Property last_high_dnpy_sub_no As Object
         Public Property last_med_dnpy_sub_no As Object
