@@ -160,9 +160,7 @@ Namespace Global.Cylelix.BRA.Common.Dlayer
                     Dim cols As List(Of String) = MappedColumns().Where(Function(c) Not IsGeneratedKey(entity, c)).ToList()
                     Dim sql As String = "INSERT INTO " & TableName & " (" & String.Join(", ", cols) & ") VALUES (" &
                         String.Join(", ", cols.Select(Function(c, i) "@p" & i)) & ")"
-                    Dim n As Integer = Execute(sql, cols.Select(Function(c) GetValue(entity, c)).ToArray())
-                    RememberKeys(entity)
-                    Return n
+                    Return Execute(sql, cols.Select(Function(c) GetValue(entity, c)).ToArray())
                 End Function)
         End Sub
 
@@ -186,7 +184,10 @@ Namespace Global.Cylelix.BRA.Common.Dlayer
                         String.Join(", ", cols.Select(Function(c, i) c & " = @p" & i)) &
                         If(conds.Count = 0, "", " WHERE " & String.Join(" AND ", conds))
                     Dim n As Integer = Execute(sql, values.ToArray())
-                    RememberKeys(entity)
+                    ' 読み込んだ行だけキーを覚え直す（使い回される新しいエンティティは毎回そのキーで特定する）
+                    If original IsNot Nothing Then
+                        RememberKeys(entity)
+                    End If
                     Return n
                 End Function)
         End Sub
