@@ -136,7 +136,7 @@ Namespace Player
 						' frees the previous iteration's file.
 						_sdfComFLayer.CloseKkSdfFile(CON_PGID, nowIdxDao, _khnjhTbl)
 						'２次対象
-						Dim relativePath As String = Me._sdfComFLayer.GetMasterRelativePath(IB01Dao.AbsolutePath)
+						Dim relativePath As String = Me._sdfComFLayer.GetMasterRelativePath(IB01Dao.AbsolutePath, False)
 
 						'昭和２年以前のデータの場合
 						If IB01Dao.HtFlg = True Then
