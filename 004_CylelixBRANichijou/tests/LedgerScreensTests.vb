@@ -1,0 +1,395 @@
+Imports System.IO
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports Xunit
+Imports GrapeCity.Win.MultiRow
+Imports Cylelix.BRA.Common.Common
+Imports Cylelix.BRA.Common.Dlayer
+Imports Cylelix.BRA.Common.Player.UserContorl
+Imports Cylelix.BRA.Nichijou.Common
+Imports Cylelix.BRA.Nichijou.Flayer
+Imports Cylelix.BRA.Nichijou.Player
+
+''' <summary>
+''' 元帳（issue 16）：総勘定元帳 BG01、出納帳 BC01、検索条件 FB01、期間 FK01 の仕事を、メニューと同じく画面を開いて確かめる。
+''' データファイルは AA01 で作り、伝票はプログラムの仕訳登録（NichijouCommonFLayer.InsertSwk）で入れる。
+''' </summary>
+Public Class LedgerScreensTests
+    Implements IDisposable
+
+    Private ReadOnly _dir As String
+    Private ReadOnly _cwd As String
+    ''' <summary>表示されたメッセージ</summary>
+    Private ReadOnly _shown As New List(Of String)
+    ''' <summary>メッセージボックス以外に開いた画面を受け取る</summary>
+    Private _onForm As Action(Of Form)
+    ''' <summary>メニューの代わりの MDI の親（HA01 はまだビルドに入っていない）</summary>
+    Private _menu As Form
+    ''' <summary>入れ子になった Drive の深さ</summary>
+    Private _depth As Integer
+    ''' <summary>_onForm に渡した画面（一度だけ渡す）</summary>
+    Private ReadOnly _handled As New HashSet(Of Form)
+
+    Public Sub New()
+        _dir = Path.Combine(Path.GetTempPath(), "bra004-ledger-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(_dir)
+        _cwd = Environment.CurrentDirectory
+        Dim bin As String = AppDomain.CurrentDomain.BaseDirectory
+        Directory.CreateDirectory(Path.Combine(_dir, "CONF"))
+        For Each f As String In Directory.GetFiles(Path.Combine(bin, "CONF"))
+            File.Copy(f, Path.Combine(_dir, "CONF", Path.GetFileName(f)))
+        Next
+        Environment.CurrentDirectory = _dir
+        UserInfo.UserDirPath = _dir
+        UserInfo.UserId = "TEST"
+        Directory.CreateDirectory(Path.Combine(_dir, "SYS", "CONF"))
+        Directory.CreateDirectory(Path.Combine(_dir, "SYS", "SAVEDATA"))
+        Directory.CreateDirectory(Path.Combine(_dir, "USER", "DATA"))
+        SdfTemplate.CreateIfMissing(BRAUserXml.GetUserXml().TemplateFilePath, UserInfo.IdxSdfFilePath)
+        BRASession.RemoveAll()
+        Environment.SetEnvironmentVariable("BRA_REPORT_DIR", Path.Combine(_dir, "report"))
+        ' 利用者の環境（日本語）の日付の読み方
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ja-JP")
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        If _menu IsNot Nothing Then
+            For Each child As Form In _menu.MdiChildren
+                child.Dispose()
+            Next
+            _menu.Dispose()
+        End If
+        BRASession.RemoveAll()
+        DBConnection.CloseDB()
+        Environment.SetEnvironmentVariable("BRA_REPORT_DIR", Nothing)
+        Environment.CurrentDirectory = _cwd
+        Try
+            Directory.Delete(_dir, True)
+        Catch ex As IOException
+        End Try
+    End Sub
+
+#Region "jobs"
+    <Fact>
+    Public Sub LedgerOfAnAccountShowsItsEntriesWithRunningBalance()
+        CreateDataFileWithVouchers()
+
+        Dim bg01 As BG01Form = OpenBG01("100")
+
+        Assert.Equal({"開始残高", "売上", "仕入", "売上"}, Column(bg01, "TbcTkyMei"))
+        Assert.Equal({"", "売上（収入）金額", "仕入金額", "売上（収入）金額"}, Column(bg01, "LbcKmkMei"))
+        Assert.Equal({"", "10,000", "", "5,000"}, Column(bg01, "TbcKrktMoney"))
+        Assert.Equal({"", "", "3,000", ""}, Column(bg01, "TbcKsktMoney"))
+        Assert.Equal({"50,000", "60,000", "57,000", "62,000"}, Column(bg01, "LbcSshkZndk"))
+        Assert.Equal("3", FooterValue(bg01, "LbcDenpsu"))
+        Assert.Equal("15,000", FooterValue(bg01, "LbcTotalKrktMoney"))
+        Assert.Equal("3,000", FooterValue(bg01, "LbcTotalKsktMoney"))
+        Assert.Empty(_shown)
+    End Sub
+
+    <Fact>
+    Public Sub LedgerOfALaterPeriodStartsFromTheBalanceBroughtForward()
+        CreateDataFileWithVouchers()
+        Dim bg01 As BG01Form = OpenBG01("100")
+
+        _onForm = Sub(fk01)
+                      Ctl(Of Control)(fk01, "TxtSntuKknStrM").Text = "2"
+                      Ctl(Of Control)(fk01, "TxtSntuKknStrD").Text = "1"
+                      Click(fk01, "BtnEnter")
+                  End Sub
+        Click(bg01, "BtnSetteiKikan")
+        _onForm = Nothing
+
+        Assert.Equal("2020/2/1～2020/12/31", bg01.TxtSetteiKikan.Text)
+        Assert.Equal({"前期繰越", "売上"}, Column(bg01, "TbcTkyMei"))
+        Assert.Equal({"57,000", "62,000"}, Column(bg01, "LbcSshkZndk"))
+        Assert.Empty(_shown)
+    End Sub
+
+    <Fact>
+    Public Sub CashBookTakesAnEntry()
+        CreateDataFileWithVouchers()
+        AddSubAccount("100", "001", "手元現金")
+        AddSubAccount("400", "001", "店頭売上")
+
+        Dim bc01 As BC01Form = OpenBC01("Btn22_1BC01")
+        Dim newRow As Integer = bc01.TblSkjmtList.RowCount - 1
+        SetCell(bc01, newRow, "TbcDenpdateMonth", "3")
+        SetCell(bc01, newRow, "TbcDenpdateDay", "10")
+        SetCell(bc01, newRow, "CmcKmkCd", "400")
+        SetCell(bc01, newRow, "TbcHjKmkCd", "001")
+        SetCell(bc01, newRow, "TbcTkyMei", "現金売上")
+        SetCell(bc01, newRow, "TbcKrktMoney", "8000")
+        Click(bc01, "BtnEnter")
+        Assert.Empty(_shown)
+
+        Dim saved As T001_swk = New NichijouCommonFLayer().SearchSwkList(#1/1/2020#, #12/31/2020#, "TEST").Single(Function(s) s.Tky_mei = "現金売上")
+        Assert.Equal(#3/10/2020#, saved.Denp_date)
+        Assert.Equal({"100", "001", "400", "001"}, {saved.Krkt_kmk_cd, saved.Krkt_hj_kmk_cd, saved.Kskt_kmk_cd, saved.Kskt_hj_kmk_cd})
+        Assert.Equal(8000D, saved.Krkt_kmk_kngk.Value)
+        Assert.Contains("現金売上", Column(bc01, "TbcTkyMei"))
+        Assert.Empty(_shown)
+    End Sub
+
+    <Fact>
+    Public Sub SearchByAccountAndPeriodNarrowsTheLedger()
+        CreateDataFileWithVouchers()
+        Dim bg01 As BG01Form = OpenBG01("100")
+
+        _onForm = Sub(fb01)
+                      Ctl(Of Control)(fb01, "TxtKkStartMonth").Text = "2"
+                      Ctl(Of Control)(fb01, "TxtKkStartDay").Text = "1"
+                      Ctl(Of Control)(fb01, "TxtKjKmkCodeStart").Text = "400"
+                      Ctl(Of Control)(fb01, "TxtKjKmkCodeEnd").Text = "400"
+                      Click(fb01, "BtnEnter")
+                  End Sub
+        Click(bg01, "BtnF11")
+        _onForm = Nothing
+
+        Assert.Equal({"開始残高", "売上"}, Column(bg01, "TbcTkyMei"))
+        Assert.Equal({"", "5"}, Column(bg01, "TbcDenpdateDay"))
+        Dim kept As FB01List = DirectCast(BRASession.GetAttribute("NCJ.IF_FB01List"), FB01List)
+        Assert.Equal({"400", "400"}, {kept.KjKmkCodeStart, kept.KjKmkCodeEnd})
+        Assert.Empty(_shown)
+    End Sub
+
+    <Fact>
+    Public Sub SearchPeriodEnteredBackwardsIsRefusedWithItsMessage()
+        CreateDataFileWithVouchers()
+        Dim bg01 As BG01Form = OpenBG01("100")
+
+        Dim stillOpen As Boolean = False
+        _onForm = Sub(fb01)
+                      Ctl(Of Control)(fb01, "TxtKkStartMonth").Text = "3"
+                      Ctl(Of Control)(fb01, "TxtKkStartDay").Text = "1"
+                      Ctl(Of Control)(fb01, "TxtKkEndMonth").Text = "2"
+                      Ctl(Of Control)(fb01, "TxtKkEndDay").Text = "1"
+                      Click(fb01, "BtnEnter")
+                      stillOpen = fb01.Visible
+                      Click(fb01, "BtnEsc")
+                  End Sub
+        Click(bg01, "BtnF11")
+        _onForm = Nothing
+
+        Assert.Contains("範囲指定が正しくありません", Assert.Single(_shown))
+        Assert.True(stillOpen)
+        Assert.False(DirectCast(BRASession.GetAttribute("NCJ.IF_SelectFlag"), Boolean))
+        Assert.Equal(4, bg01.TblSkjmtList.RowCount)
+    End Sub
+
+    <Fact>
+    Public Sub LedgerPrintsToTheReportFile()
+        CreateDataFileWithVouchers()
+        Dim bg01 As BG01Form = OpenBG01("100")
+
+        _onForm = Sub(ff01) Click(ff01, "BtnPrint")
+        Click(bg01, "BtnF1")
+        _onForm = Nothing
+
+        Assert.Empty(_shown)
+        Dim text As String = File.ReadAllText(Directory.GetFiles(Path.Combine(_dir, "report"), "PAB01Report*.txt").Single())
+        Assert.Contains("[Header] TxtPrintTitle=《 総勘定元帳 》", text, StringComparison.OrdinalIgnoreCase)
+        Assert.Contains("開　始　残　高", text)
+        Assert.Contains("TkyuJoub=仕入" & vbTab & "TkyuKb=" & vbTab & "KrktKngk=" & vbTab & "KrktZikbnMi=" & vbTab & "KsktKngk=3,000", text)
+        Assert.Contains("SshkZndk=62,000", text)
+    End Sub
+#End Region
+
+#Region "helpers"
+    ''' <summary>
+    ''' AA01 で新しいデータファイル（2020年）を作り、現金の開始残高 50,000 を設定して、現金の伝票を3枚入れる：
+    ''' 1/10 売上 10,000（現金／売上）、1/20 仕入 3,000（仕入／現金）、2/5 売上 5,000（現金／売上）、
+    ''' ほかに現金を使わない 1/15 の伝票（普通預金／売上 2,000）。
+    ''' </summary>
+    Private Sub CreateDataFileWithVouchers()
+        BRASession.SetAttribute("NCJ.IF_GamenID", "IT01")
+        Using form As New AA01Form()
+            Drive(Sub() form.Show())
+            form.TxtJgynusiMei.Text = "山田太郎"
+            form.TxtJgyshoMei.Text = "山田商店"
+            form.TxtKaikNend.Text = "2020"
+            _onForm = Sub(f)
+                          If TypeOf f Is AA02Form Then
+                              Ctl(Of Button)(f, "BtnConfirm").PerformClick()
+                          End If
+                      End Sub
+            Click(form, "BtnEnter")
+            _onForm = Nothing
+        End Using
+        'TEMP（マスタデータの不足分：入力ロック、科目区分の見出しの業種、表示順と検索条件のコード）
+        Execute("INSERT INTO T009_nyryklock(nyryklock_flg, sishksn_date) VALUES (0, '2019-10-01')")
+        Execute("UPDATE T002_knjkmk SET kurors_flg = 1, srvc_flg = 1, siz_flg = 1, knchk_flg = 1, inshk_flg = 1, rbyo_flg = 1, " &
+                "unso_flg = 1, fdsnchnti_flg = 1, nogy_flg = 1, othe_flg = 1 WHERE kmk_cd = '   '")
+        For Each code As String In {"'010', '1    ', '日付順'", "'010', '2    ', '伝票番号順'",
+                                    "'D38', '1    ', '含む'", "'D38', '2    ', '含まない'",
+                                    "'D53', '1    ', '借方・貸方'", "'D53', '2    ', '借方'", "'D53', '3    ', '貸方'",
+                                    "'D64', '1    ', '借方・貸方'", "'D64', '2    ', '借方'", "'D64', '3    ', '貸方'",
+                                    "'D69', '1    ', 'を含む'", "'D69', '2    ', 'で始まる'", "'D69', '3    ', 'で終わる'", "'D69', '4    ', 'と一致する'"}
+            Execute("INSERT INTO T006_cd(code_kbn, in_cd, out_cd) VALUES (" & code & ")")
+        Next
+        Dim flayer As New NichijouCommonFLayer()
+        Dim khnjh As T000_khnjh = flayer.GetKhnjh("TEST")
+        ' 開始残高の設定（AC01 の登録と同じ）：現金 50,000、設定日 1/1
+        Dim cash As T002_knjkmk = New T002knjkmkDLayer("TEST").SelectT002knjkmk37List().T002_knjkmklist.Single(Function(k) k.Kmk_cd = "100" AndAlso k.Hj_kmk_cd = "   ")
+        cash.Krkt_kaiszndk_kngk = 50000
+        Call New AC01FLayer().UpdateKaishizan(New List(Of T002_knjkmk) From {cash}, khnjh, #1/1/2020#)
+        khnjh = flayer.GetKhnjh("TEST")
+        flayer.InsertSwk(khnjh, New List(Of T001_swk) From {
+            Swk(#1/10/2020#, "100", "400", 10000, "売上"),
+            Swk(#1/15/2020#, "102", "400", 2000, "振込"),
+            Swk(#1/20/2020#, "601", "100", 3000, "仕入"),
+            Swk(#2/5/2020#, "100", "400", 5000, "売上")})
+    End Sub
+
+    Private Shared Function Swk(denpDate As Date, krkt As String, kskt As String, kngk As Decimal, tky As String) As T001_swk
+        Return New T001_swk With {
+            .Denp_date = denpDate, .Krkt_kmk_cd = krkt, .Krkt_hj_kmk_cd = "   ", .Kskt_kmk_cd = kskt, .Kskt_hj_kmk_cd = "   ",
+            .Krkt_kmk_kngk = kngk, .Kskt_kmk_kngk = kngk, .Tky_mei = tky}
+    End Function
+
+    ''' <summary>
+    ''' メニュー（HA01）が画面を開く時と同じ用意をする：MDI の親を NCJ.IF_PARENT_Form に置き、開いたデータファイルの
+    ''' コード表（IB01FLayer.CdTbl）と勘定科目・仕訳（GetSwkLockKnjkmk）をセッションに読む。
+    ''' </summary>
+    Private Sub OpenMenu()
+        _menu = New Form With {.IsMdiContainer = True}
+        BRASession.SetAttribute("NCJ.IF_PARENT_Form", _menu)
+        BRASession.SetAttribute("NCJ.IF_GamenID", "HA01")
+        Drive(Sub() _menu.Show())
+        Dim cdTbl As List(Of T006_cd) = New IB01FLayer("HA01").CdTbl
+        Call New NichijouCommonPLayer().GetSwkLockKnjkmk(_menu, "HA01")
+    End Sub
+
+    ''' <summary>メニューの税区分（HA01.CreateZeikubunCodeCollection と同じ）</summary>
+    Private Shared Function ZeikubunCodes() As SortedZeikubunCodeCollection
+        Dim flayer As New NichijouCommonFLayer()
+        Dim khnjh As T000_khnjh = flayer.GetKhnjh(Nothing)
+        flayer.InitializeShohizei10pc(khnjh)
+        Return New SortedZeikubunCodeCollection(khnjh, flayer.GetT014税区分制御List())
+    End Function
+
+    ''' <summary>メニューの子画面として表示する</summary>
+    Private Sub ShowChild(child As Form)
+        child.MdiParent = _menu
+        child.WindowState = FormWindowState.Maximized
+        Drive(Sub() child.Show())
+    End Sub
+
+    ''' <summary>総勘定元帳をメニューと同じく開き（Init で科目参照 FG02 から科目を選ぶ）、表示する</summary>
+    Private Function OpenBG01(kmkCd As String) As BG01Form
+        OpenMenu()
+        Dim bg01 As New BG01Form(ZeikubunCodes())
+        _onForm = Sub(f) PickAccount(f, kmkCd)
+        Dim chosen As Boolean = False
+        Drive(Sub() chosen = bg01.Init())
+        _onForm = Nothing
+        Assert.True(chosen)
+        ShowChild(bg01)
+        Return bg01
+    End Function
+
+    ''' <summary>出納帳をメニューのボタン（NCJ.IF_BC01ButtonKbnFlag にボタン名）と同じく開く</summary>
+    Private Function OpenBC01(buttonName As String) As BC01Form
+        OpenMenu()
+        BRASession.SetAttribute("NCJ.IF_BC01ButtonKbnFlag", buttonName)
+        Dim bc01 As New BC01Form(ZeikubunCodes())
+        ShowChild(bc01)
+        Return bc01
+    End Function
+
+    ''' <summary>補助科目を作る（AB03 の登録と同じ）</summary>
+    Private Shared Sub AddSubAccount(kmkCd As String, hjKmkCd As String, name As String)
+        Dim parent As T002_knjkmk = New T002knjkmkDLayer("TEST").SelectT002knjkmk37List().T002_knjkmklist.Single(Function(k) k.Kmk_cd = kmkCd AndAlso k.Hj_kmk_cd = "   ")
+        Call New AB03FLayer().UpdateHjkmk("1", New T002_knjkmk With {
+            .Kmk_main_cd = parent.Kmk_main_cd, .Kmk_sub_cd = parent.Kmk_sub_cd, .Kmk_cd = kmkCd, .Hj_kmk_cd = hjKmkCd, .Kmk_mei = name,
+            .Fsk_kbn = parent.Fsk_kbn, .Hj_kbn = parent.Hj_kbn, .Hj_kmk_umu_kbn = 2})
+    End Sub
+
+    ''' <summary>元帳のセルに値を入れる（行は入力の行に移ってから）</summary>
+    Private Shared Sub SetCell(bg01 As BG01Form, rowIndex As Integer, cellName As String, value As String)
+        bg01.TblSkjmtList.CurrentCellPosition = New CellPosition(rowIndex, cellName)
+        bg01.TblSkjmtList.Rows(rowIndex).Cells(cellName).Value = value
+    End Sub
+
+    ''' <summary>科目参照（FG02）の一覧で科目の行を選んで確定する</summary>
+    Private Sub PickAccount(fg02 As Form, kmkCd As String)
+        Dim grid As GcMultiRow = Ctl(Of GcMultiRow)(fg02, "TblKmkList")
+        For Each row As Row In grid.Rows
+            Dim kmk As T002_knjkmk = DirectCast(row.Tag, FG02MultiRowTagInfo).CurrentKmk
+            If kmk.Kmk_cd = kmkCd AndAlso kmk.Hj_kmk_cd = "   " Then
+                row.Visible = True
+                row.Selected = True
+            Else
+                row.Selected = False
+            End If
+        Next
+        Click(fg02, "BtnEnter")
+    End Sub
+
+    ''' <summary>元帳の各行のセルの値（表示の文字列）</summary>
+    Private Shared Function Column(bg01 As BG01Form, cellName As String) As String()
+        Return bg01.TblSkjmtList.Rows.Cast(Of Row)().Select(Function(r) If(r.Cells(cellName).Value, "").ToString()).ToArray()
+    End Function
+
+    Private Shared Function FooterValue(bg01 As BG01Form, cellName As String) As String
+        Return If(bg01.TblSkjmtList.ColumnFooters.First().Cells(cellName).Value, "").ToString()
+    End Function
+
+    Private Shared Sub Execute(sql As String)
+        Using command = DBConnection.GetConnection().CreateCommand()
+            command.CommandText = sql
+            command.ExecuteNonQuery()
+        End Using
+    End Sub
+
+    Private Shared Function Ctl(Of T As Control)(form As Form, name As String) As T
+        Return DirectCast(form.Controls.Find(name, True).First(), T)
+    End Function
+
+    ''' <summary>ボタンを押す（開いたメッセージボックスには Yes と答え、他の画面は _onForm に渡す）</summary>
+    Private Sub Click(form As Form, name As String)
+        Dim button As Control = form.Controls.Find(name, True).First()
+        If TypeOf button Is BRAButton Then
+            Drive(Sub() DirectCast(button, BRAButton).PerformClick(button, EventArgs.Empty))
+        Else
+            Drive(Sub() DirectCast(button, Button).PerformClick())
+        End If
+    End Sub
+
+    Private Sub Drive(action As Action)
+        Dim timer As New Timer With {.Interval = 100}
+        _depth += 1
+        Dim depth As Integer = _depth
+        AddHandler timer.Tick,
+            Sub(s, e)
+                ' 画面を操作中の内側の Drive だけが答える
+                If depth <> _depth Then
+                    Return
+                End If
+                For Each f As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Visible).ToArray()
+                    Dim text As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+                    If text IsNot Nothing Then
+                        _shown.Add(CStr(text.GetValue(f)))
+                        f.DialogResult = DialogResult.Yes
+                        Return
+                    End If
+                Next
+                For Each f As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Visible AndAlso x.Modal).ToArray()
+                    If _onForm IsNot Nothing AndAlso _handled.Add(f) Then
+                        Dim opened As Form = f
+                        opened.BeginInvoke(Sub() _onForm(opened))
+                    End If
+                Next
+            End Sub
+        timer.Start()
+        Try
+            action()
+        Finally
+            timer.Stop()
+            timer.Dispose()
+            _depth -= 1
+        End Try
+    End Sub
+#End Region
+
+End Class
