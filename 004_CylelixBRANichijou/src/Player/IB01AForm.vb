@@ -302,7 +302,7 @@ Public Class IB01AForm
                         If _editionCheck.GetSecretariatNetEdition Then
                             System.IO.File.Delete(sSdfFilePath)
                         Else
-                            My.Computer.FileSystem.DeleteFile(sSdfFilePath, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.SendToRecycleBin)
+                            FileIO.FileSystem.DeleteFile(sSdfFilePath, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.SendToRecycleBin)
                         End If
                     End If
 
