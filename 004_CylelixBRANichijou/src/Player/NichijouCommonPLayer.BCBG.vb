@@ -119,6 +119,7 @@ Namespace Player
             multiRow.Rows(rowInd).Tag = tag
             multiRow.Rows(rowInd).ReadOnly = True
             multiRow.Rows(rowInd).Selectable = False
+            multiRow.Rows(rowInd).Selected = False
         End Sub
 
         ''' <summary>
