@@ -216,8 +216,7 @@ Public Class LedgerScreensTests
             Click(form, "BtnEnter")
             _onForm = Nothing
         End Using
-        'TEMP（マスタデータの不足分：入力ロック、科目区分の見出しの業種、表示順と検索条件のコード）
-        Execute("INSERT INTO T009_nyryklock(nyryklock_flg, sishksn_date) VALUES (0, '2019-10-01')")
+        'TEMP（マスタデータの不足分：科目区分の見出しの業種、表示順と検索条件のコード）
         Execute("UPDATE T002_knjkmk SET kurors_flg = 1, srvc_flg = 1, siz_flg = 1, knchk_flg = 1, inshk_flg = 1, rbyo_flg = 1, " &
                 "unso_flg = 1, fdsnchnti_flg = 1, nogy_flg = 1, othe_flg = 1 WHERE kmk_cd = '   '")
         For Each code As String In {"'010', '1    ', '日付順'", "'010', '2    ', '伝票番号順'",
