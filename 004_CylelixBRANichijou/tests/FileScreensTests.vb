@@ -188,6 +188,65 @@ Public Class FileScreensTests
     End Sub
 
     <Fact>
+    Public Sub AnIndexRowAndItsDataFileAreDeleted()
+        CreateDataFile("山田太郎", "2020")
+        Dim idx As T500_idx = DirectCast(BRASession.GetAttribute("NCJ.IF_IdxTbl"), T500_idx)
+        Dim other As String = Path.Combine(_dir, "USER", "DATA", "2020_鈴木_A_1.sdf")
+        File.Copy(Path.Combine(_dir, "USER", "DATA", idx.File_mei), other)
+        AddIndexRow(idx, "2020_鈴木_A_1.sdf", False, "鈴木一郎")
+
+        Using ec01 As New EC01Form()
+            Drive(Sub() ec01.Show())
+            _onForm = Sub(f)
+                          Tick(f, "鈴木一郎")
+                          Click(f, "BtnSakujyo")
+                          Click(f, "BtnClose")
+                      End Sub
+            Click(ec01, "BtnTaishouList1")
+            _onForm = Nothing
+        End Using
+
+        Assert.DoesNotContain(New SdfFileCommonFLayer().SearchT500IdxAll("TEST"), Function(i) i.File_mei = "2020_鈴木_A_1.sdf")
+        Assert.False(File.Exists(other))
+        Assert.True(File.Exists(Path.Combine(_dir, "USER", "DATA", idx.File_mei)))
+        Assert.Contains(BRAMessageCatalog.GetMessage("ECM003I"), _shown)
+    End Sub
+
+    <Fact>
+    Public Sub OrganisationCodeAndRemarksAreChanged()
+        CreateDataFile("山田太郎", "2020")
+        Dim idx As T500_idx = DirectCast(BRASession.GetAttribute("NCJ.IF_IdxTbl"), T500_idx)
+        For Each name As String In {"鈴木", "佐藤"}
+            File.Copy(Path.Combine(_dir, "USER", "DATA", idx.File_mei), Path.Combine(_dir, "USER", "DATA", "2020_" & name & "_A_1.sdf"))
+        Next
+        AddIndexRow(idx, "2020_鈴木_A_1.sdf", False, "鈴木一郎", "00000001")
+        AddIndexRow(idx, "2020_佐藤_A_1.sdf", False, "佐藤花子", "00000002")
+
+        Dim choices As Object = Nothing
+        Using ec01 As New EC01Form()
+            Drive(Sub() ec01.Show())
+            _onForm = Sub(f)
+                          Dim row As GrapeCity.Win.MultiRow.Row = Tick(f, "鈴木一郎")
+                          choices = DirectCast(row.Cells("CbcSskCd"), GrapeCity.Win.MultiRow.ComboBoxCell).DataSource
+                          row.Cells("CbcSskCd").Value = "00000002"
+                          row.Cells("TxtBk").Value = "確認済"
+                          Click(f, "BtnKoshin")
+                          Click(f, "BtnClose")
+                      End Sub
+            Click(ec01, "BtnTaishouList4")
+            _onForm = Nothing
+        End Using
+
+        '組織コードの選択肢は、インデックスにある組織コードと空
+        Assert.Equal({"", "00000001", "00000002"}, DirectCast(choices, List(Of String)))
+        Dim changed As T500_idx = New SdfFileCommonFLayer().SearchT500IdxAll("TEST").Single(Function(i) i.File_mei = "2020_鈴木_A_1.sdf")
+        Assert.Equal("00000002", changed.Ssk_cd)
+        Assert.Equal("確認済", changed.Bk_mei)
+        Assert.Equal("00000002", OldKhnjh(changed).Hnnendz_kbn_mei)
+        Assert.Contains(BRAMessageCatalog.GetMessage("ECM014I"), _shown)
+    End Sub
+
+    <Fact>
     Public Sub AnUnreachableIndexServerGivesItsMessageAndNothingIsSaved()
         Dim before As String = BRAUserXml.GetUserXml().IndexFolder
         Using ef01 As New EF01Form()
@@ -309,8 +368,8 @@ Public Class FileScreensTests
     End Sub
 
     ''' <summary>開いているデータのインデックスを写して、別のファイルの行を足す</summary>
-    Private Shared Sub AddIndexRow(idx As T500_idx, fileName As String, inUse As Boolean)
-        Dim row As New T500_idx With {.Trkm_mei = idx.Trkm_mei, .File_mei = fileName, .Kain_no = idx.Kain_no, .Jgynusi_mei = idx.Jgynusi_mei,
+    Private Shared Sub AddIndexRow(idx As T500_idx, fileName As String, inUse As Boolean, Optional owner As String = Nothing, Optional sskCd As String = Nothing)
+        Dim row As New T500_idx With {.Trkm_mei = idx.Trkm_mei, .File_mei = fileName, .Kain_no = idx.Kain_no, .Jgynusi_mei = If(owner, idx.Jgynusi_mei), .Ssk_cd = sskCd,
                                       .Gysh_kbn = idx.Gysh_kbn, .Kaik_nend = idx.Kaik_nend, .Ht_flg = inUse, .Ksn_cnt = 0,
                                       .Ver_cd = idx.Ver_cd, .Sishksn_date = DateTime.Now, .Sishksnusr_mei = "TEST"}
         Call New SdfFileCommonFLayer().InsertT500Idx("TEST", row)
@@ -387,6 +446,17 @@ Public Class FileScreensTests
             command.ExecuteNonQuery()
         End Using
     End Sub
+
+    ''' <summary>保守の一覧で、事業主名の行に選択の印を付ける</summary>
+    Private Shared Function Tick(form As Form, owner As String) As GrapeCity.Win.MultiRow.Row
+        For Each row As GrapeCity.Win.MultiRow.Row In Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(form, "TaiSyuDataList").Rows
+            If owner.Equals(row.Cells("LbcJgynusiMei").Value) Then
+                row.Cells("CkcSelect").Value = True
+                Return row
+            End If
+        Next
+        Throw New InvalidOperationException("row " & owner)
+    End Function
 
     Private Shared Function Ctl(Of T As Control)(form As Form, name As String) As T
         Return DirectCast(form.Controls.Find(name, True).Single(), T)
