@@ -132,6 +132,28 @@ Public Class LedgerScreensTests
     End Sub
 
     <Fact>
+    Public Sub LedgerRowCorrectedInCorrectionModeIsSaved()
+        CreateDataFileWithVouchers()
+        Dim bg01 As BG01Form = OpenBG01("100")
+
+        ' 編集モードの「修正」を選ぶ（選択の確定で画面が修正モードに読み直される）
+        bg01.CmbModeHenshu.SelectedIndex = 1
+        Drive(Sub() GetType(ComboBox).GetMethod("OnSelectionChangeCommitted", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(bg01.CmbModeHenshu, {EventArgs.Empty}))
+        Dim grid As GcMultiRow = bg01.TblSkjmtList
+        grid.CurrentCellPosition = New CellPosition(Array.IndexOf(Column(bg01, "TbcTkyMei"), "仕入"), "TbcKsktMoney")
+        Assert.True(grid.BeginEdit(True))
+        grid.EditingControl.Text = "3500"
+        grid.EndEdit()
+        Click(bg01, "BtnEnter")
+
+        Assert.Empty(_shown)
+        Dim saved As T001_swk = New NichijouCommonFLayer().SearchSwkList(#1/1/2020#, #12/31/2020#, "TEST").Single(Function(s) s.Tky_mei = "仕入")
+        Assert.Equal({"601", "100"}, {saved.Krkt_kmk_cd, saved.Kskt_kmk_cd})
+        Assert.Equal(3500D, saved.Kskt_kmk_kngk.Value)
+        Assert.Equal({"50,000", "60,000", "56,500", "61,500"}, Column(bg01, "LbcSshkZndk"))
+    End Sub
+
+    <Fact>
     Public Sub SearchByAccountAndPeriodNarrowsTheLedger()
         CreateDataFileWithVouchers()
         Dim bg01 As BG01Form = OpenBG01("100")
