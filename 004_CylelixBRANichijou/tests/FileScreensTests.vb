@@ -343,8 +343,6 @@ Public Class FileScreensTests
             Click(form, "BtnEnter")
             _onForm = Nothing
         End Using
-        '入力ロックの行（新しいデータに無い：テンプレートの不足）
-        Execute("INSERT INTO T009_nyryklock(nyryklock_flg, sishksn_date) VALUES (0, '2019-10-01')")
         'メニューがデータを開いたあとに読むコード表
         Dim cdTbl As List(Of T006_cd) = New IB01FLayer("TEST").CdTbl
         _shown.Clear()
