@@ -36,9 +36,6 @@ Public Class JournalScreensTests
         BRASession.RemoveAll()
         Environment.SetEnvironmentVariable("BRA_REPORT_DIR", Path.Combine(_dir, "report"))
         'TEMP（マスタデータの不足分）
-        Execute("INSERT INTO T009_nyryklock(nyryklock_flg, sishksn_date) VALUES (0, '2019-10-01')")
-        Execute("UPDATE T000_khnjh SET kaiszndksete_date = '2019-01-01'")
-        Execute("UPDATE T002_knjkmk SET hj_kmk_umu_kbn = 2 WHERE kmk_cd <> '   ' AND hj_kmk_cd = '   '")
         Execute("UPDATE T002_knjkmk SET hj_kbn = 1, kurors_flg = 1, srvc_flg = 1, siz_flg = 1, knchk_flg = 1, inshk_flg = 1, rbyo_flg = 1, unso_flg = 1, fdsnchnti_flg = 1, nogy_flg = 1, othe_flg = 1 WHERE kmk_cd = '   '")
         Execute("UPDATE T006_cd SET out_cd = CASE in_cd WHEN '1    ' THEN '新規登録' ELSE '修正' END WHERE code_kbn = 'D35'")
         Execute("INSERT INTO T006_cd(code_kbn, in_cd, out_cd, hj_jun_no, code_mei) VALUES ('D35', '3    ', '削除', 3, 'モード編集')")
