@@ -100,7 +100,7 @@ Namespace Global.Cylelix.BRA.Common.Common
         Public Const PCS_FLG_SAKUSEI As Boolean = True
 
         ''' <summary>明細行（表示行）の行区分</summary>
-        Public Const Scroll_Disply_ROW_FLG As Integer = 0
+        Public Const Scroll_Disply_ROW_FLG As Integer = 1
         ''' <summary>グループ合計行の行区分</summary>
         Public Const Group_Goukei_ROW_FLG As Integer = 2
         ''' <summary>編集中の明細行の行区分</summary>
