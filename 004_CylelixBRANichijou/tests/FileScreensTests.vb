@@ -76,6 +76,28 @@ Public Class FileScreensTests
         Assert.Contains(BRAMessageCatalog.GetMessage("DAM004I"), _shown)
         '書込のあと、データは開き直されている
         Assert.Equal("山田太郎", DirectCast(BRASession.GetAttribute("NCJ.IF_KhnjhTbl"), T000_khnjh).Jgynusi_mei)
+
+        'バックアップのあとに入れた仕訳は、復元（IB01D、取込済みのデータの更新）で消える
+        AddEntry(1, #3/1/2020#, "100", 50000D, SalesCode(), 50000D)
+        Using ib01d As New IB01DForm()
+            Drive(Sub() ib01d.Show())
+            ib01d.RadioReference.Checked = True
+            ib01d.LblBrowse.Text = backupDir
+            Drive(Sub() GetType(IB01DForm).GetMethod("UpdateForm", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(ib01d, Nothing))
+            Dim list = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(ib01d, "TblIB01DList")
+            Assert.Equal(1, list.RowCount)
+            list.Rows(0).Selected = True
+            _onForm = Sub(f)
+                          If TypeOf f Is IB01HForm Then
+                              Click(f, "BtnEnter")
+                          End If
+                      End Sub
+            Click(ib01d, "BtnEnter")
+            _onForm = Nothing
+        End Using
+        Assert.Contains(BRAMessageCatalog.GetMessage("IBM023I"), _shown)
+        Assert.Equal(idx.File_mei, DirectCast(BRASession.GetAttribute("NCJ.IF_IdxTbl"), T500_idx).File_mei)
+        Assert.Empty(New NichijouCommonFLayer().SearchSwkList(#1/1/2020#, #12/31/2020#, "TEST"))
     End Sub
 
     <Fact>
