@@ -205,6 +205,16 @@ Public Class JournalScreensTests
     End Sub
 
     <Fact>
+    Public Sub ClosingEntryShowsAStarBeforeItsVoucherNumber()
+        AddVouchers({#6/5/2019#, "振替"}, {#12/31/2019#, "決算整理"})
+        Execute("UPDATE T001_swk SET fti_jh_kbn = 3 WHERE tky_mei = '決算整理'")
+        Using form As BB01Form = OpenJournal()
+            Dim grid As GcMultiRow = Ctl(Of GcMultiRow)(form, "TblSwkList")
+            Assert.Equal({"1", "*2"}, grid.Rows.Take(2).Select(Function(r) CStr(r.Cells("TbcDenpNo").Value)).ToArray())
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub RowSavedAfterASearchKeepsTheSearchedList()
         AddVouchers({#6/5/2019#, "売上"})
         Using form As BB01Form = OpenJournal()

@@ -281,6 +281,14 @@ Partial Public Class BB01Form
     ''' 決算整理仕訳は「*」、軽減税率の税区分がある伝票は「軽」を前に付ける
     ''' </summary>
     Private Sub CellUpdateDenpyoNo(ByVal rowIndex As Integer, ByVal no As Nullable(Of Integer))
+        Dim row As Row = TblSwkList.Rows(rowIndex)
+        CellUpdateDenpyoNo(rowIndex, no, String.Format("{0}", row.Cells("CmcKrktZeiKbn").Value), String.Format("{0}", row.Cells("CmcKsktZeiKbn").Value))
+    End Sub
+
+    ''' <summary>
+    ''' 税区分（借方・貸方の表示名）を指定して伝票№セルを作り直す
+    ''' </summary>
+    Private Sub CellUpdateDenpyoNo(ByVal rowIndex As Integer, ByVal no As Nullable(Of Integer), ByVal krktZeiKbn As String, ByVal ksktZeiKbn As String)
         Dim cmnLogic As New NichijouCommonFLayer
         Dim row As Row = TblSwkList.Rows(rowIndex)
         Dim swkRow As T001_swk = CType(row.Tag, MultiRowTagInfoSwk).Swk
@@ -305,8 +313,7 @@ Partial Public Class BB01Form
         If cplList Is Nothing OrElse cplList.Count = 0 Then
             ' 画面の税区分で判定する
             If cmnLogic.CheckUsedShohizei(_khnjhTbl, swkRow) Then
-                If ZeikubunCode.Check軽減(String.Format("{0}", row.Cells("CmcKrktZeiKbn").Value)) OrElse
-                    ZeikubunCode.Check軽減(String.Format("{0}", row.Cells("CmcKsktZeiKbn").Value)) Then
+                If ZeikubunCode.Check軽減(krktZeiKbn) OrElse ZeikubunCode.Check軽減(ksktZeiKbn) Then
                     cplJihankeigen = "軽"
                 End If
             End If
@@ -341,8 +348,14 @@ Partial Public Class BB01Form
                 _comboMouseSelected = True
                 TblSwkList.CurrentCell.Value = comboEditingControl.SelectedItem.ToString
             ElseIf "CmcKrktZeiKbn".Equals(TblSwkList.CurrentCell.Name) OrElse "CmcKsktZeiKbn".Equals(TblSwkList.CurrentCell.Name) Then
-                TblSwkList.CurrentCell.Value = comboEditingControl.SelectedItem
-                CellUpdateDenpyoNo()
+                '選んだ税区分と相手側のセルの税区分で判定する
+                Dim rowIndex As Integer = CType(TblSwkList.CurrentRow, Section).Index
+                Dim selected As String = comboEditingControl.SelectedItem.ToString
+                If "CmcKrktZeiKbn".Equals(TblSwkList.CurrentCell.Name) Then
+                    CellUpdateDenpyoNo(rowIndex, Nothing, selected, String.Format("{0}", TblSwkList.Rows(rowIndex).Cells("CmcKsktZeiKbn").Value))
+                Else
+                    CellUpdateDenpyoNo(rowIndex, Nothing, String.Format("{0}", TblSwkList.Rows(rowIndex).Cells("CmcKrktZeiKbn").Value), selected)
+                End If
             End If
         Catch ex As Exception
             _logger.WriteErrorLog(methodName, ex, "ZZM499E", Nothing)
