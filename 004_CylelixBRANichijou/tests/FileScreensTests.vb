@@ -145,6 +145,23 @@ Public Class FileScreensTests
             Assert.Equal("削除", grid.Rows(0).Cells("LbcStatus").Value)
             Assert.Equal("50,000", grid.Rows(0).Cells("LbcKrktMoney").Value)
             Assert.Equal("100", grid.Rows(0).Cells("LbcKrktKmkCd").Value)
+
+            '印刷（F1 → FF01 の印刷）は一覧を帳票に書く
+            Dim reportDir As String = Folder("report")
+            Environment.SetEnvironmentVariable("BRA_REPORT_DIR", reportDir)
+            Try
+                _onForm = Sub(f)
+                              If TypeOf f Is FF01Form Then
+                                  Click(f, "BtnPrint")
+                              End If
+                          End Sub
+                Click(dd01, "BtnF1")
+                _onForm = Nothing
+            Finally
+                Environment.SetEnvironmentVariable("BRA_REPORT_DIR", Nothing)
+            End Try
+            Dim text As String = File.ReadAllText(Assert.Single(Directory.GetFiles(reportDir, "LAB03Report_*.txt")))
+            Assert.Contains("50,000", text)
         End Using
     End Sub
 
