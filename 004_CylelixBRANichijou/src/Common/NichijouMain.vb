@@ -45,6 +45,7 @@ Public Module NichijouMain
             '   .\CONF・./IMG 等の相対パスは実行ファイルのフォルダから読む
             '-----------------------------------------------------
             Environment.CurrentDirectory = Application.StartupPath
+            NichijouCommon.setDefaultCalture()
 
             '-----------------------------------------------------
             ' 【処理】

@@ -263,6 +263,8 @@ Public Class HA01Form
     Private Sub BtnBG01_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BtnBG01.Click
         ShowMdiForm(Function()
                         Dim frmBG01 As New BG01Form(CreateZeikubunCodeCollection())
+                        ' 科目参照（FG02）が使う勘定科目をセッションに読む
+                        Call New NichijouCommonPLayer().GetSwkLockKnjkmk(Me, CON_PGID)
                         If frmBG01.Init() Then
                             Return frmBG01
                         End If
