@@ -215,18 +215,21 @@ Public Class JournalScreensTests
     End Sub
 
     <Fact>
-    Public Sub RowSavedAfterASearchKeepsTheSearchedList()
+    Public Sub SearchNarrowsTheJournalAndARowSavedThenStaysInTheList()
         AddVouchers({#6/5/2019#, "売上"})
         Using form As BB01Form = OpenJournal()
             FillRow(form, 1, "6", "704", "3000", "100", "電話")
             Click(form, "BtnEnter")
         End Using
-        '検索条件（FB01）で通信費の仕訳に絞った後（F11 が残すセッション）
-        Dim conditions As New FB01List With {.KjKmkCodeStart = "704", .KjKmkCodeEnd = "704", .KsSwkSelect = "1", .TkyoSelectAll = True, .TkyoSelectJken = "1"}
-        BRASession.SetAttribute("NCJ.IF_FB01List", conditions)
-        BRASession.SetAttribute("NCJ.IF_SbrkmzmSwkTbl", New FB01FLayer().SearchAllSwkDateList(conditions, #1/1/2019#, #12/31/2019#, Nothing))
-        BRASession.SetAttribute("NCJ.IF_SwkHenshumotoFlg", 0)
         Using form As BB01Form = OpenJournal()
+            '検索条件（F11・FB01）で通信費の仕訳に絞る
+            _onForm = Sub(f)
+                          Ctl(Of TextBox)(f, "TxtKjKmkCodeStart").Text = "704"
+                          Ctl(Of TextBox)(f, "TxtKjKmkCodeEnd").Text = "704"
+                          PressEnter(f)
+                      End Sub
+            Click(form, "BtnF11")
+            _onForm = Nothing
             Dim grid As GcMultiRow = Ctl(Of GcMultiRow)(form, "TblSwkList")
             Assert.Equal({"電話", ""}, grid.Rows.Select(Function(r) CStr(r.Cells("TbcTkyMei").Value)).ToArray())
             FillRow(form, 1, "7", "704", "4000", "100", "電話２")
