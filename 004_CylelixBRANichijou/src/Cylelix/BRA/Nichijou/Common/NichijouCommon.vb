@@ -169,21 +169,47 @@ Namespace Global.Cylelix.BRA.Nichijou.Common
         ''' <param name="sdfFilePath">データファイル</param>
         ''' <returns>変換後のデータファイル</returns>
         ''' <remarks>
-        ''' 形式はデータファイルの T020_sdfver で判定する（テーブルがない、またはプログラムの年度より
-        ''' 古い場合に変換する）。変換は ConvSdfMainF が行い、変換できないデータは
-        ''' BRAApplicationException / BRASystemException（MXM006E・MXM007E・MXM008E 等）になる。
+        ''' 形式はデータファイルの T020_sdfver で判定する（テーブルがなければ 2013年版、プログラムの年度より
+        ''' 古ければその年版）。ConvSdfMainF の年版ごとの変換を古い方から順に行い（最初の変換で変換前の
+        ''' データを USER\TAIHI へ退避し、レイアウトを最新にする）、エラーの場合は退避したデータへ戻す。
+        ''' 変換できないデータは BRAApplicationException / BRASystemException（MXM006E・MXM007E・MXM008E・
+        ''' MXM500E 等）になる。プログラムより新しいデータは開く前に CheckFileVer が断る。
         ''' </remarks>
         Public Function SdfVersionUp(ByVal owner As IWin32Window, ByVal sdfFilePath As String) As String
             Dim methodName As String = System.Reflection.MethodBase.GetCurrentMethod().Name
             Try
                 _logger.WriteInfoLog(methodName, "METHOD_START")
-                If IsNewestSdf(sdfFilePath) Then
+                Dim sdfVer As Integer = GetSdfVer(sdfFilePath)
+                If sdfVer >= PackageEnv.PreviousPackageYearNumber Then
                     Return sdfFilePath
                 End If
                 Dim sdfFLayer As New SdfFileCommonFLayer()
-                Dim relativePath As String = sdfFLayer.GetMasterRelativePath(Path.GetDirectoryName(sdfFilePath), False)
-                Dim conv As New ConvSdfMainF(sdfFilePath, relativePath)
-                conv.ConvKaikSdf2017to2018()
+                Dim conv As New ConvSdfMainF(sdfFilePath, sdfFLayer.GetMasterRelativePath(sdfFilePath, True))
+                Dim savedPath As String = UserInfo.SdfFilePath
+                Try
+                    If sdfVer <= 2013 Then
+                        conv.ConvKaikSdf2013to2014()
+                    End If
+                    If sdfVer <= 2014 Then
+                        Dim zeikubunConverted As Boolean
+                        conv.ConvKaikSdf2014to2015(zeikubunConverted)
+                    End If
+                    If sdfVer <= 2015 Then
+                        conv.ConvKaikSdf2015to2016()
+                    End If
+                    If sdfVer <= 2016 Then
+                        conv.ConvKaikSdf2016to2017()
+                    End If
+                    conv.ConvKaikSdf2017to2018()
+                    conv.Delete不要ファイル()
+                    conv.UpdateT500idx()
+                Catch
+                    ' 変換前のデータへ戻す
+                    conv.Restoreテーブルレイアウト変更前SdfFileIfErrRaised()
+                    Throw
+                Finally
+                    UserInfo.SdfFilePath = savedPath
+                End Try
                 Return sdfFilePath
             Finally
                 _logger.WriteInfoLog(methodName, "METHOD_END")
@@ -191,9 +217,10 @@ Namespace Global.Cylelix.BRA.Nichijou.Common
         End Function
 
         ''' <summary>
-        ''' データファイルが最新の形式か判定する（接続先は判定後に元へ戻す）
+        ''' データファイルの年版（T020_sdfver）を取得する（テーブルがなければ 2013年版、行がなければ
+        ''' 最新として扱う。接続先は取得後に元へ戻す）
         ''' </summary>
-        Private Function IsNewestSdf(ByVal sdfFilePath As String) As Boolean
+        Private Function GetSdfVer(ByVal sdfFilePath As String) As Integer
             Dim savedPath As String = UserInfo.SdfFilePath
             Dim wasOpen As Boolean = DBConnection.GetConnectionState() = ConnectionState.Open
             DBConnection.CloseDB()
@@ -201,13 +228,14 @@ Namespace Global.Cylelix.BRA.Nichijou.Common
                 UserInfo.SdfFilePath = sdfFilePath
                 DBConnection.GetConnection()
                 If Not New ConvSdfCheckF().CheckExistT020sdfver() Then
-                    Return False
+                    Return 2013
                 End If
                 Dim verOut As T020sdfverDLayer_SelectT020sdfver01ListOut = New T020sdfverDlayer("", Nothing).SelectT020sdfver01List()
                 Dim ver As Integer
-                Return verOut.T020_sdfverlist.Count > 0 AndAlso
-                    Integer.TryParse(CStr(verOut.T020_sdfverlist(0).Sdf_ver), ver) AndAlso
-                    ver >= PackageEnv.PreviousPackageYearNumber
+                If verOut.T020_sdfverlist.Count > 0 AndAlso Integer.TryParse(CStr(verOut.T020_sdfverlist(0).Sdf_ver), ver) Then
+                    Return ver
+                End If
+                Return PackageEnv.PreviousPackageYearNumber
             Finally
                 DBConnection.CloseDB()
                 UserInfo.SdfFilePath = savedPath
