@@ -110,11 +110,11 @@ Partial Public Class IK01Form
                 swkjr.Kwd_mei = ConverNullToEmpty(row.Cells("TbcKwdMei").Value)
                 swkjr.Krkt_kmk_cd = krKmkCd
                 swkjr.Krkt_hj_kmk_cd = ConverNullToEmpty(row.Cells("TbcKrktHjKmkCd").Value).Trim
-                swkjr.Krkt_z_kbn = GetZKbn(row.Cells("CmcKrktZKbn").Value)
+                swkjr.Krkt_z_kbn = GetZKbn(row.Cells("CmcKrktZKbn"), If(moto Is Nothing, Nothing, moto.Krkt_z_kbn))
                 swkjr.Tky_mei = ConverNullToEmpty(row.Cells("TbcTkyMei").Value)
                 swkjr.Kskt_kmk_cd = ksKmkCd
                 swkjr.Kskt_hj_kmk_cd = ConverNullToEmpty(row.Cells("TbcKsktHjKmkCd").Value).Trim
-                swkjr.Kskt_z_kbn = GetZKbn(row.Cells("CmcKsktZKbn").Value)
+                swkjr.Kskt_z_kbn = GetZKbn(row.Cells("CmcKsktZKbn"), If(moto Is Nothing, Nothing, moto.Kskt_z_kbn))
                 swkjr.Fkg_kbn = If(moto Is Nothing OrElse moto.Fkg_kbn = 0, 1, moto.Fkg_kbn)
                 swkjr.Swk_kbn = _printSearchSwkKbn
                 swkjr.Swkjr_cnt = If(moto Is Nothing, 0, moto.Swkjr_cnt)
@@ -148,10 +148,13 @@ Partial Public Class IK01Form
     End Function
 
     ''' <summary>
-    ''' 税区分コンボの値を税区分コードにする
+    ''' 税区分コンボの値を税区分コードにする（入力できないセルは登録済みの値のまま）
     ''' </summary>
-    Private Function GetZKbn(value As Object) As Byte?
-        Dim item = TryCast(value, DisplayItem(Of ZeikubunCode))
+    Private Function GetZKbn(cell As Cell, motoZKbn As Byte?) As Byte?
+        Dim item = TryCast(cell.Value, DisplayItem(Of ZeikubunCode))
+        If cell.ReadOnly AndAlso item.IsEmpty() Then
+            Return motoZKbn
+        End If
         If item.IsEmpty() Then
             Return Nothing
         End If

@@ -64,8 +64,7 @@ Partial Public Class IK01Form
                 trSwkKbn = 2
                 _printSearchSwkKbn = 2
             End If
-            ' Only templates of the chosen transaction type are kept. Every later lookup in
-            ' _knjkmkTbl also filters by this same trSwkKbn.
+            ' Only templates of the chosen transaction type are kept.
             _showSwkjrList = (From showSwkjr In _swkjrList
             Where _
                    (showSwkjr.Trhkbr_kbn = trSwkKbn)
@@ -234,8 +233,6 @@ Partial Public Class IK01Form
                     AndAlso Not _currentSwkjr.Krkt_hj_kmk_cd Is Nothing AndAlso Not _currentSwkjr.Krkt_hj_kmk_cd.Equals("   ") Then
                     wknikkeiKnjkmk = (From wwKnjkmk In _knjkmkTbl _
                                Where _
-                                   (wwKnjkmk.Trhkbr_kbn = trSwkKbn) AndAlso _
-                                   (wwKnjkmk.Swkjr_no = _currentSwkjr.Swkjr_no) AndAlso _
                                    (wwKnjkmk.Kmk_cd = _currentSwkjr.Krkt_kmk_cd) AndAlso _
                                    (wwKnjkmk.Hj_kmk_cd = _currentSwkjr.Krkt_hj_kmk_cd) _
                                    Select wwKnjkmk).ToList
@@ -243,8 +240,6 @@ Partial Public Class IK01Form
                     If _currentSwkjr.Krkt_hj_kmk_cd Is Nothing OrElse _currentSwkjr.Krkt_hj_kmk_cd.Equals("   ") Then
                         wknikkeiKnjkmk = (From wwKnjkmk In _knjkmkTbl _
                             Where _
-                                (wwKnjkmk.Trhkbr_kbn = trSwkKbn) AndAlso _
-                                (wwKnjkmk.Swkjr_no = _currentSwkjr.Swkjr_no) AndAlso _
                                 (wwKnjkmk.Kmk_cd = _currentSwkjr.Krkt_kmk_cd) _
                                 Select wwKnjkmk).ToList
 
@@ -265,7 +260,7 @@ Partial Public Class IK01Form
                         ' Index 0 is selected first, then the item whose code equals Zkbn_cd of
                         ' the first matching entry.
                         row.ComboBoxCell("CmcKrktZKbn").SelectComboItem(0)
-                        row.ComboBoxCell("CmcKrktZKbn").SelectComboItem(Function(x As DisplayItem(Of ZeikubunCode)) x.Domain?.IDNumber = wknikkeiKnjkmk(0).Shhz_kbn)
+                        row.ComboBoxCell("CmcKrktZKbn").SelectComboItem(Function(x As DisplayItem(Of ZeikubunCode)) x.Domain?.IDNumber = _currentSwkjr.Krkt_z_kbn)
                     Else
                         row.ComboBoxCell("CmcKrktZKbn").Items.Add(DisplayItem(Of ZeikubunCode).Empty)
                         row.ComboBoxCell("CmcKrktZKbn").SelectComboItem(0)
@@ -284,8 +279,6 @@ Partial Public Class IK01Form
                     AndAlso Not _currentSwkjr.Kskt_hj_kmk_cd Is Nothing AndAlso Not _currentSwkjr.Kskt_hj_kmk_cd.Equals("   ") Then
                     wknikkeiKnjkmk = (From wwKnjkmk In _knjkmkTbl _
                                Where _
-                                   (wwKnjkmk.Trhkbr_kbn = trSwkKbn) AndAlso _
-                                   (wwKnjkmk.Swkjr_no = _currentSwkjr.Swkjr_no) AndAlso _
                                    (wwKnjkmk.Kmk_cd = _currentSwkjr.Kskt_kmk_cd) AndAlso _
                                    (wwKnjkmk.Hj_kmk_cd = _currentSwkjr.Kskt_hj_kmk_cd) _
                                    Select wwKnjkmk).ToList
@@ -293,8 +286,6 @@ Partial Public Class IK01Form
                     If _currentSwkjr.Kskt_hj_kmk_cd Is Nothing OrElse _currentSwkjr.Kskt_hj_kmk_cd.Equals("   ") Then
                         wknikkeiKnjkmk = (From wwKnjkmk In _knjkmkTbl _
                             Where _
-                                (wwKnjkmk.Trhkbr_kbn = trSwkKbn) AndAlso _
-                                (wwKnjkmk.Swkjr_no = _currentSwkjr.Swkjr_no) AndAlso _
                                 (wwKnjkmk.Kmk_cd = _currentSwkjr.Kskt_kmk_cd) _
                                 Select wwKnjkmk).ToList
                     End If
@@ -311,7 +302,7 @@ Partial Public Class IK01Form
                         OrElse (_khnjhTbl.Tndshhiz_kbn = 2 _
                         AndAlso wknikkeiKnjkmk(0).Knikz_flg = True) Then
                         row.ComboBoxCell("CmcKsktZKbn").SelectComboItem(0)
-                        row.ComboBoxCell("CmcKsktZKbn").SelectComboItem(Function(x As DisplayItem(Of ZeikubunCode)) x.Domain?.IDNumber = wknikkeiKnjkmk(0).Shhz_kbn)
+                        row.ComboBoxCell("CmcKsktZKbn").SelectComboItem(Function(x As DisplayItem(Of ZeikubunCode)) x.Domain?.IDNumber = _currentSwkjr.Kskt_z_kbn)
                     Else
                         row.ComboBoxCell("CmcKsktZKbn").Items.Add(DisplayItem(Of ZeikubunCode).Empty)
                         row.ComboBoxCell("CmcKsktZKbn").SelectComboItem(0)
@@ -343,12 +334,9 @@ Partial Public Class IK01Form
                     ' With no match the name is blank. With a blank code the cell is not written.
                     Dim arr() As String = (From x In _knjkmkTbl _
                                            Where _
-                                               (x.Trhkbr_kbn = trSwkKbn) _
-                                               AndAlso _
-                                               (x.Swkjr_no = _currentSwkjr.Swkjr_no) _
-                                               AndAlso (x.Kmk_cd = _currentSwkjr.Krkt_kmk_cd) _
+                                               (x.Kmk_cd = _currentSwkjr.Krkt_kmk_cd) _
                                                Order By x.Hj_kmk_cd Ascending _
-                                                Select x.DisplayMember).ToArray
+                                                Select x.Kmk_mei).ToArray
 
                     If (arr.Length <> 0) Then
                         row.Cells("LbcKrktKmkMei").Value = arr(0)
@@ -361,12 +349,9 @@ Partial Public Class IK01Form
 
                     Dim arr() As String = (From x In _knjkmkTbl _
                                     Where _
-                                        (x.Trhkbr_kbn = trSwkKbn) _
-                                        AndAlso _
-                                        (x.Swkjr_no = _currentSwkjr.Swkjr_no) _
-                                        AndAlso (x.Kmk_cd = _currentSwkjr.Kskt_kmk_cd) _
+                                        (x.Kmk_cd = _currentSwkjr.Kskt_kmk_cd) _
                                         Order By x.Hj_kmk_cd Ascending _
-                                         Select x.DisplayMember).ToArray
+                                         Select x.Kmk_mei).ToArray
 
                     If (arr.Length <> 0) Then
                         row.Cells("LbcKsktKmkMei").Value = arr(0)

@@ -20,6 +20,7 @@ Partial Public Class IN01Form
             _khnjhTbl = CType(BRASession.GetAttribute("NCJ.IF_KhnjhTbl"), T000_khnjh)
             Dim commonFLayer As New NichijouCommonFLayer
             _knjkmkTbl = commonFLayer.SearchKnjkmkList(_khnjhTbl.Gysh_kbn, _khnjhTbl.Fdsnchntikng_flg, _khnjhTbl.Nogykng_flg, _khnjhTbl.Szgenkaksn_flg, "IN01")
+            BRASession.SetAttribute("NCJ.IF_KnjkmkTbl", _knjkmkTbl)
 
             '按分方法（1:パーセント、2:分数）
             _cdTbl = New List(Of T006_cd)
