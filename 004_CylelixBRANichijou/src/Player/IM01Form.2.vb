@@ -56,11 +56,11 @@ Partial Public Class IM01Form
             '表示行設定
             hyoujiGyo = 1
 
-            ' For a String, VB's "= Nothing" also matches an empty string, so this keeps only
-            ' templates where at least one of the three names is missing or empty. The Order By
-            ' fixes the grid's row order.
+            ' For a String, VB's "<> Nothing" also rejects an empty string, so this keeps the
+            ' templates that have at least one of the three names. The Order By fixes the grid's
+            ' row order.
             _mnnyrykSaiBanTbl = (From item As T005_mnnyryk In mnnyrykTbl
-                                Where item.Trhk_br_mei = Nothing OrElse item.Trhk_ny_mei = Nothing OrElse item.Trhk_dtl_mei = Nothing
+                                Where item.Trhk_br_mei <> Nothing OrElse item.Trhk_ny_mei <> Nothing OrElse item.Trhk_dtl_mei <> Nothing
                                 Order By item.Org_kbn, item.Gyo_no, item.Kskt_seq
                                 Select item).ToList()
 
