@@ -110,7 +110,7 @@ Partial Public Class BI02Form
                 _trhkBrNo = Integer.Parse(CType(TblTrhkBrList.SelectedRows(0).Cells("LbcCode").Value, String))
                 ' Ordering by Mnnyryk_no makes Item(0) the lowest-numbered template of the chosen
                 ' type.
-                trhk_kbn_list = _mnnyrykTbl.Where(Function(s) s.Trhk_kbn2_no = _trhkBrNo).Select(Function(d) d).OrderBy(Function(d) d.Mnnyryk_no).ToList
+                trhk_kbn_list = _mnnyrykTbl.Where(Function(s) s.Trhk_br_no = _trhkBrNo).Select(Function(d) d).OrderBy(Function(d) d.Mnnyryk_no).ToList
                 Dim count As Integer = 0
                 For i As Integer = 0 To trhk_kbn_list.Count - 1
                     If trhk_kbn_list.Item(i).Trhk_ny_mei <> "" Then
@@ -179,7 +179,7 @@ Partial Public Class BI02Form
                 _trhkNyIndex = TblTrhkNyList.SelectedRows(0).Index
                 _trhkNyNo = Integer.Parse(CType(TblTrhkNyList.SelectedRows(0).Cells("LbcCode").Value, String))
                 trhk_kbn_list = New List(Of T005_mnnyryk)
-                trhk_kbn_list = _mnnyrykTbl.Where(Function(s) s.Trhk_kbn2_no = _trhkBrNo AndAlso s.Trhk_ny_no = _trhkNyNo).Select(Function(d) d).OrderBy(Function(d) d.Mnnyryk_no).ToList
+                trhk_kbn_list = _mnnyrykTbl.Where(Function(s) s.Trhk_br_no = _trhkBrNo AndAlso s.Trhk_ny_no = _trhkNyNo).Select(Function(d) d).OrderBy(Function(d) d.Mnnyryk_no).ToList
                 ' A single template determines both accounts, so both are filled at once.
                 If trhk_kbn_list.Count = 1 Then
                     If Not CheckKmkCd(trhk_kbn_list.Item(0).Krkt_kmk_cd) OrElse Not CheckKmkCd(trhk_kbn_list.Item(0).Kskt_kmk_cd) Then
@@ -315,7 +315,7 @@ Partial Public Class BI02Form
                     _trhkNyNo += 1
                 End If
                 Dim sub_trhk_kbn_list As New List(Of T005_mnnyryk)
-                sub_trhk_kbn_list = _mnnyrykTbl.Where(Function(s) s.Trhk_kbn2_no = _trhkBrNo AndAlso s.Trhk_ny_no = _trhkNyNo).Select(Function(d) d).OrderBy(Function(d) d.Mnnyryk_no).ToList
+                sub_trhk_kbn_list = _mnnyrykTbl.Where(Function(s) s.Trhk_br_no = _trhkBrNo AndAlso s.Trhk_ny_no = _trhkNyNo).Select(Function(d) d).OrderBy(Function(d) d.Mnnyryk_no).ToList
                 krktKmkCd = sub_trhk_kbn_list.Item(0).Krkt_kmk_cd
                 ksktKmkCd = sub_trhk_kbn_list.Item(0).Kskt_kmk_cd
 
@@ -385,9 +385,9 @@ Partial Public Class BI02Form
                 _trhkDtlIndex = TblTrhkDtlList.SelectedRows(0).Index
                 _trhkDtlNo = Integer.Parse(CType(TblTrhkDtlList.SelectedRows(0).Cells("LbcCode").Value, String))
                 Dim sub_trhk_kbn_list As New List(Of T005_mnnyryk)
-                ' The detail template is chosen by type, content and the selected Trhk_bnpkt_no,
+                ' The detail template is chosen by type, content and the selected Trhk_dtl_no,
                 ' so all three earlier selections must still be set.
-                sub_trhk_kbn_list = _mnnyrykTbl.Where(Function(s) s.Trhk_kbn2_no = _trhkBrNo AndAlso s.Trhk_ny_no = _trhkNyNo AndAlso s.Trhk_bnpkt_no = _trhkDtlNo).Select(Function(d) d).OrderBy(Function(d) d.Mnnyryk_no).ToList
+                sub_trhk_kbn_list = _mnnyrykTbl.Where(Function(s) s.Trhk_br_no = _trhkBrNo AndAlso s.Trhk_ny_no = _trhkNyNo AndAlso s.Trhk_dtl_no = _trhkDtlNo).Select(Function(d) d).OrderBy(Function(d) d.Mnnyryk_no).ToList
                 krktKmkCd = sub_trhk_kbn_list.Item(0).Krkt_kmk_cd
                 ksktKmkCd = sub_trhk_kbn_list.Item(0).Kskt_kmk_cd
                 ' Whichever side was fixed earlier, the other side is filled from the detail

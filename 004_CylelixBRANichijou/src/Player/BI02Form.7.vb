@@ -302,7 +302,7 @@ Partial Public Class BI02Form
 
             Dim karikataZei = TryCast(TblMenuNyryList.Rows(0).Cells("LbcKkrktZKbn").Value, DisplayItem(Of ZeikubunCode))
             '伝票一時ワーク.借方税区分
-            If Not karikataZei.IsEmpty Then
+            If Not DisplayItemExtensions.IsEmpty(karikataZei) Then
                 ' The tax category is set only for a non-empty selection; otherwise the field is
                 ' left unset.
                 swk.Krkt_z_kbn = karikataZei.Value.IDNumber
@@ -310,7 +310,7 @@ Partial Public Class BI02Form
 
             Dim kashikataZei = TryCast(TblMenuNyryList.Rows(0).Cells("LbcKsktZKbn").Value, DisplayItem(Of ZeikubunCode))
             '伝票一時ワーク.貸方税区分
-            If Not kashikataZei.IsEmpty Then
+            If Not DisplayItemExtensions.IsEmpty(kashikataZei) Then
                 swk.Kskt_z_kbn = kashikataZei.Value.IDNumber
             End If
 
