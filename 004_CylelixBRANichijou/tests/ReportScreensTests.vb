@@ -213,7 +213,7 @@ Public Class ReportScreensTests
 
 #Region "helpers"
     ''' <summary>
-    ''' 2020 年の帳簿を作り（AA01）、開始残高を入れ（AC01）、1～3 月の伝票 12 枚を登録する
+    ''' 2020 年の帳簿を作り（AA01）、現金と普通預金の開始残高を入れ（AC01）、1～3 月の伝票 12 枚を登録する
     ''' </summary>
     Private Sub MakeBooks()
         BRASession.SetAttribute("NCJ.IF_GamenID", "IT01")
@@ -231,24 +231,14 @@ Public Class ReportScreensTests
             _onForm = Nothing
         End Using
 
-        ' 開始残高を入れる科目は補助科目なしにする（補助科目ありの科目は補助科目で入れる）
-        For Each kmkCd As String In {"100", "102", "300"}
-            Using command = DBConnection.GetConnection().CreateCommand()
-                command.CommandText = "UPDATE T002_knjkmk SET hj_kbn = 1, hj_kmk_umu_kbn = 2 WHERE kmk_cd = @kmk_cd"
-                Dim parameter = command.CreateParameter()
-                parameter.ParameterName = "@kmk_cd"
-                parameter.Value = kmkCd
-                command.Parameters.Add(parameter)
-                command.ExecuteNonQuery()
-            End Using
-        Next
         Using ac01 As New AC01Form()
             Drive(Sub() ac01.Show())
             ac01.TxtKasTs.Text = "1"
             ac01.TxtKasHi.Text = "1"
             Dim list As GcMultiRow = Ctl(Of GcMultiRow)(ac01, "TblKshznList")
             Drive(Sub() list.Focus())
-            For Each balance In {Tuple.Create("100", "100000"), Tuple.Create("102", "500000"), Tuple.Create("300", "600000")}
+            ' 期首からの開始残高なので元入金（600,000）は自動で計算される
+            For Each balance In {Tuple.Create("100", "100000"), Tuple.Create("102", "500000")}
                 Dim cell As Cell = list.Rows.Cast(Of Row).First(
                     Function(r) TypeOf r.Tag Is MultiRowTagInfo AndAlso DirectCast(r.Tag, MultiRowTagInfo).CurrentKmk.Kmk_cd = balance.Item1 AndAlso
                                 DirectCast(r.Tag, MultiRowTagInfo).CurrentKmk.Hj_kmk_cd = "   ").Cells("TbcZanko")
