@@ -35,10 +35,6 @@ Public Class JournalScreensTests
         SdfTemplate.CreateSdf(UserInfo.SdfFilePath, SdfTemplate.TABLES_SQL, SdfTemplate.MASTER_DATA_SQL)
         BRASession.RemoveAll()
         Environment.SetEnvironmentVariable("BRA_REPORT_DIR", Path.Combine(_dir, "report"))
-        'TEMP（マスタデータの不足分）
-        Execute("UPDATE T002_knjkmk SET hj_kbn = 1, kurors_flg = 1, srvc_flg = 1, siz_flg = 1, knchk_flg = 1, inshk_flg = 1, rbyo_flg = 1, unso_flg = 1, fdsnchnti_flg = 1, nogy_flg = 1, othe_flg = 1 WHERE kmk_cd = '   '")
-        Execute("UPDATE T006_cd SET out_cd = CASE in_cd WHEN '1    ' THEN '新規登録' ELSE '修正' END WHERE code_kbn = 'D35'")
-        Execute("INSERT INTO T006_cd(code_kbn, in_cd, out_cd, hj_jun_no, code_mei) VALUES ('D35', '3    ', '削除', 3, 'モード編集')")
         'メニューがデータファイルを開いた後に置くコード表
         BRASession.SetAttribute("NCJ.IF_CdTbl", New IB01FLayer("HA01").CdTbl)
         _menu = New Form With {.IsMdiContainer = True}

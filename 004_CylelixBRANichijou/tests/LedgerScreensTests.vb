@@ -238,16 +238,6 @@ Public Class LedgerScreensTests
             Click(form, "BtnEnter")
             _onForm = Nothing
         End Using
-        'TEMP（マスタデータの不足分：科目区分の見出しの業種、表示順と検索条件のコード）
-        Execute("UPDATE T002_knjkmk SET kurors_flg = 1, srvc_flg = 1, siz_flg = 1, knchk_flg = 1, inshk_flg = 1, rbyo_flg = 1, " &
-                "unso_flg = 1, fdsnchnti_flg = 1, nogy_flg = 1, othe_flg = 1 WHERE kmk_cd = '   '")
-        For Each code As String In {"'010', '1    ', '日付順'", "'010', '2    ', '伝票番号順'",
-                                    "'D38', '1    ', '含む'", "'D38', '2    ', '含まない'",
-                                    "'D53', '1    ', '借方・貸方'", "'D53', '2    ', '借方'", "'D53', '3    ', '貸方'",
-                                    "'D64', '1    ', '借方・貸方'", "'D64', '2    ', '借方'", "'D64', '3    ', '貸方'",
-                                    "'D69', '1    ', 'を含む'", "'D69', '2    ', 'で始まる'", "'D69', '3    ', 'で終わる'", "'D69', '4    ', 'と一致する'"}
-            Execute("INSERT INTO T006_cd(code_kbn, in_cd, out_cd) VALUES (" & code & ")")
-        Next
         Dim flayer As New NichijouCommonFLayer()
         Dim khnjh As T000_khnjh = flayer.GetKhnjh("TEST")
         ' 開始残高の設定（AC01 の登録と同じ）：現金 50,000、設定日 1/1

@@ -32,10 +32,6 @@ Public Class VoucherScreensTests
         SdfTemplate.CreateSdf(UserInfo.SdfFilePath, SdfTemplate.TABLES_SQL, SdfTemplate.MASTER_DATA_SQL)
         BRASession.RemoveAll()
         Environment.SetEnvironmentVariable("BRA_REPORT_DIR", Path.Combine(_dir, "report"))
-        'TEMP（マスタデータの不足分）
-        Execute("INSERT INTO T009_nyryklock(nyryklock_flg, sishksn_date) VALUES (0, '2019-10-01')")
-        Execute("UPDATE T000_khnjh SET kaiszndksete_date = '2019-01-01'")
-        Execute("UPDATE T002_knjkmk SET hj_kmk_umu_kbn = 2 WHERE kmk_cd <> '   ' AND hj_kmk_cd = '   '")
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
