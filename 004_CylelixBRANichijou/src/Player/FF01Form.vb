@@ -271,6 +271,7 @@ Public Class FF01Form
         BRASession.SetAttribute("NCJ.IF_GekkeiOutputFlg", motocho AndAlso ChkGekkeiOutput.Checked)
         BRASession.SetAttribute("NCJ.IF_ChkKaiszndkNashiFlg", motocho AndAlso ChkKaiszndkNashi.Checked)
         BRASession.SetAttribute("NCJ.IF_KaiszndkAriFlg", motocho AndAlso ChkKaiszndkAri.Checked)
+        BRASession.SetAttribute("NCJ.IF_YokinSuitochoFlg", False)
         Return True
     End Function
 #End Region
