@@ -223,7 +223,7 @@ Partial Public Class BI02Form
         Me.TxtMenuYear.Name = "TxtMenuYear"
         Me.TxtMenuYear.Size = New System.Drawing.Size(40, 19)
         Me.TxtMenuYear.TabIndex = 1
-        Me.TxtMenuYear.MaxLength = 2
+        Me.TxtMenuYear.MaxLength = 4
         '
         'Label9
         '

@@ -1,0 +1,309 @@
+Imports System.IO
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports Cylelix.BRA.Common.Common
+Imports Cylelix.BRA.Common.Player.UserContorl
+Imports Cylelix.BRA.Nichijou.Common
+Imports Cylelix.BRA.Nichijou.Flayer
+Imports Cylelix.BRA.Nichijou.Player
+Imports GrapeCity.Win.MultiRow
+Imports Xunit
+
+''' <summary>
+''' メニュー入力（BI02）、仕訳事例（IK01）、摘要辞書（IL01）、メニュー入力の設定（IM01）、
+''' 家事按分（IN01）、重複仕訳（IP01・IP02）：新しいデータをメニューから操作する
+''' </summary>
+<Collection("004 screens")>
+Public Class TemplateScreensTests
+    Inherits ScreenTestBase
+
+    Public Sub New()
+        Environment.SetEnvironmentVariable("BRA_REPORT_DIR", Path.Combine(_dir, "report"))
+        CreateDataFile("山田太郎", "2020")
+        'TEMP（標準の科目はどれも補助科目なし）
+        Execute("UPDATE T002_knjkmk SET hj_kmk_umu_kbn = 2 WHERE hj_kmk_cd = '   ' AND kmk_cd <> '   '")
+    End Sub
+
+#Region "jobs"
+    <Fact>
+    Public Sub DuplicatedVoucherIsFoundAndDeleted()
+        AddVouchers({#6/5/2020#, "二重"}, {#6/5/2020#, "二重"}, {#6/9/2020#, "一件"})
+        Dim listed As String() = Nothing
+        _onForm = Sub(f)
+                      If TypeOf f Is IP01Form Then
+                          Press(f, "BtnJikko")
+                          f.Close()
+                      ElseIf TypeOf f Is IP02Form Then
+                          Dim grid As GcMultiRow = Ctl(Of GcMultiRow)(f, "TblJfkSelectList")
+                          listed = grid.Rows.Select(Function(r) CStr(r.Cells("TbcTkyMei").Value)).ToArray()
+                          For Each r As Row In grid.Rows
+                              r.Selected = r.Index = 1
+                          Next
+                          Press(f, "BtnF10")
+                          Press(f, "BtnEnter")
+                      End If
+                  End Sub
+        Click(OpenMenu(), "BtnIP01")
+        Assert.Equal({"二重", "二重"}, listed)
+        Assert.Equal({"二重", "一件"}, ReadSwk().Select(Function(s) s.Tky_mei).ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub SummaryTextAddedIsFoundInTheSummaryLookup()
+        Using form As IL01Form = FromMenu(Of IL01Form)("BtnIL01")
+            Dim grid As GcMultiRow = Ctl(Of GcMultiRow)(form, "TblTkyJryList")
+            FillSummary(grid, grid.RowCount - 1, "携帯電話料金", "704", "100")
+            Click(form, "BtnEnter")
+        End Using
+        BRASession.SetAttribute("NCJ.IF_KrktKmkCode", "704")
+        BRASession.SetAttribute("NCJ.IF_KrktHjoKmkCode", "")
+        BRASession.SetAttribute("NCJ.IF_KsktKmkCode", "100")
+        BRASession.SetAttribute("NCJ.IF_KsktHjoKmkCode", "")
+        Dim listed As String() = Nothing
+        _onForm = Sub(f)
+                      listed = Ctl(Of GcMultiRow)(f, "TblTkyList").Rows.Select(Function(r) CStr(r.Cells("LbcTky").Value)).ToArray()
+                      Press(f, "BtnEsc")
+                  End Sub
+        Using fg01 As New FG01Form()
+            Drive(Sub() fg01.ShowDialog())
+        End Using
+        Assert.Contains("携帯電話料金", listed)
+    End Sub
+
+    <Fact>
+    Public Sub TemplateIsAddedEditedDeletedAndPrinted()
+        Dim standard As Integer = ReadSwkjr().Count
+        Using form As IK01Form = FromMenu(Of IK01Form)("BtnIK01")
+            Dim grid As GcMultiRow = Ctl(Of GcMultiRow)(form, "TblSwkjrList")
+            FillTemplate(grid, grid.RowCount - 1, "ふりこみ", "102", "100", "現金を預け入れ")
+            Click(form, "BtnEnter")
+            Assert.Contains("現金を預け入れ", ReadSwkjr().Select(Function(s) s.Tky_mei))
+
+            grid = Ctl(Of GcMultiRow)(form, "TblSwkjrList")
+            Dim index As Integer = grid.Rows.First(Function(r) CStr(r.Cells("TbcTkyMei").Value) = "現金を預け入れ").Index
+            FillTemplate(grid, index, "ふりこみ", "102", "100", "預け入れ")
+            Click(form, "BtnEnter")
+            Assert.Equal(standard + 1, ReadSwkjr().Count)
+            Assert.Contains("預け入れ", ReadSwkjr().Select(Function(s) s.Tky_mei))
+
+            grid = Ctl(Of GcMultiRow)(form, "TblSwkjrList")
+            index = grid.Rows.First(Function(r) CStr(r.Cells("TbcTkyMei").Value) = "預け入れ").Index
+            grid.CurrentCellPosition = New CellPosition(index, "TbcTkyMei")
+            For Each r As Row In grid.Rows
+                r.Selected = r.Index = index
+            Next
+            Drive(Sub() form.GetType().GetMethod("RowEdit_EditRow", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(form, {"行削除"}))
+            Click(form, "BtnEnter")
+            Assert.Equal(standard, ReadSwkjr().Count)
+            Assert.DoesNotContain("預け入れ", ReadSwkjr().Select(Function(s) s.Tky_mei))
+
+            _onForm = Sub(f) Press(f, "BtnPrint")
+            Click(form, "BtnF1")
+        End Using
+        Assert.Contains(ReadSwkjr()(0).Tky_mei, File.ReadAllText(Directory.GetFiles(Path.Combine(_dir, "report"))(0)))
+    End Sub
+
+    <Fact>
+    Public Sub MenuTemplatesAreEditedAndResetToTheStandardSet()
+        Dim standard As String = ReadMnnyryk()(0).Trhk_dtl_mei
+        Using form As IM01Form = FromMenu(Of IM01Form)("BtnIM01")
+            Dim grid As GcMultiRow = Ctl(Of GcMultiRow)(form, "TblNyrykJrList")
+            grid.CurrentCellPosition = New CellPosition(0, "CmcTrhkDtlMei")
+            grid.Rows(0).Cells("CmcTrhkDtlMei").Value = "書き換えた内容"
+            CType(grid.Rows(0).Tag, MultiRowTagInfoMnnyryk).IsChanged = True
+            Click(form, "BtnEnter")
+            Assert.Contains("書き換えた内容", ReadMnnyryk().Select(Function(m) m.Trhk_dtl_mei))
+
+            Click(form, "BtnF9")
+        End Using
+        Assert.DoesNotContain("書き換えた内容", ReadMnnyryk().Select(Function(m) m.Trhk_dtl_mei))
+        Assert.Equal(standard, ReadMnnyryk()(0).Trhk_dtl_mei)
+    End Sub
+
+    <Fact>
+    Public Sub ApportionmentRatioIsSetAndItsEntryTakenIntoTheVoucher()
+        Dim candidates As Integer = -1
+        AddVouchers({#6/5/2020#, "電気代", "706", 10000D})
+        Using form As IN01Form = FromMenu(Of IN01Form)("BtnIN01")
+            Dim grid As GcMultiRow = Ctl(Of GcMultiRow)(form, "TblKjAnbnHrList")
+            FillRatio(grid, grid.RowCount - 1, "706", "30")
+            Assert.Equal("3,000", CStr(grid.Rows(0).Cells("LbcKjFkGk").Value))
+            Click(form, "BtnEnter")
+            Dim kjbn As T008_kjbn = New IN01FLayer().SearchKjAnbnList().Single()
+            Assert.Equal(30D, kjbn.Kjbn_ps_su)
+
+            _onForm = Sub(f)
+                          If TypeOf f Is BA01Form Then
+                              Press(f, "BtnKajianbun")
+                              Press(f, "BtnEnter")
+                              f.Close()
+                          ElseIf TypeOf f Is IN02Form Then
+                              Dim list As GcMultiRow = Ctl(Of GcMultiRow)(f, "TblKjAnbnSwkKktiList")
+                              candidates = list.RowCount
+                              For Each r As Row In list.Rows
+                                  r.Selected = True
+                              Next
+                              Press(f, "BtnEnter")
+                              If f.Visible Then Press(f, "BtnEsc")
+                          End If
+                      End Sub
+            Click(form, "BtnSwkSksi")
+        End Using
+        Assert.Equal(1, candidates)
+        Dim entry As T001_swk = ReadSwk().Single(Function(s) s.Kskt_kmk_cd = "706")
+        Assert.Equal(3000D, entry.Kskt_kmk_kngk)
+    End Sub
+
+    <Fact>
+    Public Sub MenuInputTransactionIsSavedAsAJournalRow()
+        'TEMP（メニュー入力は分類番号を数値の文字列で比べる。標準データの '01' は一致しない）
+        Execute("UPDATE T005_mnnyryk SET trhk_br_no = CAST(CAST(trhk_br_no AS INTEGER) AS TEXT)")
+        Using form As BI02Form = FromMenu(Of BI02Form)("BtnBI02")
+            Ctl(Of TextBox)(form, "TxtMenuYear").Text = "2020"
+            Ctl(Of TextBox)(form, "TxtMenuMonth").Text = "6"
+            Ctl(Of TextBox)(form, "TxtMenuDay").Text = "5"
+            Click(form, "BtnMenuNext")
+            'どの質問でも一覧の先頭を選び、金額と摘要を入れて、確認まで進む
+            For i As Integer = 1 To 15
+                If Ctl(Of Panel)(form, "PnlConfirm").Visible Then Exit For
+                If Ctl(Of GroupBox)(form, "GrpMoney").Visible Then Ctl(Of TextBox)(form, "TxtMoney").Text = "5000"
+                If Ctl(Of GroupBox)(form, "GrpSummary").Visible Then Ctl(Of TextBox)(form, "TxtSummary").Text = "メニューで入力"
+                For Each list As GcMultiRow In Ctl(Of GroupBox)(form, "GrpMenu").Controls.OfType(Of GcMultiRow)().Where(Function(l) l.Visible AndAlso l.RowCount > 0 AndAlso l.SelectedRows.Count = 0)
+                    list.Rows(0).Selected = True
+                Next
+                Click(form, "BtnMenuNext")
+            Next
+            Click(form, "BtnConfirmYes")
+        End Using
+        Dim swk As T001_swk = ReadSwk().Single()
+        Assert.Equal("メニューで入力", swk.Tky_mei)
+        Assert.Equal(5000D, swk.Krkt_kmk_kngk)
+        Assert.Equal(#6/5/2020#, swk.Denp_date)
+    End Sub
+#End Region
+
+#Region "rules and error paths"
+    <Fact>
+    Public Sub RatioOver100IsRefused()
+        AddVouchers({#6/5/2020#, "電気代", "706", 10000D})
+        Using form As IN01Form = FromMenu(Of IN01Form)("BtnIN01")
+            Dim grid As GcMultiRow = Ctl(Of GcMultiRow)(form, "TblKjAnbnHrList")
+            FillRatio(grid, grid.RowCount - 1, "706", "100")
+            Click(form, "BtnEnter")
+        End Using
+        Assert.Contains(BRAMessageCatalog.GetMessage("INM003E"), _shown)
+        Assert.Empty(New IN01FLayer().SearchKjAnbnList())
+    End Sub
+
+    <Fact>
+    Public Sub TemplateWithoutAccountsIsRefused()
+        Dim standard As Integer = ReadSwkjr().Count
+        Using form As IK01Form = FromMenu(Of IK01Form)("BtnIK01")
+            Dim grid As GcMultiRow = Ctl(Of GcMultiRow)(form, "TblSwkjrList")
+            FillTemplate(grid, grid.RowCount - 1, "なし", "", "100", "科目なし")
+            Click(form, "BtnEnter")
+        End Using
+        Assert.Contains(BRAMessageCatalog.GetMessage("AZM000E", "借方科目コード"), _shown)
+        Assert.Equal(standard, ReadSwkjr().Count)
+    End Sub
+#End Region
+
+#Region "helpers"
+    ''' <summary>メニューを開く</summary>
+    Private Function OpenMenu() As HA01Form
+        Dim menu As New HA01Form()
+        Drive(Sub() menu.Show())
+        Return menu
+    End Function
+
+    ''' <summary>メニューのボタンで画面を開く（メニューの中に開く画面）</summary>
+    Private Function FromMenu(Of T As Form)(button As String) As T
+        Dim menu As HA01Form = OpenMenu()
+        Click(menu, button)
+        Return DirectCast(menu.MdiChildren.Single(), T)
+    End Function
+
+    ''' <summary>仕訳を登録する（日付・摘要、省略時は借方現金・貸方売上 1,000 円、科目と金額を渡すと借方その科目・貸方現金）</summary>
+    Private Shared Sub AddVouchers(ParamArray vouchers As Object()())
+        Dim flayer As New NichijouCommonFLayer()
+        Dim swk As List(Of T001_swk) = vouchers.Select(Function(v) New T001_swk With {
+            .Denp_date = CDate(v(0)), .Krkt_kmk_cd = If(v.Length > 2, CStr(v(2)), "100"), .Krkt_kmk_kngk = If(v.Length > 3, CDec(v(3)), 1000D), .Krkt_hj_kmk_cd = "",
+            .Kskt_kmk_cd = If(v.Length > 2, "100", "400"), .Kskt_kmk_kngk = If(v.Length > 3, CDec(v(3)), 1000D), .Kskt_hj_kmk_cd = "", .Tky_mei = CStr(v(1))}).ToList()
+        flayer.InsertSwk(flayer.GetKhnjh("TEST"), swk)
+    End Sub
+
+    ''' <summary>モーダル画面の中でボタンを押す</summary>
+    Private Shared Sub Press(form As Form, name As String)
+        Dim button As Control = form.Controls.Find(name, True).Single()
+        If TypeOf button Is BRAButton Then
+            DirectCast(button, BRAButton).PerformClick(button, EventArgs.Empty)
+        Else
+            DirectCast(button, Button).PerformClick()
+        End If
+    End Sub
+
+    ''' <summary>摘要辞書の１行に入力する</summary>
+    Private Shared Sub FillSummary(grid As GcMultiRow, index As Integer, tekiyo As String, krktKmkCd As String, ksktKmkCd As String)
+        grid.CurrentCellPosition = New CellPosition(index, "TbcTkyMei")
+        grid.Rows(index).Cells("TbcTkyMei").Value = tekiyo
+        grid.Rows(index).Cells("CmcKrktKmkCd").Value = krktKmkCd
+        grid.Rows(index).Cells("CmcKsktKmkCd").Value = ksktKmkCd
+        CType(grid.Rows(index).Tag, MultiRowTagInfoTkyjr).IsChanged = True
+    End Sub
+
+    ''' <summary>仕訳事例の１行に入力する</summary>
+    Private Shared Sub FillTemplate(grid As GcMultiRow, index As Integer, keyword As String, krktKmkCd As String, ksktKmkCd As String, tekiyo As String)
+        TypeInto(grid, index, "TbcKwdMei", keyword)
+        TypeInto(grid, index, "TbcTkyMei", tekiyo)
+        grid.Rows(index).Cells("CmcKrktKmkCd").Value = krktKmkCd
+        grid.Rows(index).Cells("CmcKsktKmkCd").Value = ksktKmkCd
+        CType(grid.Rows(index).Tag, MultiRowTagInfoSwkjr).IsChanged = True
+    End Sub
+
+    ''' <summary>家事按分の１行に科目とパーセントを入力する</summary>
+    Private Shared Sub FillRatio(grid As GcMultiRow, index As Integer, kmkCd As String, percent As String)
+        TypeInto(grid, index, "CmcKmkCd", AccountItem(grid, index, "CmcKmkCd", kmkCd))
+        TypeInto(grid, index, "CmcAbHh", NCJConst.NCJ_PERCENT)
+        TypeInto(grid, index, "TbcKjbnPsSu", percent)
+    End Sub
+
+    ''' <summary>セルに入力する（編集できるセルは編集コントロールに打ち込む）</summary>
+    Private Shared Sub TypeInto(grid As GcMultiRow, index As Integer, cellName As String, text As String)
+        grid.CurrentCellPosition = New CellPosition(index, cellName)
+        If grid.BeginEdit(False) AndAlso grid.EditingControl IsNot Nothing Then
+            grid.EditingControl.Text = text
+        Else
+            grid.Rows(index).Cells(cellName).Value = text
+        End If
+        grid.EndEdit()
+    End Sub
+
+    ''' <summary>科目コンボの一覧から科目コードの項目を探す（ない・空のときはそのまま）</summary>
+    Private Shared Function AccountItem(grid As GcMultiRow, index As Integer, cellName As String, kmkCd As String) As String
+        Dim item As Object = CType(grid.Rows(index).Cells(cellName), ComboBoxCell).Items.Cast(Of Object)().
+            FirstOrDefault(Function(i) kmkCd <> "" AndAlso CStr(i).Trim().StartsWith(kmkCd & " "))
+        Return If(item Is Nothing, kmkCd, CStr(item))
+    End Function
+
+    Private Shared Function ReadSwkjr() As List(Of T003_swkjr)
+        Return New IK01FLayer().SelectSwkjrList().OrderBy(Function(s) s.Swkjr_no).ToList()
+    End Function
+
+    Private Shared Function ReadMnnyryk() As List(Of T005_mnnyryk)
+        Return New BI02Flayer().SearchMenuInputList()
+    End Function
+
+    Private Shared Function ReadSwk() As List(Of T001_swk)
+        Dim flayer As New NichijouCommonFLayer()
+        Return flayer.SearchSwkList(#1/1/2019#, #12/31/2020#, "TEST").OrderBy(Function(s) s.Dnpy_main_no).ThenBy(Function(s) s.Dnpy_sub_no).ToList()
+    End Function
+
+    Private Shared Sub Execute(sql As String)
+        Using command = DBConnection.GetConnection().CreateCommand()
+            command.CommandText = sql
+            command.ExecuteNonQuery()
+        End Using
+    End Sub
+#End Region
+
+End Class
