@@ -33,9 +33,12 @@ Public Class TemplateScreensTests
                       If TypeOf f Is IP01Form Then
                           Press(f, "BtnJikko")
                           f.Close()
+                      ElseIf TypeOf f Is FF01Form Then
+                          Press(f, "BtnPrint")
                       ElseIf TypeOf f Is IP02Form Then
                           Dim grid As GcMultiRow = Ctl(Of GcMultiRow)(f, "TblJfkSelectList")
                           listed = grid.Rows.Select(Function(r) CStr(r.Cells("TbcTkyMei").Value)).ToArray()
+                          Click(f, "BtnF1")
                           For Each r As Row In grid.Rows
                               r.Selected = r.Index = 1
                           Next
@@ -45,6 +48,7 @@ Public Class TemplateScreensTests
                   End Sub
         Click(OpenMenu(), "BtnIP01")
         Assert.Equal({"二重", "二重"}, listed)
+        Assert.Contains("二重", ReportText())
         Assert.Equal({"二重", "一件"}, ReadSwk().Select(Function(s) s.Tky_mei).ToArray())
     End Sub
 
@@ -54,7 +58,11 @@ Public Class TemplateScreensTests
             Dim grid As GcMultiRow = Ctl(Of GcMultiRow)(form, "TblTkyJryList")
             FillSummary(grid, grid.RowCount - 1, "携帯電話料金", "704", "100")
             Click(form, "BtnEnter")
+            _onForm = Sub(f) Press(f, "BtnPrint")
+            Click(form, "BtnF1")
         End Using
+        Assert.Contains("携帯電話料金", ReportText())
+        _handled.Clear()
         BRASession.SetAttribute("NCJ.IF_KrktKmkCode", "704")
         BRASession.SetAttribute("NCJ.IF_KrktHjoKmkCode", "")
         BRASession.SetAttribute("NCJ.IF_KsktKmkCode", "100")
@@ -100,7 +108,7 @@ Public Class TemplateScreensTests
             _onForm = Sub(f) Press(f, "BtnPrint")
             Click(form, "BtnF1")
         End Using
-        Assert.Contains(ReadSwkjr()(0).Tky_mei, File.ReadAllText(Directory.GetFiles(Path.Combine(_dir, "report"))(0)))
+        Assert.Contains(ReadSwkjr()(0).Tky_mei, ReportText())
     End Sub
 
     <Fact>
@@ -113,6 +121,9 @@ Public Class TemplateScreensTests
             CType(grid.Rows(0).Tag, MultiRowTagInfoMnnyryk).IsChanged = True
             Click(form, "BtnEnter")
             Assert.Contains("書き換えた内容", ReadMnnyryk().Select(Function(m) m.Trhk_dtl_mei))
+            _onForm = Sub(f) Press(f, "BtnPrint")
+            Click(form, "BtnF1")
+            Assert.Contains("書き換えた内容", ReportText())
 
             Click(form, "BtnF9")
         End Using
@@ -131,6 +142,9 @@ Public Class TemplateScreensTests
             Click(form, "BtnEnter")
             Dim kjbn As T008_kjbn = New IN01FLayer().SearchKjAnbnList().Single()
             Assert.Equal(30D, kjbn.Kjbn_ps_su)
+            _onForm = Sub(f) Press(f, "BtnPrint")
+            Click(form, "BtnF1")
+            Assert.Contains("接待交際費", ReportText())
 
             _onForm = Sub(f)
                           If TypeOf f Is BA01Form Then
@@ -283,6 +297,11 @@ Public Class TemplateScreensTests
         Dim item As Object = CType(grid.Rows(index).Cells(cellName), ComboBoxCell).Items.Cast(Of Object)().
             FirstOrDefault(Function(i) kmkCd <> "" AndAlso CStr(i).Trim().StartsWith(kmkCd & " "))
         Return If(item Is Nothing, kmkCd, CStr(item))
+    End Function
+
+    ''' <summary>印刷した帳票ファイル（最後のもの）の内容</summary>
+    Private Function ReportText() As String
+        Return File.ReadAllText(New DirectoryInfo(Path.Combine(_dir, "report")).GetFiles().OrderBy(Function(f) f.LastWriteTimeUtc).Last().FullName)
     End Function
 
     Private Shared Function ReadSwkjr() As List(Of T003_swkjr)
