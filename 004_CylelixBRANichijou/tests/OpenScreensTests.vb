@@ -86,6 +86,174 @@ Public Class OpenScreensTests
         Assert.False(File.Exists(Path.Combine(_dir, "USER", "DATA", suzuki.File_mei)))
         Assert.Equal({yamada.File_mei}, New SdfFileCommonFLayer().SearchT500IdxAll("TEST").Select(Function(i) i.File_mei).ToArray())
     End Sub
+
+    <Fact>
+    Public Sub AFileWithAPasswordAsksForItAndRefusesAWrongOne()
+        CreateDataFile("山田太郎", "2020")
+        Dim yamada As T500_idx = OpenIdx()
+        Using ij01 As New IJ01Form()
+            Drive(Sub() ij01.Show())
+            ij01.ChkPswdSt.Checked = True
+            ij01.TxtPswd.Text = "1234"
+            ij01.TxtPswdConform.Text = "1234"
+            Click(ij01, "BtnEnter")
+        End Using
+        Assert.False(String.IsNullOrEmpty(New NichijouCommonFLayer().GetKhnjh("TEST").Pswd_cd))
+        CreateDataFile("鈴木花子", "2020")
+
+        '違うパスワードは断られ、開いているデータはそのまま
+        Dim password As String = "9999"
+        _onForm = Sub(f)
+                      If TypeOf f Is IJ02Form Then
+                          DirectCast(f, IJ02Form).TxtPswd.Text = password
+                          Click(f, "BtnEnter")
+                          If f.Visible Then Click(f, "BtnEsc")
+                      End If
+                  End Sub
+        OpenFromList(yamada.File_mei)
+        Assert.Contains(BRAMessageCatalog.GetMessage("IJM002E"), _shown)
+        Assert.Equal("鈴木花子", DirectCast(BRASession.GetAttribute("NCJ.IF_KhnjhTbl"), T000_khnjh).Jgynusi_mei)
+
+        password = "1234"
+        _handled.Clear()
+        OpenFromList(yamada.File_mei)
+        _onForm = Nothing
+        Assert.Equal("山田太郎", DirectCast(BRASession.GetAttribute("NCJ.IF_KhnjhTbl"), T000_khnjh).Jgynusi_mei)
+    End Sub
+
+    <Fact>
+    Public Sub AFolderIsMadeInTheMasterDataFolder()
+        Using ib04 As New IB04Form()
+            Drive(Sub() ib04.Show())
+            ib04.CmbPath.Text = "農業"
+            Click(ib04, "BtnOK")
+        End Using
+        Assert.True(Directory.Exists(Path.Combine(_dir, "USER", "DATA", "農業")))
+        Assert.EndsWith("農業", CStr(BRASession.GetAttribute("NCJ.IF_New_Folder_Path")))
+    End Sub
+
+    <Fact>
+    Public Sub PreferencesAreSavedAndReadBack()
+        CreateDataFile("山田太郎", "2020")
+        Using ig01 As New IG01Form()
+            Drive(Sub() ig01.Show())
+            ig01.RdiHjkmksyhdSort.Checked = True
+            ig01.RdiSwkjrsyhdSort.Checked = True
+            ig01.ChkNrdsSt.Checked = True
+            ig01.chkLargeFont.Checked = True
+            Click(ig01, "BtnEnter")
+        End Using
+        Assert.True(BRAUserXml.GetUserXml().UseLargeFont)
+        Using ig01 As New IG01Form()
+            Drive(Sub() ig01.Show())
+            Assert.True(ig01.RdiHjkmksyhdSort.Checked)
+            Assert.True(ig01.RdiSwkjrsyhdSort.Checked)
+            Assert.True(ig01.ChkNrdsSt.Checked)
+            Assert.True(ig01.chkLargeFont.Checked)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub FiscalPeriodIsSavedAndReadBack()
+        CreateDataFile("山田太郎", "2020")
+        '開業日（開始残高の設定日）が４月１日のデータ
+        Execute("UPDATE T000_khnjh SET kaiszndksete_date = '2020-04-01'")
+        DirectCast(BRASession.GetAttribute("NCJ.IF_KhnjhTbl"), T000_khnjh).Kaiszndksete_date = #4/1/2020#
+        Using ih01 As New IH01Form()
+            Drive(Sub() ih01.Show())
+            Type(ih01.TxtKaikkknstrMonth, "4")
+            Click(ih01, "BtnEnter")
+        End Using
+        Assert.Equal(#4/1/2020#, New NichijouCommonFLayer().GetKhnjh("TEST").Kaikkknstr_date.Value)
+        Using ih01 As New IH01Form()
+            Drive(Sub() ih01.Show())
+            Assert.Equal(4, CInt(ih01.TxtKaikkknstrMonth.Text))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ALockPeriodIsSavedAndStopsAVoucherDatedInsideIt()
+        CreateDataFile("山田太郎", "2020")
+        Using ii01 As New II01Form()
+            Drive(Sub() ii01.Show())
+            ii01.ChkInputLock.Checked = True
+            Type(ii01.TxtKkn1StrYear, "2020")
+            Type(ii01.TxtKkn1StrMonth, "1")
+            Type(ii01.TxtKkn1StrDay, "1")
+            Type(ii01.TxtKkn1EndYear, "2020")
+            Type(ii01.TxtKkn1EndMonth, "3")
+            Type(ii01.TxtKkn1EndDay, "31")
+            Click(ii01, "BtnEnter")
+        End Using
+        Using ii01 As New II01Form()
+            Drive(Sub() ii01.Show())
+            Assert.True(ii01.ChkInputLock.Checked)
+            Assert.Equal(3, CInt(ii01.TxtKkn1EndMonth.Text))
+        End Using
+
+        Using ba01 As BA01Form = Drive(Function() BA01Form.CreateFuridenTanitsu(NCJConst.NCJBA01DisplayMode.Shinki, "HA01", ZeikubunCodes()))
+            Drive(Sub() ba01.Show())
+            Ctl(Of TextBox)(ba01, "TxtYear").Text = "2020"
+            Ctl(Of TextBox)(ba01, "TxtMonth").Text = "02"
+            Ctl(Of TextBox)(ba01, "TxtDay").Text = "10"
+            Dim row = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(ba01, "TblFrkeDnpyNyryList").Rows(0)
+            row.Cells("CmcKarikataCode").Value = "100"
+            row.Cells("TbcKarikataKingaku").Value = "1,000"
+            row.Cells("CmcKashikataCode").Value = "300"
+            row.Cells("TbcKashikataKingaku").Value = "1,000"
+            row.Cells("TbcTekiyo").Value = "ロック中"
+            Click(ba01, "BtnEnter")
+        End Using
+        Assert.Contains(BRAMessageCatalog.GetMessage("BAM000E"), _shown)
+        Assert.Empty(New NichijouCommonFLayer().SearchSwkList(#1/1/2020#, #12/31/2020#, "TEST"))
+    End Sub
+
+    <Fact>
+    Public Sub QuittingWritesTheWorkingCopyBackToTheDataFolderAndIndex()
+        CreateDataFile("山田太郎", "2020")
+        Dim idx As T500_idx = OpenIdx()
+        Execute("UPDATE T000_khnjh SET jgynusi_mei = '山田次郎'")
+        DirectCast(BRASession.GetAttribute("NCJ.IF_KhnjhTbl"), T000_khnjh).Jgynusi_mei = "山田次郎"
+
+        Drive(Sub() Call New IE01Form().CloseDiaglog())
+
+        Assert.Equal(1, CInt(BRASession.GetAttribute("NCJ.IF_IE01_CloseKbn")))
+        Assert.Equal("山田次郎", New SdfFileCommonFLayer().SearchT500IdxAll("TEST").Single().Jgynusi_mei)
+        UserInfo.SdfFilePath = Path.Combine(_dir, "USER", "DATA", idx.File_mei)
+        Assert.Equal("山田次郎", New NichijouCommonFLayer().GetKhnjh("TEST").Jgynusi_mei)
+    End Sub
+
+    <Fact>
+    Public Sub AMadeUpTrialKeyIsRefusedAndTheTrialStartIsCounted()
+        Using gb01 As New GB01Form()
+            Drive(Sub() gb01.Show())
+            gb01.TxtKcd1.Text = "1234"
+            gb01.TxtKcd2.Text = "5678"
+            gb01.TxtKcd3.Text = "9012"
+            Click(gb01, "BtnJiKou")
+            Assert.Contains(BRAMessageCatalog.GetMessage("GBM000E"), _shown)
+            Assert.False(BRAUserXml.GetUserXml().BraValue)
+            Click(gb01, "BtnCancel")
+        End Using
+        Assert.Equal("1", BRAUserXml.GetUserXml().NotStartCount)
+        Assert.Contains(BRAMessageCatalog.GetMessage("GBM001I", "10"), _shown)
+    End Sub
+#End Region
+
+#Region "rules"
+    <Fact>
+    Public Sub TheTrialEndsAfterTenStarts()
+        Dim userXml As UserXmlList = BRAUserXml.GetUserXml()
+        userXml.NotStartCount = "11"
+        BRAUserXml.SetUserXml(userXml)
+        Using gb01 As New GB01Form()
+            Drive(Sub() gb01.Show())
+            Click(gb01, "BtnCancel")
+            Assert.True(gb01.Visible)
+        End Using
+        Assert.Contains(BRAMessageCatalog.GetMessage("GBM002E"), _shown)
+        Assert.Equal("11", BRAUserXml.GetUserXml().NotStartCount)
+    End Sub
 #End Region
 
 #Region "helpers"
@@ -105,11 +273,35 @@ Public Class OpenScreensTests
             Click(form, "BtnEnter")
             _onForm = Nothing
         End Using
+        _handled.Clear()
         _shown.Clear()
     End Sub
 
     Private Shared Function OpenIdx() As T500_idx
         Return DirectCast(BRASession.GetAttribute("NCJ.IF_IdxTbl"), T500_idx)
+    End Function
+
+    ''' <summary>起動画面と同じく IB01A を開き、ファイル名の行を選んで開く</summary>
+    Private Sub OpenFromList(fileName As String)
+        BRASession.SetAttribute("NCJ.IF_GamenID", "IT01")
+        Using ib01a As New IB01AForm()
+            Drive(Sub() ib01a.Show())
+            Select_(Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(ib01a, "TblIB01AList"), fileName)
+            Click(ib01a, "BtnEnter")
+        End Using
+    End Sub
+
+    ''' <summary>入力欄に入力して次へ移る（Validated を起こす）</summary>
+    Private Sub Type(box As TextBox, text As String)
+        box.Text = text
+        Drive(Sub() GetType(Control).GetMethod("OnValidated", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(box, {EventArgs.Empty}))
+    End Sub
+
+    Private Shared Function ZeikubunCodes() As SortedZeikubunCodeCollection
+        Dim flayer As New NichijouCommonFLayer()
+        Dim khnjh As T000_khnjh = flayer.GetKhnjh(Nothing)
+        flayer.InitializeShohizei10pc(khnjh)
+        Return New SortedZeikubunCodeCollection(khnjh, flayer.GetT014税区分制御List())
     End Function
 
     ''' <summary>一覧でファイル名の行を選ぶ</summary>
