@@ -109,11 +109,11 @@ Partial Public Class IK01Form
                 swkjr.Swkjr_sub_no = subNo
                 swkjr.Kwd_mei = ConverNullToEmpty(row.Cells("TbcKwdMei").Value)
                 swkjr.Krkt_kmk_cd = krKmkCd
-                swkjr.Krkt_hj_kmk_cd = ConverNullToEmpty(row.Cells("TbcKrktHjKmkCd").Value).Trim
+                swkjr.Krkt_hj_kmk_cd = HjKmkCd(row.Cells("TbcKrktHjKmkCd").Value)
                 swkjr.Krkt_z_kbn = GetZKbn(row.Cells("CmcKrktZKbn"), If(moto Is Nothing, Nothing, moto.Krkt_z_kbn))
                 swkjr.Tky_mei = ConverNullToEmpty(row.Cells("TbcTkyMei").Value)
                 swkjr.Kskt_kmk_cd = ksKmkCd
-                swkjr.Kskt_hj_kmk_cd = ConverNullToEmpty(row.Cells("TbcKsktHjKmkCd").Value).Trim
+                swkjr.Kskt_hj_kmk_cd = HjKmkCd(row.Cells("TbcKsktHjKmkCd").Value)
                 swkjr.Kskt_z_kbn = GetZKbn(row.Cells("CmcKsktZKbn"), If(moto Is Nothing, Nothing, moto.Kskt_z_kbn))
                 swkjr.Fkg_kbn = If(moto Is Nothing OrElse moto.Fkg_kbn = 0, 1, moto.Fkg_kbn)
                 swkjr.Swk_kbn = _printSearchSwkKbn
@@ -145,6 +145,14 @@ Partial Public Class IK01Form
         Finally
             _logger.WriteInfoLog(methodName, "METHOD_END", Nothing, Nothing)
         End Try
+    End Function
+
+    ''' <summary>
+    ''' 補助科目コード（補助科目なしは空白３桁）
+    ''' </summary>
+    Private Function HjKmkCd(value As Object) As String
+        Dim cd As String = ConverNullToEmpty(value).Trim
+        Return If(cd = "", "   ", cd)
     End Function
 
     ''' <summary>

@@ -257,8 +257,8 @@ Partial Public Class IK01Form
                     If _khnjhTbl.Tndshhiz_kbn = 1 _
                         OrElse (_khnjhTbl.Tndshhiz_kbn = 2 _
                         AndAlso wknikkeiKnjkmk(0).Knikz_flg = True) Then
-                        ' Index 0 is selected first, then the item whose code equals Zkbn_cd of
-                        ' the first matching entry.
+                        ' Index 0 is selected first, then the item of the template's own tax
+                        ' category.
                         row.ComboBoxCell("CmcKrktZKbn").SelectComboItem(0)
                         row.ComboBoxCell("CmcKrktZKbn").SelectComboItem(Function(x As DisplayItem(Of ZeikubunCode)) x.Domain?.IDNumber = _currentSwkjr.Krkt_z_kbn)
                     Else
