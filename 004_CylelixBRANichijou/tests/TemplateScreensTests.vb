@@ -20,8 +20,6 @@ Public Class TemplateScreensTests
     Public Sub New()
         Environment.SetEnvironmentVariable("BRA_REPORT_DIR", Path.Combine(_dir, "report"))
         CreateDataFile("山田太郎", "2020")
-        'TEMP（標準の科目はどれも補助科目なし）
-        Execute("UPDATE T002_knjkmk SET hj_kmk_umu_kbn = 2 WHERE hj_kmk_cd = '   ' AND kmk_cd <> '   '")
     End Sub
 
 #Region "jobs"
