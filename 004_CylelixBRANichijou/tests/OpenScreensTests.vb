@@ -209,6 +209,33 @@ Public Class OpenScreensTests
     End Sub
 
     <Fact>
+    Public Sub TwoFilesAreCarriedForwardInOneBatch()
+        CreateDataFile("山田太郎", "2020")
+        Dim yamada As T500_idx = OpenIdx()
+        CreateDataFile("鈴木花子", "2020")
+        Dim suzuki As T500_idx = OpenIdx()
+        '開いているデータは別のもの
+        CreateDataFile("佐藤一郎", "2020")
+
+        Using menu As New HA01Form(), ib01e As New IB01EForm(menu)
+            Drive(Sub() ib01e.Show())
+            Dim grid = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(ib01e, "TblIB01EList")
+            Assert.Equal(3, grid.RowCount)
+            Dim picked = grid.Rows.Cast(Of GrapeCity.Win.MultiRow.Row)().Where(Function(r) CStr(r.Cells("LbcFileMei").Value) <> OpenIdx().File_mei).ToList()
+            picked.ForEach(Sub(r) r.Cells("CkcSelect").Value = True)
+            Click(ib01e, "BtnEnter")
+            Assert.Equal({"済", "済"}, picked.Select(Function(r) CStr(r.Cells("LbcStatus").Value)).ToArray())
+        End Using
+        Assert.Contains(BRAMessageCatalog.GetMessage("IBM024I"), _shown)
+        Dim rows As List(Of T500_idx) = New SdfFileCommonFLayer().SearchT500IdxAll("TEST")
+        For Each name As String In {yamada.File_mei, suzuki.File_mei}
+            Dim nextYear As T500_idx = rows.Single(Function(i) i.File_mei = "2021" & name.Substring(4))
+            Assert.Equal(2021, nextYear.Kaik_nend.Value)
+            Assert.True(File.Exists(New SdfFileCommonFLayer().JoinPath(New SdfFileCommonFLayer().GetMasterAbsolutePath(nextYear.Trkm_mei), nextYear.File_mei).Replace("\", "/")))
+        Next
+    End Sub
+
+    <Fact>
     Public Sub QuittingWritesTheWorkingCopyBackToTheDataFolderAndIndex()
         CreateDataFile("山田太郎", "2020")
         Dim idx As T500_idx = OpenIdx()
