@@ -122,6 +122,49 @@ Public Class OpenScreensTests
     End Sub
 
     <Fact>
+    Public Sub ABackupIsRestoredAsANewFile()
+        CreateDataFile("山田太郎", "2020")
+        Dim yamada As T500_idx = OpenIdx()
+        Dim backupDir As String = Path.Combine(_dir, "backup")
+        Directory.CreateDirectory(backupDir)
+        Dim userXml As UserXmlList = BRAUserXml.GetUserXml()
+        userXml.BackupFolder = backupDir
+        BRAUserXml.SetUserXml(userXml)
+        Using da01 As New DA01Form()
+            Drive(Sub() da01.Show())
+            Click(da01, "BtnEnter")
+        End Using
+        '元のデータは削除する（開いているデータの強制削除）
+        BRASession.SetAttribute("NCJ.IF_GamenID", "IT01")
+        Using ib01a As New IB01AForm()
+            Drive(Sub() ib01a.Show())
+            Click(ib01a, "BtnF5")
+        End Using
+        Assert.Empty(New SdfFileCommonFLayer().SearchT500IdxAll("TEST"))
+
+        _onForm = Sub(f)
+                      If TypeOf f Is AA02Form Then Ctl(Of Button)(f, "BtnConfirm").PerformClick()
+                  End Sub
+        Using ib01d As New IB01DForm()
+            Drive(Sub() ib01d.Show())
+            '参照ボタンでフォルダを選んだあとと同じ検索（フォルダ選択ダイアログは飛ばす）
+            Ctl(Of RadioButton)(ib01d, "RadioReference").Checked = True
+            Ctl(Of TextBox)(ib01d, "LblBrowse").Text = backupDir
+            Drive(Sub() GetType(IB01DForm).GetMethod("UpdateForm", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(ib01d, Nothing))
+            Dim grid = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(ib01d, "TblIB01DList")
+            Assert.Equal(1, grid.RowCount)
+            grid.Rows(0).Selected = True
+            Click(ib01d, "BtnEnter")
+        End Using
+        _onForm = Nothing
+
+        Dim restored As T500_idx = New SdfFileCommonFLayer().SearchT500IdxAll("TEST").Single()
+        Assert.Equal(yamada.File_mei, restored.File_mei)
+        Assert.True(File.Exists(Path.Combine(_dir, "USER", "DATA", yamada.File_mei)))
+        Assert.Equal("山田太郎", DirectCast(BRASession.GetAttribute("NCJ.IF_KhnjhTbl"), T000_khnjh).Jgynusi_mei)
+    End Sub
+
+    <Fact>
     Public Sub AFolderIsMadeInTheMasterDataFolder()
         Using ib04 As New IB04Form()
             Drive(Sub() ib04.Show())
