@@ -122,6 +122,44 @@ Public Class OpenScreensTests
     End Sub
 
     <Fact>
+    Public Sub BatchPrintPrintsEachFileAndTheListIsSavedAsCsv()
+        CreateDataFile("山田太郎", "2020")
+        Execute("INSERT INTO T114_gnkssn(trk_no, gysh_bnr_cd, kmk_cd, hj_kmk_cd, gnkshkyk_ssn_mei, seny_wr_su, swk_trk_umu_kbn, shtk_kngk, nyryk_nend_date, sishksn_date) " &
+                "VALUES (1, 1, '143', '   ', '営業用車両', 100, 0, 1000000, '2020-12-31', '2020-12-31')")
+        Dim yamada As T500_idx = OpenIdx()
+        CreateDataFile("鈴木花子", "2020")
+        CreateDataFile("佐藤一郎", "2020")
+
+        Using menu As New HA01Form(), ib01f As New IB01FForm(menu)
+            Drive(Sub() ib01f.Show())
+            Dim grid = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(ib01f, "TblIB01FList")
+            Assert.Equal(3, grid.RowCount)
+            Dim picked = grid.Rows.Cast(Of GrapeCity.Win.MultiRow.Row)().Single(Function(r) CStr(r.Cells("LbcFileMei").Value) = yamada.File_mei)
+            picked.Cells("CkcSelect").Value = True
+            _onForm = Sub(f)
+                          If TypeOf f Is Cylelix.BRA.BRKSCommon.Player.KZ12Form Then Ctl(Of Button)(f, "BtnPrint").PerformClick()
+                      End Sub
+            Click(ib01f, "BtnF1")
+            Assert.Equal("済", CStr(picked.Cells("LbcStatus").Value))
+            Assert.Contains(BRAMessageCatalog.GetMessage("IBM017I", "1", "1", "0", "0"), _shown)
+
+            '一覧を CSV に保存する
+            _shown.Clear()
+            _onForm = Sub(f)
+                          Dim controls As List(Of Control) = AllControls(f)
+                          controls.OfType(Of ComboBox).First(Function(c) c.Text = "減価償却印刷一覧.csv").Text = Path.Combine(_dir, "list.csv")
+                          controls.OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = "Save").PerformClick()
+                      End Sub
+            _answers.Enqueue(DialogResult.No)
+            Click(ib01f, "BtnEnter")
+            _onForm = Nothing
+        End Using
+        Dim csv As String() = File.ReadAllLines(Path.Combine(_dir, "list.csv"), System.Text.Encoding.GetEncoding("Shift_JIS"))
+        Assert.Equal(4, csv.Length)
+        Assert.Contains(csv, Function(l) l.Contains(",山田太郎,") AndAlso l.Contains(yamada.File_mei))
+    End Sub
+
+    <Fact>
     Public Sub ABackupIsRestoredAsANewFile()
         CreateDataFile("山田太郎", "2020")
         Dim yamada As T500_idx = OpenIdx()
@@ -391,6 +429,15 @@ Public Class OpenScreensTests
             command.ExecuteNonQuery()
         End Using
     End Sub
+
+    Private Shared Function AllControls(parent As Control) As List(Of Control)
+        Dim list As New List(Of Control)
+        For Each c As Control In parent.Controls
+            list.Add(c)
+            list.AddRange(AllControls(c))
+        Next
+        Return list
+    End Function
 
     Private Shared Function Ctl(Of T As Control)(form As Form, name As String) As T
         Return DirectCast(form.Controls.Find(name, True).Single(), T)
