@@ -88,6 +88,25 @@ Public Class OpenScreensTests
     End Sub
 
     <Fact>
+    Public Sub FilesAreOpenedOneAfterAnotherForUpdating()
+        CreateDataFile("山田太郎", "2020")
+        CreateDataFile("鈴木花子", "2020")
+        Dim opened As New List(Of String)
+        For Each turn As Integer In {1, 2}
+            Using ib01b As New IB01BForm()
+                Drive(Sub() ib01b.Show())
+                Dim grid = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(ib01b, "TblIB01BList")
+                Assert.Equal(2, grid.RowCount)
+                Assert.Equal(turn - 1, grid.Rows.Cast(Of GrapeCity.Win.MultiRow.Row)().Count(Function(r) CStr(r.Cells("LbcStatus").Value) = "済"))
+                '一件目は「開く」、次からは「次へ」
+                Click(ib01b, If(turn = 1, "BtnEnter", "BtnNext"))
+            End Using
+            opened.Add(DirectCast(BRASession.GetAttribute("NCJ.IF_KhnjhTbl"), T000_khnjh).Jgynusi_mei)
+        Next
+        Assert.Equal({"山田太郎", "鈴木花子"}, opened.OrderBy(Function(n) n).ToArray())
+    End Sub
+
+    <Fact>
     Public Sub AFileWithAPasswordAsksForItAndRefusesAWrongOne()
         CreateDataFile("山田太郎", "2020")
         Dim yamada As T500_idx = OpenIdx()
