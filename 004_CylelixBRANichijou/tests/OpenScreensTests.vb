@@ -88,6 +88,31 @@ Public Class OpenScreensTests
     End Sub
 
     <Fact>
+    Public Sub TheListIsFilteredByOwnerNameAndTheFilterIsCleared()
+        CreateDataFile("山田太郎", "2020")
+        CreateDataFile("鈴木花子", "2020")
+        BRASession.SetAttribute("NCJ.IF_GamenID", "IT01")
+        Using ib01a As New IB01AForm()
+            Drive(Sub() ib01a.Show())
+            Dim grid = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(ib01a, "TblIB01AList")
+            _onForm = Sub(f)
+                          If TypeOf f Is IB03Form Then
+                              Dim ib03 As IB03Form = DirectCast(f, IB03Form)
+                              ib03.RdiSiteFukumu.PerformClick()
+                              ib03.CmbSiteKey.SelectedItem = "事業主名"
+                              ib03.TxtSiteValue.Text = "花子"
+                              Click(ib03, "BtnEnter")
+                          End If
+                      End Sub
+            Click(ib01a, "BtnF11")
+            _onForm = Nothing
+            Assert.Equal({"鈴木花子"}, grid.Rows.Cast(Of GrapeCity.Win.MultiRow.Row)().Select(Function(r) CStr(r.Cells("LbcJgynusiMei").Value)).ToArray())
+            Click(ib01a, "BtnF3")
+            Assert.Equal(2, grid.RowCount)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub FilesAreOpenedOneAfterAnotherForUpdating()
         CreateDataFile("山田太郎", "2020")
         CreateDataFile("鈴木花子", "2020")
