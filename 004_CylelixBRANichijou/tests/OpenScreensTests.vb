@@ -376,6 +376,16 @@ Public Class OpenScreensTests
     End Sub
 
     <Fact>
+    Public Sub VersionInformationShowsTheTrialEditionWithoutALicence()
+        Using is01 As New IS01Form()
+            Drive(Sub() is01.Show())
+            Assert.Equal(NCJConst.NCJ_APPLICATION_NAME_TAIKEN, is01.LblSoftName.Text)
+            Assert.True(is01.LblSoftTyknName.Visible)
+            Assert.StartsWith("バージョン：" & PackageEnv.TrialEdition.BuildVersion & " (", is01.LblVersion.Text)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub AMadeUpTrialKeyIsRefusedAndTheTrialStartIsCounted()
         Using gb01 As New GB01Form()
             Drive(Sub() gb01.Show())
