@@ -168,8 +168,6 @@ Public Class TemplateScreensTests
 
     <Fact>
     Public Sub MenuInputTransactionIsSavedAsAJournalRow()
-        'TEMP（メニュー入力は分類番号を数値の文字列で比べる。標準データの '01' は一致しない）
-        Execute("UPDATE T005_mnnyryk SET trhk_br_no = CAST(CAST(trhk_br_no AS INTEGER) AS TEXT)")
         Using form As BI02Form = FromMenu(Of BI02Form)("BtnBI02")
             Ctl(Of TextBox)(form, "TxtMenuYear").Text = "2020"
             Ctl(Of TextBox)(form, "TxtMenuMonth").Text = "6"

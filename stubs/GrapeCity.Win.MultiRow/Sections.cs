@@ -117,8 +117,10 @@ namespace GrapeCity.Win.MultiRow
 
     public class Row : Section
     {
-        /// <summary>Rows are unbound here.</summary>
-        public object DataBoundItem { get { return null; } }
+        /// <summary>The list item the row stands for when the grid has a DataSource; Nothing for unbound rows.</summary>
+        public object DataBoundItem { get { return DataBoundItemValue; } }
+
+        internal object DataBoundItemValue;
 
         /// <summary>True when some part of the row is in view.</summary>
         public bool Displayed { get { return Grid != null && Grid.IsRowDisplayed(this); } }

@@ -33,7 +33,7 @@ Partial Public Class BB01Form
             '1仕訳1行（行の表示データは伝票№を持つ）
             Dim layoutList As List(Of SwkLayoutRowData) = swkList.Select(Function(s) New SwkLayoutRowData).ToList()
             TblSwkList.Rows.Clear()
-            TblSwkList.RowCount = layoutList.Count
+            TblSwkList.DataSource = layoutList
             For rowIndex As Integer = 0 To swkList.Count - 1
                 Dim swk As T001_swk = swkList(rowIndex)
                 Dim row As Row = TblSwkList.Rows(rowIndex)
