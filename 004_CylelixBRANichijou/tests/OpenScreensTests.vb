@@ -132,7 +132,7 @@ Public Class OpenScreensTests
     End Sub
 
     <Fact>
-    Public Sub AFileWithAPasswordAsksForItAndRefusesAWrongOne()
+    Public Sub AFileWithAPasswordAsksForItRefusesAWrongOneAndItIsRemovedAfterAskingAgain()
         CreateDataFile("山田太郎", "2020")
         Dim yamada As T500_idx = OpenIdx()
         Using ij01 As New IJ01Form()
@@ -147,8 +147,10 @@ Public Class OpenScreensTests
 
         '違うパスワードは断られ、開いているデータはそのまま
         Dim password As String = "9999"
+        Dim asked As Integer = 0
         _onForm = Sub(f)
                       If TypeOf f Is IJ02Form Then
+                          asked += 1
                           DirectCast(f, IJ02Form).TxtPswd.Text = password
                           Click(f, "BtnEnter")
                           If f.Visible Then Click(f, "BtnEsc")
@@ -161,8 +163,17 @@ Public Class OpenScreensTests
         password = "1234"
         _handled.Clear()
         OpenFromList(yamada.File_mei)
-        _onForm = Nothing
         Assert.Equal("山田太郎", DirectCast(BRASession.GetAttribute("NCJ.IF_KhnjhTbl"), T000_khnjh).Jgynusi_mei)
+
+        '設定を外すと、今のパスワードを確かめてから消す
+        Using ij01 As New IJ01Form()
+            Drive(Sub() ij01.Show())
+            Assert.True(ij01.ChkPswdSt.Checked)
+            Drive(Sub() GetType(CheckBox).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(ij01.ChkPswdSt, {EventArgs.Empty}))
+        End Using
+        _onForm = Nothing
+        Assert.Equal(3, asked)
+        Assert.Equal("", New NichijouCommonFLayer().GetKhnjh("TEST").Pswd_cd)
     End Sub
 
     <Fact>
