@@ -25,6 +25,8 @@ Public MustInherit Class ScreenTestBase
     ''' <summary>メッセージボックス以外に開いたモーダル画面を受け取る</summary>
     Protected _onForm As Action(Of Form)
     Protected ReadOnly _handled As New HashSet(Of Form)
+    ''' <summary>入れ子になった Drive の深さ（画面を操作中の内側の Drive だけが答える）</summary>
+    Private _depth As Integer
 
     Protected Sub New()
         _dir = Path.Combine(Path.GetTempPath(), "bra004-" & Guid.NewGuid().ToString("N"))
@@ -47,6 +49,7 @@ Public MustInherit Class ScreenTestBase
         Next
         BRASession.RemoveAll()
         DBConnection.CloseDB()
+        Environment.SetEnvironmentVariable("BRA_REPORT_DIR", Nothing)
         Environment.CurrentDirectory = _cwd
         Try
             Directory.Delete(_dir, True)
@@ -55,7 +58,7 @@ Public MustInherit Class ScreenTestBase
     End Sub
 
     ''' <summary>AA01 で新しいデータを作って開く（新しい利用者と同じ手順）</summary>
-    Protected Sub CreateDataFile(owner As String, year As String)
+    Protected Overridable Sub CreateDataFile(owner As String, year As String)
         BRASession.SetAttribute("NCJ.IF_GamenID", "IT01")
         Using form As New AA01Form()
             Drive(Sub() form.Show())
@@ -106,8 +109,13 @@ Public MustInherit Class ScreenTestBase
     ''' <summary>action の間、メッセージボックスに答え（Mono は本文を非公開のフィールドに持つ）、他の画面を _onForm に渡す</summary>
     Protected Function Drive(Of T)(action As Func(Of T)) As T
         Dim timer As New Timer With {.Interval = 100}
+        _depth += 1
+        Dim depth As Integer = _depth
         AddHandler timer.Tick,
             Sub(s, e)
+                If depth <> _depth Then
+                    Return
+                End If
                 For Each f As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Visible).ToArray()
                     Dim text As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
                     If text IsNot Nothing Then
@@ -130,6 +138,46 @@ Public MustInherit Class ScreenTestBase
         Finally
             timer.Stop()
             timer.Dispose()
+            _depth -= 1
         End Try
+    End Function
+
+    ''' <summary>仕訳を登録する（日付・摘要、省略時は借方現金・貸方売上 1,000 円、科目と金額を渡すと借方その科目・貸方現金）</summary>
+    Protected Shared Sub AddVouchers(ParamArray vouchers As Object()())
+        Dim flayer As New NichijouCommonFLayer()
+        Dim swk As List(Of T001_swk) = vouchers.Select(Function(v) New T001_swk With {
+            .Denp_date = CDate(v(0)), .Krkt_kmk_cd = If(v.Length > 2, CStr(v(2)), "100"), .Krkt_kmk_kngk = If(v.Length > 3, CDec(v(3)), 1000D), .Krkt_hj_kmk_cd = "",
+            .Kskt_kmk_cd = If(v.Length > 2, "100", "400"), .Kskt_kmk_kngk = If(v.Length > 3, CDec(v(3)), 1000D), .Kskt_hj_kmk_cd = "", .Tky_mei = CStr(v(1))}).ToList()
+        flayer.InsertSwk(flayer.GetKhnjh("TEST"), swk)
+    End Sub
+
+    Protected Shared Function ReadSwk() As List(Of T001_swk)
+        Dim flayer As New NichijouCommonFLayer()
+        Return flayer.SearchSwkList(#1/1/2019#, #12/31/2020#, "TEST").OrderBy(Function(s) s.Dnpy_main_no).ThenBy(Function(s) s.Dnpy_sub_no).ToList()
+    End Function
+
+    ''' <summary>開いているデータに SQL を実行する（値は @p0, @p1 … のパラメータ）</summary>
+    Protected Shared Sub Execute(sql As String, ParamArray values() As Object)
+        Using command As Data.Common.DbCommand = Prepare(sql, values)
+            command.ExecuteNonQuery()
+        End Using
+    End Sub
+
+    Protected Shared Function Scalar(sql As String, ParamArray values() As Object) As Integer
+        Using command As Data.Common.DbCommand = Prepare(sql, values)
+            Return CInt(command.ExecuteScalar())
+        End Using
+    End Function
+
+    Private Shared Function Prepare(sql As String, values() As Object) As Data.Common.DbCommand
+        Dim command As Data.Common.DbCommand = DBConnection.GetConnection().CreateCommand()
+        command.CommandText = sql
+        For i As Integer = 0 To values.Length - 1
+            Dim p As Data.Common.DbParameter = command.CreateParameter()
+            p.ParameterName = "@p" & i
+            p.Value = values(i)
+            command.Parameters.Add(p)
+        Next
+        Return command
     End Function
 End Class

@@ -233,15 +233,6 @@ Public Class TemplateScreensTests
         Return DirectCast(menu.MdiChildren.Single(), T)
     End Function
 
-    ''' <summary>仕訳を登録する（日付・摘要、省略時は借方現金・貸方売上 1,000 円、科目と金額を渡すと借方その科目・貸方現金）</summary>
-    Private Shared Sub AddVouchers(ParamArray vouchers As Object()())
-        Dim flayer As New NichijouCommonFLayer()
-        Dim swk As List(Of T001_swk) = vouchers.Select(Function(v) New T001_swk With {
-            .Denp_date = CDate(v(0)), .Krkt_kmk_cd = If(v.Length > 2, CStr(v(2)), "100"), .Krkt_kmk_kngk = If(v.Length > 3, CDec(v(3)), 1000D), .Krkt_hj_kmk_cd = "",
-            .Kskt_kmk_cd = If(v.Length > 2, "100", "400"), .Kskt_kmk_kngk = If(v.Length > 3, CDec(v(3)), 1000D), .Kskt_hj_kmk_cd = "", .Tky_mei = CStr(v(1))}).ToList()
-        flayer.InsertSwk(flayer.GetKhnjh("TEST"), swk)
-    End Sub
-
     ''' <summary>モーダル画面の中でボタンを押す</summary>
     Private Shared Sub Press(form As Form, name As String)
         Dim button As Control = form.Controls.Find(name, True).Single()
@@ -307,18 +298,6 @@ Public Class TemplateScreensTests
     Private Shared Function ReadMnnyryk() As List(Of T005_mnnyryk)
         Return New BI02Flayer().SearchMenuInputList()
     End Function
-
-    Private Shared Function ReadSwk() As List(Of T001_swk)
-        Dim flayer As New NichijouCommonFLayer()
-        Return flayer.SearchSwkList(#1/1/2019#, #12/31/2020#, "TEST").OrderBy(Function(s) s.Dnpy_main_no).ThenBy(Function(s) s.Dnpy_sub_no).ToList()
-    End Function
-
-    Private Shared Sub Execute(sql As String)
-        Using command = DBConnection.GetConnection().CreateCommand()
-            command.CommandText = sql
-            command.ExecuteNonQuery()
-        End Using
-    End Sub
 #End Region
 
 End Class
