@@ -218,15 +218,7 @@ Public Class OpenScreensTests
     Public Sub ABackupIsRestoredAsANewFile()
         CreateDataFile("山田太郎", "2020")
         Dim yamada As T500_idx = OpenIdx()
-        Dim backupDir As String = Path.Combine(_dir, "backup")
-        Directory.CreateDirectory(backupDir)
-        Dim userXml As UserXmlList = BRAUserXml.GetUserXml()
-        userXml.BackupFolder = backupDir
-        BRAUserXml.SetUserXml(userXml)
-        Using da01 As New DA01Form()
-            Drive(Sub() da01.Show())
-            Click(da01, "BtnEnter")
-        End Using
+        Dim backupDir As String = Backup()
         '元のデータは削除する（開いているデータの強制削除）
         BRASession.SetAttribute("NCJ.IF_GamenID", "IT01")
         Using ib01a As New IB01AForm()
@@ -238,17 +230,7 @@ Public Class OpenScreensTests
         _onForm = Sub(f)
                       If TypeOf f Is AA02Form Then Ctl(Of Button)(f, "BtnConfirm").PerformClick()
                   End Sub
-        Using ib01d As New IB01DForm()
-            Drive(Sub() ib01d.Show())
-            '参照ボタンでフォルダを選んだあとと同じ検索（フォルダ選択ダイアログは飛ばす）
-            Ctl(Of RadioButton)(ib01d, "RadioReference").Checked = True
-            Ctl(Of TextBox)(ib01d, "LblBrowse").Text = backupDir
-            Drive(Sub() GetType(IB01DForm).GetMethod("UpdateForm", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(ib01d, Nothing))
-            Dim grid = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(ib01d, "TblIB01DList")
-            Assert.Equal(1, grid.RowCount)
-            grid.Rows(0).Selected = True
-            Click(ib01d, "BtnEnter")
-        End Using
+        Restore(backupDir)
         _onForm = Nothing
 
         Dim restored As T500_idx = New SdfFileCommonFLayer().SearchT500IdxAll("TEST").Single()
@@ -256,7 +238,6 @@ Public Class OpenScreensTests
         Assert.True(File.Exists(Path.Combine(_dir, "USER", "DATA", yamada.File_mei)))
         Assert.Equal("山田太郎", DirectCast(BRASession.GetAttribute("NCJ.IF_KhnjhTbl"), T000_khnjh).Jgynusi_mei)
     End Sub
-
     <Fact>
     Public Sub AFolderIsMadeInTheMasterDataFolder()
         Using ib04 As New IB04Form()
@@ -427,6 +408,28 @@ Public Class OpenScreensTests
         Assert.Contains(BRAMessageCatalog.GetMessage("GBM002E"), _shown)
         Assert.Equal("11", BRAUserXml.GetUserXml().NotStartCount)
     End Sub
+
+    <Fact>
+    Public Sub ABackupRestoredOverItsStoredFileBringsBackItsData()
+        CreateDataFile("山田太郎", "2020")
+        Dim backupDir As String = Backup()
+        Execute("UPDATE T000_khnjh SET jgynusi_mei = '山田次郎'")
+        DirectCast(BRASession.GetAttribute("NCJ.IF_KhnjhTbl"), T000_khnjh).Jgynusi_mei = "山田次郎"
+
+        '同じ名前のデータがあるので、保存場所（IB01H）で今の場所を選ぶ
+        Dim versions As Integer = -1
+        _onForm = Sub(f)
+                      If TypeOf f Is IB01HForm Then
+                          versions = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "TblIB01HList").RowCount
+                          Click(f, "BtnEnter")
+                      End If
+                  End Sub
+        Restore(backupDir)
+        _onForm = Nothing
+        Assert.Equal(1, versions)
+        Assert.Equal("山田太郎", DirectCast(BRASession.GetAttribute("NCJ.IF_KhnjhTbl"), T000_khnjh).Jgynusi_mei)
+        Assert.Single(New SdfFileCommonFLayer().SearchT500IdxAll("TEST"))
+    End Sub
 #End Region
 
 #Region "helpers"
@@ -453,6 +456,35 @@ Public Class OpenScreensTests
     Private Shared Function OpenIdx() As T500_idx
         Return DirectCast(BRASession.GetAttribute("NCJ.IF_IdxTbl"), T500_idx)
     End Function
+
+    ''' <summary>DA01 で開いているデータをバックアップフォルダにバックアップする</summary>
+    Private Function Backup() As String
+        Dim backupDir As String = Path.Combine(_dir, "backup")
+        Directory.CreateDirectory(backupDir)
+        Dim userXml As UserXmlList = BRAUserXml.GetUserXml()
+        userXml.BackupFolder = backupDir
+        BRAUserXml.SetUserXml(userXml)
+        Using da01 As New DA01Form()
+            Drive(Sub() da01.Show())
+            Click(da01, "BtnEnter")
+        End Using
+        Return backupDir
+    End Function
+
+    ''' <summary>IB01D でフォルダのバックアップを一つ選んで取込む</summary>
+    Private Sub Restore(backupDir As String)
+        Using ib01d As New IB01DForm()
+            Drive(Sub() ib01d.Show())
+            '参照ボタンでフォルダを選んだあとと同じ検索（フォルダ選択ダイアログは飛ばす）
+            Ctl(Of RadioButton)(ib01d, "RadioReference").Checked = True
+            Ctl(Of TextBox)(ib01d, "LblBrowse").Text = backupDir
+            Drive(Sub() GetType(IB01DForm).GetMethod("UpdateForm", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(ib01d, Nothing))
+            Dim grid = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(ib01d, "TblIB01DList")
+            Assert.Equal(1, grid.RowCount)
+            grid.Rows(0).Selected = True
+            Click(ib01d, "BtnEnter")
+        End Using
+    End Sub
 
     ''' <summary>起動画面と同じく IB01A を開き、ファイル名の行を選んで開く</summary>
     Private Sub OpenFromList(fileName As String)
