@@ -85,13 +85,18 @@ Public MustInherit Class ScreenTestBase
         Return New SortedZeikubunCodeCollection(khnjh, flayer.GetT014税区分制御List())
     End Function
 
+    ''' <summary>画面のコントロール（画面が同じ名前で持つものを先に、なければ子の中から探す）</summary>
     Protected Shared Function Ctl(Of T As Control)(form As Form, name As String) As T
-        Return DirectCast(form.Controls.Find(name, True).Single(), T)
+        Dim member As PropertyInfo = form.GetType().GetProperty(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public)
+        If member IsNot Nothing Then
+            Return DirectCast(member.GetValue(form), T)
+        End If
+        Return DirectCast(form.Controls.Find(name, True).First(), T)
     End Function
 
     ''' <summary>ボタンを押す（開いたメッセージボックスには答え、他の画面は _onForm に渡す）</summary>
     Protected Sub Click(form As Form, name As String)
-        Dim button As Control = form.Controls.Find(name, True).Single()
+        Dim button As Control = Ctl(Of Control)(form, name)
         If TypeOf button Is BRAButton Then
             Drive(Sub() DirectCast(button, BRAButton).PerformClick(button, EventArgs.Empty))
         Else

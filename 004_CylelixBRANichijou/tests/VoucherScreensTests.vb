@@ -14,33 +14,13 @@ Imports Xunit
 ''' </summary>
 <Collection("004 screens")>
 Public Class VoucherScreensTests
-    Implements IDisposable
+    Inherits ScreenTestBase
 
-    Private ReadOnly _dir As String
-    Private ReadOnly _shown As New List(Of String)
-    ''' <summary>メッセージボックスへの答え（なくなれば Yes）</summary>
-    Private ReadOnly _answers As New Queue(Of DialogResult)
-    ''' <summary>メッセージボックス以外に開いた画面を受け取る</summary>
-    Private _onForm As Action(Of Form)
-
+    ''' <summary>データはひな型から直接作る（AA01 を通さない）</summary>
     Public Sub New()
-        _dir = Path.Combine(Path.GetTempPath(), "bra004-ba01-" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(_dir)
-        UserInfo.UserDirPath = _dir
-        UserInfo.UserId = "TEST"
         UserInfo.SdfFilePath = Path.Combine(_dir, "test.sdf")
         SdfTemplate.CreateSdf(UserInfo.SdfFilePath, SdfTemplate.TABLES_SQL, SdfTemplate.MASTER_DATA_SQL)
-        BRASession.RemoveAll()
         Environment.SetEnvironmentVariable("BRA_REPORT_DIR", Path.Combine(_dir, "report"))
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        BRASession.RemoveAll()
-        DBConnection.CloseDB()
-        Try
-            Directory.Delete(_dir, True)
-        Catch ex As IOException
-        End Try
     End Sub
 
 #Region "jobs"
@@ -76,12 +56,12 @@ Public Class VoucherScreensTests
             FillRow(form, 0, "100", "2000", "400", "2000", "二件目")
             Click(form, "BtnEnter")
 
-            ClickButton(form, "BtnBefore")
+            Click(form, "BtnBefore")
             Assert.Equal("二件目", CStr(Grid(form).Rows(0).Cells("TbcTekiyo").Value))
-            ClickButton(form, "BtnBefore")
+            Click(form, "BtnBefore")
             Assert.Equal("一件目", CStr(Grid(form).Rows(0).Cells("TbcTekiyo").Value))
             Assert.False(Ctl(Of Button)(form, "BtnBefore").Enabled)
-            ClickButton(form, "BtnNext")
+            Click(form, "BtnNext")
             Assert.Equal("二件目", CStr(Grid(form).Rows(0).Cells("TbcTekiyo").Value))
 
             FillRow(form, 0, "100", "2500", "400", "2500", "二件目訂正")
@@ -115,7 +95,7 @@ Public Class VoucherScreensTests
         Using form As BA01Form = OpenFuriden()
             FillRow(form, 0, "100", "1000", "400", "1000", "印刷する伝票")
             Click(form, "BtnEnter")
-            ClickButton(form, "BtnBefore")
+            Click(form, "BtnBefore")
             _onForm = Sub(f)
                           If f.Name = "FF01Form" Then
                               Dim enter As BRAButton = f.Controls.Find("BtnPrint", True).OfType(Of BRAButton)().First()
@@ -146,7 +126,7 @@ Public Class VoucherScreensTests
             form.Show()
             Assert.True(Ctl(Of Button)(form, "BtnGenkaShokyaku").Visible)
             _onForm = AddressOf ConfirmSelection
-            ClickButton(form, "BtnGenkaShokyaku")
+            Click(form, "BtnGenkaShokyaku")
             '選ばれた２仕訳を１伝票に取り込む
             Assert.Equal("710", CStr(Grid(form).Rows(0).Cells("CmcKarikataCode").Value))
             Assert.Equal("143", CStr(Grid(form).Rows(0).Cells("CmcKashikataCode").Value))
@@ -154,7 +134,7 @@ Public Class VoucherScreensTests
             Assert.Equal("10,000", CStr(Grid(form).Rows(1).Cells("TbcKashikataKingaku").Value))
             Click(form, "BtnEnter")
 
-            ClickButton(form, "BtnKajianbun")
+            Click(form, "BtnKajianbun")
             Assert.Equal("191", CStr(Grid(form).Rows(0).Cells("CmcKarikataCode").Value))
             Assert.Equal("3,000", CStr(Grid(form).Rows(0).Cells("TbcKashikataKingaku").Value))
             Click(form, "BtnEnter")
@@ -236,17 +216,6 @@ Public Class VoucherScreensTests
         Return form
     End Function
 
-    Private Shared Function ZeikubunCodes() As SortedZeikubunCodeCollection
-        Dim flayer As New NichijouCommonFLayer()
-        Dim khnjh As T000_khnjh = flayer.GetKhnjh(Nothing)
-        flayer.InitializeShohizei10pc(khnjh)
-        Return New SortedZeikubunCodeCollection(khnjh, flayer.GetT014税区分制御List())
-    End Function
-
-    Private Shared Function Ctl(Of T)(form As Form, name As String) As T
-        Return DirectCast(form.GetType().GetProperty(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(form), T)
-    End Function
-
     Private Shared Function Grid(form As Form) As GcMultiRow
         Return Ctl(Of GcMultiRow)(form, "TblFrkeDnpyNyryList")
     End Function
@@ -262,54 +231,6 @@ Public Class VoucherScreensTests
         BRASession.SetAttribute("NCJ.IF_Ba01Gamen_KoshinFlg", True)
     End Sub
 
-    ''' <summary>機能キーのボタンを押す（開いたメッセージボックスには答え、他の画面は _onForm に渡す）</summary>
-    Private Sub Click(form As Form, name As String)
-        Dim button As BRAButton = Ctl(Of BRAButton)(form, name)
-        Drive(Sub() button.PerformClick(button, EventArgs.Empty))
-    End Sub
-
-    Private Sub ClickButton(form As Form, name As String)
-        Dim button As Button = Ctl(Of Button)(form, name)
-        Drive(Sub() button.PerformClick())
-    End Sub
-
-    Private Sub Drive(action As Action)
-        Dim handled As New HashSet(Of Form)
-        Dim ticks As Integer = 0
-        Dim timer As New Timer With {.Interval = 100}
-        AddHandler timer.Tick,
-            Sub(s, e)
-                ticks += 1
-                If ticks > 300 Then
-                    '答えのない画面が残った場合は閉じて、テストを止めない
-                    For Each f As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Visible AndAlso x.Modal).ToArray()
-                        _shown.Add("(closed) " & f.Text)
-                        f.Close()
-                    Next
-                End If
-                For Each f As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Visible).ToArray()
-                    Dim text As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
-                    If text IsNot Nothing Then
-                        _shown.Add(CStr(text.GetValue(f)))
-                        f.DialogResult = If(_answers.Count > 0, _answers.Dequeue(), DialogResult.Yes)
-                        Return
-                    End If
-                Next
-                For Each f As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Visible AndAlso x.Modal).ToArray()
-                    If _onForm IsNot Nothing AndAlso handled.Add(f) Then
-                        _onForm(f)
-                    End If
-                Next
-            End Sub
-        timer.Start()
-        Try
-            action()
-        Finally
-            timer.Stop()
-            timer.Dispose()
-        End Try
-    End Sub
-
     ''' <summary>JD02・IN02 は開いた時にすべての仕訳が選ばれているので、そのまま確定する</summary>
     Private Sub ConfirmSelection(f As Form)
         Dim button As BRAButton = Ctl(Of BRAButton)(f, "BtnEnter")
@@ -318,25 +239,6 @@ Public Class VoucherScreensTests
         End If
         button.PerformClick(button, EventArgs.Empty)
     End Sub
-
-    Private Shared Function ReadSwk() As List(Of T001_swk)
-        Dim flayer As New NichijouCommonFLayer()
-        Return flayer.SearchSwkList(#1/1/2019#, #12/31/2020#, "TEST").OrderBy(Function(s) s.Dnpy_main_no).ThenBy(Function(s) s.Dnpy_sub_no).ToList()
-    End Function
-
-    Private Shared Sub Execute(sql As String)
-        Using command = DBConnection.GetConnection().CreateCommand()
-            command.CommandText = sql
-            command.ExecuteNonQuery()
-        End Using
-    End Sub
-
-    Private Shared Function Scalar(sql As String) As Integer
-        Using command = DBConnection.GetConnection().CreateCommand()
-            command.CommandText = sql
-            Return CInt(command.ExecuteScalar())
-        End Using
-    End Function
 #End Region
 
 End Class
