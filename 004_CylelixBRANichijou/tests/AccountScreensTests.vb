@@ -18,6 +18,8 @@ Public Class AccountScreensTests
 
     Private ReadOnly _dir As String
     Private ReadOnly _cwd As String
+    Private ReadOnly _culture As Globalization.CultureInfo
+    Private ReadOnly _uiCulture As Globalization.CultureInfo
     ''' <summary>表示されたメッセージ</summary>
     Private ReadOnly _shown As New List(Of String)
     ''' <summary>メッセージボックスへの答え（なくなれば Yes）</summary>
@@ -29,6 +31,8 @@ Public Class AccountScreensTests
 
     Public Sub New()
         ' 日本語の Windows と同じく日付は yyyy/MM/dd で文字列になる（AC01 は開始日を桁位置で読む）
+        _culture = Threading.Thread.CurrentThread.CurrentCulture
+        _uiCulture = Threading.Thread.CurrentThread.CurrentUICulture
         NichijouCommon.setDefaultCalture()
         _dir = Path.Combine(Path.GetTempPath(), "bra004-acc-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(_dir)
@@ -55,6 +59,8 @@ Public Class AccountScreensTests
         BRASession.RemoveAll()
         DBConnection.CloseDB()
         Environment.CurrentDirectory = _cwd
+        Threading.Thread.CurrentThread.CurrentCulture = _culture
+        Threading.Thread.CurrentThread.CurrentUICulture = _uiCulture
         Try
             Directory.Delete(_dir, True)
         Catch ex As IOException
