@@ -1,6 +1,4 @@
-Imports System.Globalization
 Imports System.IO
-Imports System.Reflection
 Imports System.Windows.Forms
 Imports Cylelix.BRA.Common.Common
 Imports Cylelix.BRA.Common.Player.UserContorl
@@ -15,40 +13,20 @@ Imports Xunit
 ''' </summary>
 <Collection("004 screens")>
 Public Class JournalScreensTests
-    Implements IDisposable
+    Inherits ScreenTestBase
 
-    Private ReadOnly _dir As String
-    Private ReadOnly _shown As New List(Of String)
-    ''' <summary>メッセージボックスへの答え（なくなれば Yes）</summary>
-    Private ReadOnly _answers As New Queue(Of DialogResult)
-    ''' <summary>メッセージボックス以外に開いた画面を受け取る</summary>
-    Private _onForm As Action(Of Form)
+    ''' <summary>メニューの代わりの MDI の親</summary>
     Private ReadOnly _menu As Form
 
+    ''' <summary>データはひな型から直接作る（AA01 を通さない）</summary>
     Public Sub New()
-        System.Threading.Thread.CurrentThread.CurrentCulture = New CultureInfo("ja-JP")
-        _dir = Path.Combine(Path.GetTempPath(), "bra004-bb01-" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(_dir)
-        UserInfo.UserDirPath = _dir
-        UserInfo.UserId = "TEST"
         UserInfo.SdfFilePath = Path.Combine(_dir, "test.sdf")
         SdfTemplate.CreateSdf(UserInfo.SdfFilePath, SdfTemplate.TABLES_SQL, SdfTemplate.MASTER_DATA_SQL)
-        BRASession.RemoveAll()
         Environment.SetEnvironmentVariable("BRA_REPORT_DIR", Path.Combine(_dir, "report"))
         'メニューがデータファイルを開いた後に置くコード表
         BRASession.SetAttribute("NCJ.IF_CdTbl", New IB01FLayer("HA01").CdTbl)
         _menu = New Form With {.IsMdiContainer = True}
         _menu.Show()
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        _menu.Dispose()
-        BRASession.RemoveAll()
-        DBConnection.CloseDB()
-        Try
-            Directory.Delete(_dir, True)
-        Catch ex As IOException
-        End Try
     End Sub
 
 #Region "jobs"
@@ -280,25 +258,6 @@ Public Class JournalScreensTests
         Return form
     End Function
 
-    Private Shared Function ZeikubunCodes() As SortedZeikubunCodeCollection
-        Dim flayer As New NichijouCommonFLayer()
-        Dim khnjh As T000_khnjh = flayer.GetKhnjh(Nothing)
-        Return New SortedZeikubunCodeCollection(khnjh, flayer.GetT014税区分制御List())
-    End Function
-
-    ''' <summary>借方現金・貸方売上、1,000 円の仕訳を日付と摘要を変えて登録する</summary>
-    Private Shared Sub AddVouchers(ParamArray vouchers As Object()())
-        Dim flayer As New NichijouCommonFLayer()
-        Dim swk As List(Of T001_swk) = vouchers.Select(Function(v) New T001_swk With {
-            .Denp_date = CDate(v(0)), .Krkt_kmk_cd = "100", .Krkt_kmk_kngk = 1000D, .Krkt_hj_kmk_cd = "",
-            .Kskt_kmk_cd = "400", .Kskt_kmk_kngk = 1000D, .Kskt_hj_kmk_cd = "", .Tky_mei = CStr(v(1))}).ToList()
-        flayer.InsertSwk(flayer.GetKhnjh("TEST"), swk)
-    End Sub
-
-    Private Shared Function Ctl(Of T)(form As Form, name As String) As T
-        Return DirectCast(form.GetType().GetProperty(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(form), T)
-    End Function
-
     Private Shared Sub Current(form As Form, index As Integer, cellName As String)
         Ctl(Of GcMultiRow)(form, "TblSwkList").CurrentCellPosition = New CellPosition(index, cellName)
     End Sub
@@ -321,67 +280,14 @@ Public Class JournalScreensTests
         BRASession.SetAttribute("NCJ.IF_KoshinFlg", True)
     End Sub
 
-    ''' <summary>機能キーのボタンを押す（開いたメッセージボックスには答え、他の画面は _onForm に渡す）</summary>
-    Private Sub Click(form As Form, name As String)
-        Dim button As BRAButton = Ctl(Of BRAButton)(form, name)
-        Drive(Sub() button.PerformClick(button, EventArgs.Empty))
-    End Sub
-
     Private Shared Sub PressEnter(f As Form)
         Dim button As BRAButton = Ctl(Of BRAButton)(f, "BtnEnter")
         button.PerformClick(button, EventArgs.Empty)
     End Sub
 
-    Private Sub Drive(action As Action)
-        Dim handled As New HashSet(Of Form)
-        Dim timer As New Timer With {.Interval = 100}
-        AddHandler timer.Tick,
-            Sub(s, e)
-                For Each f As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Visible).ToArray()
-                    Dim text As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
-                    If text IsNot Nothing Then
-                        _shown.Add(CStr(text.GetValue(f)))
-                        f.DialogResult = If(_answers.Count > 0, _answers.Dequeue(), DialogResult.Yes)
-                        Return
-                    End If
-                Next
-                For Each f As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Visible AndAlso x.Modal).ToArray()
-                    If _onForm IsNot Nothing AndAlso handled.Add(f) Then
-                        _onForm(f)
-                    End If
-                Next
-            End Sub
-        timer.Start()
-        Try
-            action()
-        Finally
-            timer.Stop()
-            timer.Dispose()
-        End Try
-    End Sub
-
     ''' <summary>仕訳帳から登録した（キーワード「けいたい」の）単一仕訳の事例</summary>
     Private Shared Function Templates() As List(Of T003_swkjr)
         Return New NichijouCommonFLayer().GetSwkjrByKbn("TEST", 1, 1).Where(Function(s) s.Kwd_mei = "けいたい").ToList()
-    End Function
-
-    Private Shared Function ReadSwk() As List(Of T001_swk)
-        Dim flayer As New NichijouCommonFLayer()
-        Return flayer.SearchSwkList(#1/1/2019#, #12/31/2020#, "TEST").OrderBy(Function(s) s.Dnpy_main_no).ThenBy(Function(s) s.Dnpy_sub_no).ToList()
-    End Function
-
-    Private Shared Sub Execute(sql As String)
-        Using command = DBConnection.GetConnection().CreateCommand()
-            command.CommandText = sql
-            command.ExecuteNonQuery()
-        End Using
-    End Sub
-
-    Private Shared Function Scalar(sql As String) As Integer
-        Using command = DBConnection.GetConnection().CreateCommand()
-            command.CommandText = sql
-            Return CInt(command.ExecuteScalar())
-        End Using
     End Function
 #End Region
 
