@@ -134,7 +134,6 @@ Public Class AccountScreensTests
     <Fact>
     Public Sub AccountsAndASubAccountAreAddedEditedAndDeleted()
         CreateDataFile("山田太郎", "山田商店", "2020")
-        AddFreeAccountCodes()
 
         Using ab01 As AB01Form = OpenAB01()
             ' 経費に科目を二つ作る
@@ -196,7 +195,6 @@ Public Class AccountScreensTests
     <Fact>
     Public Sub OpeningBalancesOfTwoAccountsAreSavedAndShownAgain()
         CreateDataFile("山田太郎", "山田商店", "2020")
-        MarkAccountsInUse("100", "102")
 
         Using ac01 As AC01Form = OpenAC01()
             ac01.TxtKasTs.Text = "1"
@@ -260,7 +258,6 @@ Public Class AccountScreensTests
     <Fact>
     Public Sub OpeningBalancesArePrintedToTheReportFile()
         CreateDataFile("山田太郎", "山田商店", "2020")
-        MarkAccountsInUse("100")
         Execute("UPDATE T002_knjkmk SET krkt_kaiszndk_kngk = 150000 WHERE kmk_cd = '100'")
         Execute("UPDATE T000_khnjh SET kaiszndksete_date = '2020-01-01 00:00:00'")
 
@@ -284,7 +281,6 @@ Public Class AccountScreensTests
         CreateDataFile("山田太郎", "山田商店", "2020")
         ' 財務諸表の消費税（課税）を使う事業者だけが一括設定できる
         Execute("UPDATE T000_khnjh SET tndshhiz_flg = 1")
-        MarkAccountsInUse("702", "704")
 
         Using ab01 As AB01Form = OpenAB01()
             Assert.True(ab01.BtnZeikuBatch.Visible)
@@ -326,7 +322,6 @@ Public Class AccountScreensTests
     <Fact>
     Public Sub AccountsInUseOrKeptByTheSystemCannotBeDeleted()
         CreateDataFile("山田太郎", "山田商店", "2020")
-        AddFreeAccountCodes()
 
         Using ab01 As AB01Form = OpenAB01()
             ' 科目マスタにもとからある科目（システム管理）は削除できない
@@ -425,26 +420,6 @@ Public Class AccountScreensTests
     Private Shared Function Accounts() As List(Of T002_knjkmk)
         Return New T002knjkmkDLayer("TEST").SelectT002knjkmk37List().T002_knjkmklist
     End Function
-
-    ''' <summary>
-    ''' 新しい科目は科目名が空白の科目行（空き科目）に作る。テンプレートに空き科目がなければ経費に二つ用意する。
-    ''' </summary>
-    Private Shared Sub AddFreeAccountCodes()
-        If Accounts().Any(Function(k) k.Kmk_cd <> "   " AndAlso String.IsNullOrEmpty(k.Kmk_mei)) Then
-            Return
-        End If
-        For Each code As String In {"717", "718"}
-            Execute("INSERT INTO T002_knjkmk(kmk_main_cd, kmk_sub_cd, kmk_cd, hj_kmk_cd, kmk_mei, fsk_kbn, hj_kbn, hj_kmk_umu_kbn, sishksn_date) " &
-                    "VALUES ('008', 'H01', '" & code & "', '   ', '', 1, 2, 2, '2019-10-01 00:00:00')")
-        Next
-    End Sub
-
-    ''' <summary>科目を使用中（表示区分1）・補助科目なし（補助科目有無区分2）にする</summary>
-    Private Shared Sub MarkAccountsInUse(ParamArray codes() As String)
-        For Each code As String In codes
-            Execute("UPDATE T002_knjkmk SET hj_kbn = 1, hj_kmk_umu_kbn = 2 WHERE kmk_cd = '" & code & "'")
-        Next
-    End Sub
 
     Private Shared Sub Execute(sql As String)
         Using command = DBConnection.GetConnection().CreateCommand()
