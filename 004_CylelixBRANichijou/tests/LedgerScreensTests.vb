@@ -15,58 +15,13 @@ Imports Cylelix.BRA.Nichijou.Player
 ''' データファイルは AA01 で作り、伝票はプログラムの仕訳登録（NichijouCommonFLayer.InsertSwk）で入れる。
 ''' </summary>
 Public Class LedgerScreensTests
-    Implements IDisposable
+    Inherits ScreenTestBase
 
-    Private ReadOnly _dir As String
-    Private ReadOnly _cwd As String
-    ''' <summary>表示されたメッセージ</summary>
-    Private ReadOnly _shown As New List(Of String)
-    ''' <summary>メッセージボックス以外に開いた画面を受け取る</summary>
-    Private _onForm As Action(Of Form)
     ''' <summary>メニューの代わりの MDI の親（HA01 はまだビルドに入っていない）</summary>
     Private _menu As Form
-    ''' <summary>入れ子になった Drive の深さ</summary>
-    Private _depth As Integer
-    ''' <summary>_onForm に渡した画面（一度だけ渡す）</summary>
-    Private ReadOnly _handled As New HashSet(Of Form)
 
     Public Sub New()
-        _dir = Path.Combine(Path.GetTempPath(), "bra004-ledger-" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(_dir)
-        _cwd = Environment.CurrentDirectory
-        Dim bin As String = AppDomain.CurrentDomain.BaseDirectory
-        Directory.CreateDirectory(Path.Combine(_dir, "CONF"))
-        For Each f As String In Directory.GetFiles(Path.Combine(bin, "CONF"))
-            File.Copy(f, Path.Combine(_dir, "CONF", Path.GetFileName(f)))
-        Next
-        Environment.CurrentDirectory = _dir
-        UserInfo.UserDirPath = _dir
-        UserInfo.UserId = "TEST"
-        Directory.CreateDirectory(Path.Combine(_dir, "SYS", "CONF"))
-        Directory.CreateDirectory(Path.Combine(_dir, "SYS", "SAVEDATA"))
-        Directory.CreateDirectory(Path.Combine(_dir, "USER", "DATA"))
-        SdfTemplate.CreateIfMissing(BRAUserXml.GetUserXml().TemplateFilePath, UserInfo.IdxSdfFilePath)
-        BRASession.RemoveAll()
         Environment.SetEnvironmentVariable("BRA_REPORT_DIR", Path.Combine(_dir, "report"))
-        ' 利用者の環境（日本語）の日付の読み方
-        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ja-JP")
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        If _menu IsNot Nothing Then
-            For Each child As Form In _menu.MdiChildren
-                child.Dispose()
-            Next
-            _menu.Dispose()
-        End If
-        BRASession.RemoveAll()
-        DBConnection.CloseDB()
-        Environment.SetEnvironmentVariable("BRA_REPORT_DIR", Nothing)
-        Environment.CurrentDirectory = _cwd
-        Try
-            Directory.Delete(_dir, True)
-        Catch ex As IOException
-        End Try
     End Sub
 
 #Region "jobs"
@@ -224,20 +179,7 @@ Public Class LedgerScreensTests
     ''' ほかに現金を使わない 1/15 の伝票（普通預金／売上 2,000）。
     ''' </summary>
     Private Sub CreateDataFileWithVouchers()
-        BRASession.SetAttribute("NCJ.IF_GamenID", "IT01")
-        Using form As New AA01Form()
-            Drive(Sub() form.Show())
-            form.TxtJgynusiMei.Text = "山田太郎"
-            form.TxtJgyshoMei.Text = "山田商店"
-            form.TxtKaikNend.Text = "2020"
-            _onForm = Sub(f)
-                          If TypeOf f Is AA02Form Then
-                              Ctl(Of Button)(f, "BtnConfirm").PerformClick()
-                          End If
-                      End Sub
-            Click(form, "BtnEnter")
-            _onForm = Nothing
-        End Using
+        CreateDataFile("山田太郎", "2020")
         Dim flayer As New NichijouCommonFLayer()
         Dim khnjh As T000_khnjh = flayer.GetKhnjh("TEST")
         ' 開始残高の設定（AC01 の登録と同じ）：現金 50,000、設定日 1/1
@@ -270,14 +212,6 @@ Public Class LedgerScreensTests
         Dim cdTbl As List(Of T006_cd) = New IB01FLayer("HA01").CdTbl
         Call New NichijouCommonPLayer().GetSwkLockKnjkmk(_menu, "HA01")
     End Sub
-
-    ''' <summary>メニューの税区分（HA01.CreateZeikubunCodeCollection と同じ）</summary>
-    Private Shared Function ZeikubunCodes() As SortedZeikubunCodeCollection
-        Dim flayer As New NichijouCommonFLayer()
-        Dim khnjh As T000_khnjh = flayer.GetKhnjh(Nothing)
-        flayer.InitializeShohizei10pc(khnjh)
-        Return New SortedZeikubunCodeCollection(khnjh, flayer.GetT014税区分制御List())
-    End Function
 
     ''' <summary>メニューの子画面として表示する</summary>
     Private Sub ShowChild(child As Form)
@@ -345,62 +279,6 @@ Public Class LedgerScreensTests
     Private Shared Function FooterValue(bg01 As BG01Form, cellName As String) As String
         Return If(bg01.TblSkjmtList.ColumnFooters.First().Cells(cellName).Value, "").ToString()
     End Function
-
-    Private Shared Sub Execute(sql As String)
-        Using command = DBConnection.GetConnection().CreateCommand()
-            command.CommandText = sql
-            command.ExecuteNonQuery()
-        End Using
-    End Sub
-
-    Private Shared Function Ctl(Of T As Control)(form As Form, name As String) As T
-        Return DirectCast(form.Controls.Find(name, True).First(), T)
-    End Function
-
-    ''' <summary>ボタンを押す（開いたメッセージボックスには Yes と答え、他の画面は _onForm に渡す）</summary>
-    Private Sub Click(form As Form, name As String)
-        Dim button As Control = form.Controls.Find(name, True).First()
-        If TypeOf button Is BRAButton Then
-            Drive(Sub() DirectCast(button, BRAButton).PerformClick(button, EventArgs.Empty))
-        Else
-            Drive(Sub() DirectCast(button, Button).PerformClick())
-        End If
-    End Sub
-
-    Private Sub Drive(action As Action)
-        Dim timer As New Timer With {.Interval = 100}
-        _depth += 1
-        Dim depth As Integer = _depth
-        AddHandler timer.Tick,
-            Sub(s, e)
-                ' 画面を操作中の内側の Drive だけが答える
-                If depth <> _depth Then
-                    Return
-                End If
-                For Each f As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Visible).ToArray()
-                    Dim text As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
-                    If text IsNot Nothing Then
-                        _shown.Add(CStr(text.GetValue(f)))
-                        f.DialogResult = DialogResult.Yes
-                        Return
-                    End If
-                Next
-                For Each f As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Visible AndAlso x.Modal).ToArray()
-                    If _onForm IsNot Nothing AndAlso _handled.Add(f) Then
-                        Dim opened As Form = f
-                        opened.BeginInvoke(Sub() _onForm(opened))
-                    End If
-                Next
-            End Sub
-        timer.Start()
-        Try
-            action()
-        Finally
-            timer.Stop()
-            timer.Dispose()
-            _depth -= 1
-        End Try
-    End Sub
 #End Region
 
 End Class

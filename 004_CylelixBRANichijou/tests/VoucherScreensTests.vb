@@ -1,5 +1,4 @@
 Imports System.IO
-Imports System.Reflection
 Imports System.Windows.Forms
 Imports Cylelix.BRA.Common.Common
 Imports Cylelix.BRA.Common.Player.UserContorl
