@@ -23,48 +23,11 @@ Imports Cylelix.BRA.Nichijou.Player
 ''' </remarks>
 <Collection("004 screens")>
 Public Class ReportScreensTests
-    Implements IDisposable
-
-    Private ReadOnly _dir As String
-    Private ReadOnly _cwd As String
-    ''' <summary>表示されたメッセージ</summary>
-    Private ReadOnly _shown As New List(Of String)
-    ''' <summary>メッセージボックスへの答え（なくなれば Yes）</summary>
-    Private ReadOnly _answers As New Queue(Of DialogResult)
-    ''' <summary>メッセージボックス以外に開いた画面を受け取る</summary>
-    Private _onForm As Action(Of Form)
+    Inherits ScreenTestBase
 
     Public Sub New()
-        _dir = Path.Combine(Path.GetTempPath(), "bra004-rep-" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(_dir)
-        _cwd = Environment.CurrentDirectory
-        Dim bin As String = AppDomain.CurrentDomain.BaseDirectory
-        Directory.CreateDirectory(Path.Combine(_dir, "CONF"))
-        For Each f As String In Directory.GetFiles(Path.Combine(bin, "CONF"))
-            File.Copy(f, Path.Combine(_dir, "CONF", Path.GetFileName(f)))
-        Next
-        Environment.CurrentDirectory = _dir
-        UserInfo.UserDirPath = _dir
-        UserInfo.UserId = "TEST"
-        Directory.CreateDirectory(Path.Combine(_dir, "SYS", "CONF"))
-        Directory.CreateDirectory(Path.Combine(_dir, "SYS", "SAVEDATA"))
-        Directory.CreateDirectory(Path.Combine(_dir, "USER", "DATA"))
-        SdfTemplate.CreateIfMissing(BRAUserXml.GetUserXml().TemplateFilePath, UserInfo.IdxSdfFilePath)
-        BRASession.RemoveAll()
         Environment.SetEnvironmentVariable("BRA_REPORT_DIR", Path.Combine(_dir, "report"))
-        ' プログラムと同じく日本の書式で動かす
-        NichijouCommon.setDefaultCalture()
         MakeBooks()
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        BRASession.RemoveAll()
-        DBConnection.CloseDB()
-        Environment.CurrentDirectory = _cwd
-        Try
-            Directory.Delete(_dir, True)
-        Catch ex As IOException
-        End Try
     End Sub
 
 #Region "jobs"
@@ -216,21 +179,7 @@ Public Class ReportScreensTests
     ''' 2020 年の帳簿を作り（AA01）、現金と普通預金の開始残高を入れ（AC01）、1～3 月の伝票 12 枚を登録する
     ''' </summary>
     Private Sub MakeBooks()
-        BRASession.SetAttribute("NCJ.IF_GamenID", "IT01")
-        Using form As New AA01Form()
-            Drive(Sub() form.Show())
-            form.TxtJgynusiMei.Text = "山田太郎"
-            form.TxtJgyshoMei.Text = "山田商店"
-            form.TxtKaikNend.Text = "2020"
-            _onForm = Sub(f)
-                          If TypeOf f Is AA02Form Then
-                              Ctl(Of Button)(f, "BtnConfirm").PerformClick()
-                          End If
-                      End Sub
-            Click(form, "BtnEnter")
-            _onForm = Nothing
-        End Using
-
+        CreateDataFile("山田太郎", "2020")
         Using ac01 As New AC01Form()
             Drive(Sub() ac01.Show())
             ac01.TxtKasTs.Text = "1"
@@ -316,13 +265,6 @@ Public Class ReportScreensTests
         cd01.TxtStkkkToDay.Text = toD
     End Sub
 
-    Private Function ZeikubunCodes() As SortedZeikubunCodeCollection
-        Dim flayer As New NichijouCommonFLayer
-        Dim khnjh As T000_khnjh = flayer.GetKhnjh(Nothing)
-        flayer.InitializeShohizei10pc(khnjh)
-        Return New SortedZeikubunCodeCollection(khnjh, flayer.GetT014税区分制御List())
-    End Function
-
     ''' <summary>F1（印刷）を押し、印刷設定（FF01）で印刷する</summary>
     Private Sub PrintWithF1(form As Form)
         _onForm = Sub(f)
@@ -371,49 +313,6 @@ Public Class ReportScreensTests
     Private Shared Function GridRow(list As GcMultiRow, cellName As String, value As String) As Row
         Return list.Rows.Cast(Of Row).First(Function(r) value.Equals(Trim(CStr(r.Cells(cellName).Value))))
     End Function
-
-    Private Shared Function Ctl(Of T As Control)(form As Form, name As String) As T
-        Return DirectCast(form.Controls.Find(name, True).Single(), T)
-    End Function
-
-    ''' <summary>ボタンを押す（開いたメッセージボックスには答え、他の画面は _onForm に渡す）</summary>
-    Private Sub Click(form As Form, name As String)
-        Dim button As Control = form.Controls.Find(name, True).Single()
-        If TypeOf button Is BRAButton Then
-            Drive(Sub() DirectCast(button, BRAButton).PerformClick(button, EventArgs.Empty))
-        Else
-            Drive(Sub() DirectCast(button, Button).PerformClick())
-        End If
-    End Sub
-
-    Private Sub Drive(action As Action)
-        Dim handled As New HashSet(Of Form)
-        Dim timer As New Timer With {.Interval = 100}
-        AddHandler timer.Tick,
-            Sub(s, e)
-                For Each f As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Visible).ToArray()
-                    Dim text As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
-                    If text IsNot Nothing Then
-                        _shown.Add(CStr(text.GetValue(f)))
-                        f.DialogResult = If(_answers.Count > 0, _answers.Dequeue(), DialogResult.Yes)
-                        Return
-                    End If
-                Next
-                For Each f As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Visible AndAlso x.Modal).ToArray()
-                    If _onForm IsNot Nothing AndAlso handled.Add(f) Then
-                        Dim opened As Form = f
-                        opened.BeginInvoke(Sub() _onForm(opened))
-                    End If
-                Next
-            End Sub
-        timer.Start()
-        Try
-            action()
-        Finally
-            timer.Stop()
-            timer.Dispose()
-        End Try
-    End Sub
 #End Region
 
 End Class
