@@ -15,47 +15,7 @@ Imports Cylelix.BRA.Nichijou.Player
 ''' </summary>
 <Collection("004 screens")>
 Public Class FileScreensTests
-    Implements IDisposable
-
-    Private ReadOnly _dir As String
-    Private ReadOnly _cwd As String
-    ''' <summary>表示されたメッセージ</summary>
-    Private ReadOnly _shown As New List(Of String)
-    ''' <summary>メッセージボックスへの答え（なくなれば Yes）</summary>
-    Private ReadOnly _answers As New Queue(Of DialogResult)
-    ''' <summary>メッセージボックス以外に開いた画面を受け取る</summary>
-    Private _onForm As Action(Of Form)
-    ''' <summary>_onForm に渡した画面（入れ子の操作で二度渡さない）</summary>
-    Private ReadOnly _handled As New HashSet(Of Form)
-
-    Public Sub New()
-        _dir = Path.Combine(Path.GetTempPath(), "bra004-file-" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(_dir)
-        _cwd = Environment.CurrentDirectory
-        Dim bin As String = AppDomain.CurrentDomain.BaseDirectory
-        Directory.CreateDirectory(Path.Combine(_dir, "CONF"))
-        For Each f As String In Directory.GetFiles(Path.Combine(bin, "CONF"))
-            File.Copy(f, Path.Combine(_dir, "CONF", Path.GetFileName(f)))
-        Next
-        Environment.CurrentDirectory = _dir
-        UserInfo.UserDirPath = _dir
-        UserInfo.UserId = "TEST"
-        Directory.CreateDirectory(Path.Combine(_dir, "SYS", "CONF"))
-        Directory.CreateDirectory(Path.Combine(_dir, "SYS", "SAVEDATA"))
-        Directory.CreateDirectory(Path.Combine(_dir, "USER", "DATA"))
-        SdfTemplate.CreateIfMissing(BRAUserXml.GetUserXml().TemplateFilePath, UserInfo.IdxSdfFilePath)
-        BRASession.RemoveAll()
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        BRASession.RemoveAll()
-        DBConnection.CloseDB()
-        Environment.CurrentDirectory = _cwd
-        Try
-            Directory.Delete(_dir, True)
-        Catch ex As IOException
-        End Try
-    End Sub
+    Inherits ScreenTestBase
 
 #Region "jobs"
     <Fact>
@@ -367,24 +327,10 @@ Public Class FileScreensTests
 
 #Region "helpers"
     ''' <summary>AA01 で新しいデータを作って開く（新しい利用者と同じ手順）</summary>
-    Private Sub CreateDataFile(owner As String, year As String)
-        BRASession.SetAttribute("NCJ.IF_GamenID", "IT01")
-        Using form As New AA01Form()
-            Drive(Sub() form.Show())
-            form.TxtJgynusiMei.Text = owner
-            form.TxtJgyshoMei.Text = owner & "商店"
-            form.TxtKaikNend.Text = year
-            _onForm = Sub(f)
-                          If TypeOf f Is AA02Form Then
-                              Ctl(Of Button)(f, "BtnConfirm").PerformClick()
-                          End If
-                      End Sub
-            Click(form, "BtnEnter")
-            _onForm = Nothing
-        End Using
+    Protected Overrides Sub CreateDataFile(owner As String, year As String)
+        MyBase.CreateDataFile(owner, year)
         'メニューがデータを開いたあとに読むコード表
         Dim cdTbl As List(Of T006_cd) = New IB01FLayer("TEST").CdTbl
-        _shown.Clear()
     End Sub
 
     ''' <summary>参照ボタンのフォルダ選択のあとと同じ検索（フォルダ選択ダイアログは飛ばす）</summary>
@@ -471,19 +417,6 @@ Public Class FileScreensTests
         End Try
     End Function
 
-    Private Shared Sub Execute(sql As String, ParamArray values() As Object)
-        Using command = DBConnection.GetConnection().CreateCommand()
-            command.CommandText = sql
-            For i As Integer = 0 To values.Length - 1
-                Dim p = command.CreateParameter()
-                p.ParameterName = "@p" & i
-                p.Value = values(i)
-                command.Parameters.Add(p)
-            Next
-            command.ExecuteNonQuery()
-        End Using
-    End Sub
-
     ''' <summary>保守の一覧で、事業主名の行に選択の印を付ける</summary>
     Private Shared Function Tick(form As Form, owner As String) As GrapeCity.Win.MultiRow.Row
         For Each row As GrapeCity.Win.MultiRow.Row In Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(form, "TaiSyuDataList").Rows
@@ -493,55 +426,6 @@ Public Class FileScreensTests
             End If
         Next
         Throw New InvalidOperationException("row " & owner)
-    End Function
-
-    Private Shared Function Ctl(Of T As Control)(form As Form, name As String) As T
-        Return DirectCast(form.Controls.Find(name, True).Single(), T)
-    End Function
-
-    ''' <summary>ボタンを押す（開いたメッセージボックスには答え、他の画面は _onForm に渡す）</summary>
-    Private Sub Click(form As Form, name As String)
-        Dim button As Control = form.Controls.Find(name, True).Single()
-        If TypeOf button Is BRAButton Then
-            Drive(Sub() DirectCast(button, BRAButton).PerformClick(button, EventArgs.Empty))
-        Else
-            Drive(Sub() DirectCast(button, Button).PerformClick())
-        End If
-    End Sub
-
-    Private Sub Drive(action As Action)
-        Drive(Function()
-                  action()
-                  Return True
-              End Function)
-    End Sub
-
-    Private Function Drive(Of T)(action As Func(Of T)) As T
-        Dim timer As New Timer With {.Interval = 100}
-        AddHandler timer.Tick,
-            Sub(s, e)
-                For Each f As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Visible).ToArray()
-                    Dim text As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
-                    If text IsNot Nothing Then
-                        _shown.Add(CStr(text.GetValue(f)))
-                        f.DialogResult = If(_answers.Count > 0, _answers.Dequeue(), DialogResult.Yes)
-                        Return
-                    End If
-                Next
-                For Each f As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Visible AndAlso x.Modal AndAlso x.Enabled).ToArray()
-                    If _onForm IsNot Nothing AndAlso _handled.Add(f) Then
-                        Dim opened As Form = f
-                        opened.BeginInvoke(Sub() _onForm(opened))
-                    End If
-                Next
-            End Sub
-        timer.Start()
-        Try
-            Return action()
-        Finally
-            timer.Stop()
-            timer.Dispose()
-        End Try
     End Function
 #End Region
 
