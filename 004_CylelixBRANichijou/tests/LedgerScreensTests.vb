@@ -17,7 +17,7 @@ Imports Cylelix.BRA.Nichijou.Player
 Public Class LedgerScreensTests
     Inherits ScreenTestBase
 
-    ''' <summary>メニューの代わりの MDI の親（HA01 はまだビルドに入っていない）</summary>
+    ''' <summary>メニューの代わりの MDI の親</summary>
     Private _menu As Form
 
     Public Sub New()
@@ -78,7 +78,7 @@ Public Class LedgerScreensTests
         Click(bc01, "BtnEnter")
         Assert.Empty(_shown)
 
-        Dim saved As T001_swk = New NichijouCommonFLayer().SearchSwkList(#1/1/2020#, #12/31/2020#, "TEST").Single(Function(s) s.Tky_mei = "現金売上")
+        Dim saved As T001_swk = ReadSwk().Single(Function(s) s.Tky_mei = "現金売上")
         Assert.Equal(#3/10/2020#, saved.Denp_date)
         Assert.Equal({"100", "001", "400", "001"}, {saved.Krkt_kmk_cd, saved.Krkt_hj_kmk_cd, saved.Kskt_kmk_cd, saved.Kskt_hj_kmk_cd})
         Assert.Equal(8000D, saved.Krkt_kmk_kngk.Value)
@@ -102,7 +102,7 @@ Public Class LedgerScreensTests
         Click(bg01, "BtnEnter")
 
         Assert.Empty(_shown)
-        Dim saved As T001_swk = New NichijouCommonFLayer().SearchSwkList(#1/1/2020#, #12/31/2020#, "TEST").Single(Function(s) s.Tky_mei = "仕入")
+        Dim saved As T001_swk = ReadSwk().Single(Function(s) s.Tky_mei = "仕入")
         Assert.Equal({"601", "100"}, {saved.Krkt_kmk_cd, saved.Kskt_kmk_cd})
         Assert.Equal(3500D, saved.Kskt_kmk_kngk.Value)
         Assert.Equal({"50,000", "60,000", "56,500", "61,500"}, Column(bg01, "LbcSshkZndk"))
