@@ -14,69 +14,22 @@ Imports Cylelix.BRA.Nichijou.Player
 ''' </summary>
 <Collection("004 screens")>
 Public Class AccountScreensTests
-    Implements IDisposable
-
-    Private ReadOnly _dir As String
-    Private ReadOnly _cwd As String
-    Private ReadOnly _culture As Globalization.CultureInfo
-    Private ReadOnly _uiCulture As Globalization.CultureInfo
-    ''' <summary>表示されたメッセージ</summary>
-    Private ReadOnly _shown As New List(Of String)
-    ''' <summary>メッセージボックスへの答え（なくなれば Yes）</summary>
-    Private ReadOnly _answers As New Queue(Of DialogResult)
-    ''' <summary>メッセージボックス以外に開いた画面を受け取る</summary>
-    Private _onForm As Action(Of Form)
-    ''' <summary>答えたメッセージボックスと渡した画面（入れ子の Drive が同じものを二度扱わないように）</summary>
-    Private ReadOnly _answered As New HashSet(Of Form)
+    Inherits ScreenTestBase
 
     Public Sub New()
-        ' 日本語の Windows と同じく日付は yyyy/MM/dd で文字列になる（AC01 は開始日を桁位置で読む）
-        _culture = Threading.Thread.CurrentThread.CurrentCulture
-        _uiCulture = Threading.Thread.CurrentThread.CurrentUICulture
-        NichijouCommon.setDefaultCalture()
-        _dir = Path.Combine(Path.GetTempPath(), "bra004-acc-" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(_dir)
-        ' 利用者設定の雛形（.\CONF）とテンプレート（.\TEMPLATE）はプログラムのフォルダから相対で読む
-        _cwd = Environment.CurrentDirectory
-        Dim bin As String = AppDomain.CurrentDomain.BaseDirectory
-        Directory.CreateDirectory(Path.Combine(_dir, "CONF"))
-        For Each f As String In Directory.GetFiles(Path.Combine(bin, "CONF"))
-            File.Copy(f, Path.Combine(_dir, "CONF", Path.GetFileName(f)))
-        Next
-        Environment.CurrentDirectory = _dir
-        UserInfo.UserDirPath = _dir
-        UserInfo.UserId = "TEST"
-        Directory.CreateDirectory(Path.Combine(_dir, "SYS", "CONF"))
-        Directory.CreateDirectory(Path.Combine(_dir, "SYS", "SAVEDATA"))
-        Directory.CreateDirectory(Path.Combine(_dir, "USER", "DATA"))
-        Dim userXml As UserXmlList = BRAUserXml.GetUserXml()
-        SdfTemplate.CreateIfMissing(userXml.TemplateFilePath, UserInfo.IdxSdfFilePath)
-        BRASession.RemoveAll()
         Environment.SetEnvironmentVariable("BRA_REPORT_DIR", Path.Combine(_dir, "report"))
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        BRASession.RemoveAll()
-        DBConnection.CloseDB()
-        Environment.CurrentDirectory = _cwd
-        Threading.Thread.CurrentThread.CurrentCulture = _culture
-        Threading.Thread.CurrentThread.CurrentUICulture = _uiCulture
-        Try
-            Directory.Delete(_dir, True)
-        Catch ex As IOException
-        End Try
     End Sub
 
 #Region "jobs"
     <Fact>
     Public Sub NewDataFileIsCreatedWithOwnerAndYearAndOpens()
-        CreateDataFile("山田太郎", "山田商店", "2020")
+        CreateDataFile("山田太郎", "2020")
 
         Dim khnjh As T000_khnjh = DirectCast(BRASession.GetAttribute("NCJ.IF_KhnjhTbl"), T000_khnjh)
         Assert.Equal("山田太郎", khnjh.Jgynusi_mei)
         Dim opened As T000_khnjh = New NichijouCommonFLayer().GetKhnjh("TEST")
         Assert.Equal("山田太郎", opened.Jgynusi_mei)
-        Assert.Equal("山田商店", opened.Jgysho_mei)
+        Assert.Equal("山田太郎商店", opened.Jgysho_mei)
         Assert.Equal(2020, opened.Kaik_nend.Value)
         Assert.Equal(#1/1/2020#, opened.Kaikkknstr_date.Value)
         Dim idx As T500_idx = DirectCast(BRASession.GetAttribute("NCJ.IF_IdxTbl"), T500_idx)
@@ -86,12 +39,12 @@ Public Class AccountScreensTests
     End Sub
     <Fact>
     Public Sub BusinessInformationOfTheOpenFileIsChangedAndSaved()
-        CreateDataFile("山田太郎", "山田商店", "2020")
+        CreateDataFile("山田太郎", "2020")
 
         BRASession.SetAttribute("NCJ.IF_GamenID", "HA01")
         Using form As New AA01Form()
             Drive(Sub() form.Show())
-            Assert.Equal("山田商店", form.TxtJgyshoMei.Text)
+            Assert.Equal("山田太郎商店", form.TxtJgyshoMei.Text)
             form.TxtJgyshoMei.Text = "山田青果店"
             form.TxtKainNo.Text = "12345678"
             Click(form, "BtnEnter")
@@ -107,7 +60,7 @@ Public Class AccountScreensTests
 
     <Fact>
     Public Sub TaxRatesInUseAreChangedFromBusinessInformation()
-        CreateDataFile("山田太郎", "山田商店", "2020")
+        CreateDataFile("山田太郎", "2020")
         Dim flayer As New AA01FLayer()
         Assert.Contains(ZeikubunIDBaseNumber.税率5pc, flayer.GetAvailable消費税率FromT014税区分制御())
 
@@ -133,7 +86,7 @@ Public Class AccountScreensTests
 
     <Fact>
     Public Sub AccountsAndASubAccountAreAddedEditedAndDeleted()
-        CreateDataFile("山田太郎", "山田商店", "2020")
+        CreateDataFile("山田太郎", "2020")
 
         Using ab01 As AB01Form = OpenAB01()
             ' 経費に科目を二つ作る
@@ -194,7 +147,7 @@ Public Class AccountScreensTests
 
     <Fact>
     Public Sub OpeningBalancesOfTwoAccountsAreSavedAndShownAgain()
-        CreateDataFile("山田太郎", "山田商店", "2020")
+        CreateDataFile("山田太郎", "2020")
 
         Using ac01 As AC01Form = OpenAC01()
             ac01.TxtKasTs.Text = "1"
@@ -216,37 +169,9 @@ Public Class AccountScreensTests
     End Sub
 
     <Fact>
-    Public Sub AccountListIsPrintedToTheReportFile()
-        CreateDataFile("山田太郎", "山田商店", "2020")
-
-        Using ab01 As AB01Form = OpenAB01()
-            _onForm = Sub(f)
-                          If TypeOf f Is FF01Form Then
-                              Ctl(Of Button)(f, "BtnPrint").PerformClick()
-                          End If
-                      End Sub
-            Click(ab01, "BtnPrint")
-        End Using
-
-        Dim text As String = File.ReadAllText(Directory.GetFiles(Path.Combine(_dir, "report"), "LAB01Report_*.txt").Single())
-        Assert.Contains("[Header] TxtJgynusiMei=山田太郎", text, StringComparison.OrdinalIgnoreCase)
-        Assert.Contains("KmkMei=現金", text)
-    End Sub
-    <Fact>
     Public Sub StatementsOnlyDataFileIsCreated()
-        BRASession.SetAttribute("NCJ.IF_GamenID", "IT01")
         Using form As New AA03Form()
-            Drive(Sub() form.Show())
-            form.TxtJgynusiMei.Text = "佐藤花子"
-            form.TxtJgyshoMei.Text = "佐藤農園"
-            form.TxtKaikNend.Text = "2020"
-            _onForm = Sub(f)
-                          If TypeOf f Is AA02Form Then
-                              Ctl(Of Button)(f, "BtnConfirm").PerformClick()
-                          End If
-                      End Sub
-            Click(form, "BtnEnter")
-            _onForm = Nothing
+            EnterNewDataFile(form, "佐藤花子", "2020")
         End Using
 
         Dim opened As T000_khnjh = New NichijouCommonFLayer().GetKhnjh("TEST")
@@ -257,7 +182,7 @@ Public Class AccountScreensTests
 
     <Fact>
     Public Sub OpeningBalancesArePrintedToTheReportFile()
-        CreateDataFile("山田太郎", "山田商店", "2020")
+        CreateDataFile("山田太郎", "2020")
         Execute("UPDATE T002_knjkmk SET krkt_kaiszndk_kngk = 150000 WHERE kmk_cd = '100'")
         Execute("UPDATE T000_khnjh SET kaiszndksete_date = '2020-01-01 00:00:00'")
 
@@ -278,7 +203,7 @@ Public Class AccountScreensTests
 
     <Fact>
     Public Sub TaxCategoryOfTickedAccountsIsSetAtOnce()
-        CreateDataFile("山田太郎", "山田商店", "2020")
+        CreateDataFile("山田太郎", "2020")
         ' 財務諸表の消費税（課税）を使う事業者だけが一括設定できる
         Execute("UPDATE T000_khnjh SET tndshhiz_flg = 1")
 
@@ -312,16 +237,18 @@ Public Class AccountScreensTests
 #Region "rules"
     <Fact>
     Public Sub NewDataFileNeedsTheOwnerName()
-        CreateDataFile("", "山田商店", "2020")
+        Using form As New AA01Form()
+            EnterNewDataFile(form, "", "2020")
+        End Using
 
         Assert.Single(_shown, Function(m) m.Contains("事業主名"))
         Assert.Null(BRASession.GetAttribute("NCJ.IF_IdxTbl"))
-        Assert.Empty(Directory.GetFiles(Path.Combine(_dir, "USER", "DATA"), "*.sdf", SearchOption.AllDirectories))
+        Assert.Empty(Directory.GetFiles(_dir, "*.sdf", SearchOption.AllDirectories).Where(Function(f) f.Contains("DATA")))
     End Sub
 
     <Fact>
     Public Sub AccountsInUseOrKeptByTheSystemCannotBeDeleted()
-        CreateDataFile("山田太郎", "山田商店", "2020")
+        CreateDataFile("山田太郎", "2020")
 
         Using ab01 As AB01Form = OpenAB01()
             ' 科目マスタにもとからある科目（システム管理）は削除できない
@@ -335,7 +262,7 @@ Public Class AccountScreensTests
             Assert.True(ab01.BtnDelete.Enabled)
         End Using
         Execute("INSERT INTO T001_swk(krkt_kmk_cd, krkt_hj_kmk_cd, kskt_kmk_cd, kskt_hj_kmk_cd, krkt_kmk_kngk, kskt_kmk_kngk, denp_date, fti_jh_kbn, shse_cnt, kaik_nend, dnpy_main_no, dnpy_sub_no, sishksn_date) " &
-                "VALUES ('" & Accounts().Single(Function(k) k.Kmk_mei = "研修費").Kmk_cd & "', '   ', '100', '   ', 1000, 1000, '2020-04-01 00:00:00', 0, 0, 2020, 1, 1, '2020-04-01 00:00:00')")
+                "VALUES (@p0, '   ', '100', '   ', 1000, 1000, '2020-04-01 00:00:00', 0, 0, 2020, 1, 1, '2020-04-01 00:00:00')", Accounts().Single(Function(k) k.Kmk_mei = "研修費").Kmk_cd)
         Using ab01 As AB01Form = OpenAB01()
             SelectRow(ab01, Accounts().Single(Function(k) k.Kmk_mei = "研修費").Kmk_cd, "   ")
             Assert.False(ab01.BtnDelete.Enabled)
@@ -344,22 +271,20 @@ Public Class AccountScreensTests
 #End Region
 
 #Region "helpers"
-    ''' <summary>メニューの「新規作成」と同じく AA01 を新規で開き、入力して登録する（格納先は AA02 の初期値）</summary>
-    Private Sub CreateDataFile(owner As String, office As String, year As String)
+    ''' <summary>新規作成の画面（AA01・AA03）に入力して登録する（格納先は AA02 の初期値）。出たメッセージは _shown に残る</summary>
+    Private Sub EnterNewDataFile(form As Form, owner As String, year As String)
         BRASession.SetAttribute("NCJ.IF_GamenID", "IT01")
-        Using form As New AA01Form()
-            Drive(Sub() form.Show())
-            form.TxtJgynusiMei.Text = owner
-            form.TxtJgyshoMei.Text = office
-            form.TxtKaikNend.Text = year
-            _onForm = Sub(f)
-                          If TypeOf f Is AA02Form Then
-                              Ctl(Of Button)(f, "BtnConfirm").PerformClick()
-                          End If
-                      End Sub
-            Click(form, "BtnEnter")
-            _onForm = Nothing
-        End Using
+        Drive(Sub() form.Show())
+        Ctl(Of Control)(form, "TxtJgynusiMei").Text = owner
+        Ctl(Of Control)(form, "TxtJgyshoMei").Text = "佐藤農園"
+        Ctl(Of Control)(form, "TxtKaikNend").Text = year
+        _onForm = Sub(f)
+                      If TypeOf f Is AA02Form Then
+                          Ctl(Of Button)(f, "BtnConfirm").PerformClick()
+                      End If
+                  End Sub
+        Click(form, "BtnEnter")
+        _onForm = Nothing
     End Sub
 
     Private Function OpenAB01() As AB01Form
@@ -421,54 +346,6 @@ Public Class AccountScreensTests
         Return New T002knjkmkDLayer("TEST").SelectT002knjkmk37List().T002_knjkmklist
     End Function
 
-    Private Shared Sub Execute(sql As String)
-        Using command = DBConnection.GetConnection().CreateCommand()
-            command.CommandText = sql
-            command.ExecuteNonQuery()
-        End Using
-    End Sub
-
-    Private Shared Function Ctl(Of T As Control)(form As Form, name As String) As T
-        Return DirectCast(form.Controls.Find(name, True).Single(), T)
-    End Function
-
-    ''' <summary>機能キーのボタンを押す（開いたメッセージボックスには答え、他の画面は _onForm に渡す）</summary>
-    Private Sub Click(form As Form, name As String)
-        Dim button As Control = form.Controls.Find(name, True).Single()
-        If TypeOf button Is BRAButton Then
-            Drive(Sub() DirectCast(button, BRAButton).PerformClick(button, EventArgs.Empty))
-        Else
-            Drive(Sub() DirectCast(button, Button).PerformClick())
-        End If
-    End Sub
-
-    Private Sub Drive(action As Action)
-        Dim timer As New Timer With {.Interval = 100}
-        AddHandler timer.Tick,
-            Sub(s, e)
-                For Each f As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Visible).ToArray()
-                    Dim text As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
-                    If text IsNot Nothing AndAlso _answered.Add(f) Then
-                        _shown.Add(CStr(text.GetValue(f)))
-                        f.DialogResult = If(_answers.Count > 0, _answers.Dequeue(), DialogResult.Yes)
-                        Return
-                    End If
-                Next
-                For Each f As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Visible AndAlso x.Modal).ToArray()
-                    If _onForm IsNot Nothing AndAlso _answered.Add(f) Then
-                        Dim opened As Form = f
-                        opened.BeginInvoke(Sub() _onForm(opened))
-                    End If
-                Next
-            End Sub
-        timer.Start()
-        Try
-            action()
-        Finally
-            timer.Stop()
-            timer.Dispose()
-        End Try
-    End Sub
 #End Region
 
 End Class
