@@ -14,46 +14,7 @@ Imports Cylelix.BRA.Nichijou.Player
 ''' </summary>
 <Collection("004 screens")>
 Public Class OpenScreensTests
-    Implements IDisposable
-
-    Private ReadOnly _dir As String
-    Private ReadOnly _cwd As String
-    ''' <summary>表示されたメッセージ</summary>
-    Private ReadOnly _shown As New List(Of String)
-    ''' <summary>メッセージボックスへの答え（なくなれば Yes）</summary>
-    Private ReadOnly _answers As New Queue(Of DialogResult)
-    ''' <summary>メッセージボックス以外に開いた画面を受け取る</summary>
-    Private _onForm As Action(Of Form)
-    Private ReadOnly _handled As New HashSet(Of Form)
-
-    Public Sub New()
-        _dir = Path.Combine(Path.GetTempPath(), "bra004-open-" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(_dir)
-        _cwd = Environment.CurrentDirectory
-        Dim bin As String = AppDomain.CurrentDomain.BaseDirectory
-        Directory.CreateDirectory(Path.Combine(_dir, "CONF"))
-        For Each f As String In Directory.GetFiles(Path.Combine(bin, "CONF"))
-            File.Copy(f, Path.Combine(_dir, "CONF", Path.GetFileName(f)))
-        Next
-        Environment.CurrentDirectory = _dir
-        UserInfo.UserDirPath = _dir
-        UserInfo.UserId = "TEST"
-        Directory.CreateDirectory(Path.Combine(_dir, "SYS", "CONF"))
-        Directory.CreateDirectory(Path.Combine(_dir, "SYS", "SAVEDATA"))
-        Directory.CreateDirectory(Path.Combine(_dir, "USER", "DATA"))
-        SdfTemplate.CreateIfMissing(BRAUserXml.GetUserXml().TemplateFilePath, UserInfo.IdxSdfFilePath)
-        BRASession.RemoveAll()
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        BRASession.RemoveAll()
-        DBConnection.CloseDB()
-        Environment.CurrentDirectory = _cwd
-        Try
-            Directory.Delete(_dir, True)
-        Catch ex As IOException
-        End Try
-    End Sub
+    Inherits ScreenTestBase
 
 #Region "jobs"
     <Fact>
@@ -433,26 +394,6 @@ Public Class OpenScreensTests
 #End Region
 
 #Region "helpers"
-    ''' <summary>AA01 で新しいデータを作って開く（新しい利用者と同じ手順）</summary>
-    Private Sub CreateDataFile(owner As String, year As String)
-        BRASession.SetAttribute("NCJ.IF_GamenID", "IT01")
-        Using form As New AA01Form()
-            Drive(Sub() form.Show())
-            form.TxtJgynusiMei.Text = owner
-            form.TxtJgyshoMei.Text = owner & "商店"
-            form.TxtKaikNend.Text = year
-            _onForm = Sub(f)
-                          If TypeOf f Is AA02Form Then
-                              Ctl(Of Button)(f, "BtnConfirm").PerformClick()
-                          End If
-                      End Sub
-            Click(form, "BtnEnter")
-            _onForm = Nothing
-        End Using
-        _handled.Clear()
-        _shown.Clear()
-    End Sub
-
     Private Shared Function OpenIdx() As T500_idx
         Return DirectCast(BRASession.GetAttribute("NCJ.IF_IdxTbl"), T500_idx)
     End Function
@@ -502,29 +443,9 @@ Public Class OpenScreensTests
         Drive(Sub() GetType(Control).GetMethod("OnValidated", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(box, {EventArgs.Empty}))
     End Sub
 
-    Private Shared Function ZeikubunCodes() As SortedZeikubunCodeCollection
-        Dim flayer As New NichijouCommonFLayer()
-        Dim khnjh As T000_khnjh = flayer.GetKhnjh(Nothing)
-        flayer.InitializeShohizei10pc(khnjh)
-        Return New SortedZeikubunCodeCollection(khnjh, flayer.GetT014税区分制御List())
-    End Function
-
     ''' <summary>一覧でファイル名の行を選ぶ</summary>
     Private Shared Sub Select_(grid As GrapeCity.Win.MultiRow.GcMultiRow, fileName As String)
         grid.Rows.Cast(Of GrapeCity.Win.MultiRow.Row)().Single(Function(r) CStr(r.Cells("LbcFileMei").Value) = fileName).Selected = True
-    End Sub
-
-    Private Shared Sub Execute(sql As String, ParamArray values() As Object)
-        Using command = DBConnection.GetConnection().CreateCommand()
-            command.CommandText = sql
-            For i As Integer = 0 To values.Length - 1
-                Dim p = command.CreateParameter()
-                p.ParameterName = "@p" & i
-                p.Value = values(i)
-                command.Parameters.Add(p)
-            Next
-            command.ExecuteNonQuery()
-        End Using
     End Sub
 
     Private Shared Function AllControls(parent As Control) As List(Of Control)
@@ -534,55 +455,6 @@ Public Class OpenScreensTests
             list.AddRange(AllControls(c))
         Next
         Return list
-    End Function
-
-    Private Shared Function Ctl(Of T As Control)(form As Form, name As String) As T
-        Return DirectCast(form.Controls.Find(name, True).Single(), T)
-    End Function
-
-    ''' <summary>ボタンを押す（開いたメッセージボックスには答え、他の画面は _onForm に渡す）</summary>
-    Private Sub Click(form As Form, name As String)
-        Dim button As Control = form.Controls.Find(name, True).Single()
-        If TypeOf button Is BRAButton Then
-            Drive(Sub() DirectCast(button, BRAButton).PerformClick(button, EventArgs.Empty))
-        Else
-            Drive(Sub() DirectCast(button, Button).PerformClick())
-        End If
-    End Sub
-
-    Private Sub Drive(action As Action)
-        Drive(Function()
-                  action()
-                  Return True
-              End Function)
-    End Sub
-
-    Private Function Drive(Of T)(action As Func(Of T)) As T
-        Dim timer As New Timer With {.Interval = 100}
-        AddHandler timer.Tick,
-            Sub(s, e)
-                For Each f As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Visible).ToArray()
-                    Dim text As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
-                    If text IsNot Nothing Then
-                        _shown.Add(CStr(text.GetValue(f)))
-                        f.DialogResult = If(_answers.Count > 0, _answers.Dequeue(), DialogResult.Yes)
-                        Return
-                    End If
-                Next
-                For Each f As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Visible AndAlso x.Modal AndAlso x.Enabled).ToArray()
-                    If _onForm IsNot Nothing AndAlso _handled.Add(f) Then
-                        Dim opened As Form = f
-                        opened.BeginInvoke(Sub() _onForm(opened))
-                    End If
-                Next
-            End Sub
-        timer.Start()
-        Try
-            Return action()
-        Finally
-            timer.Stop()
-            timer.Dispose()
-        End Try
     End Function
 #End Region
 
