@@ -279,9 +279,7 @@ Public Class AccountScreensTests
         Ctl(Of Control)(form, "TxtJgyshoMei").Text = "佐藤農園"
         Ctl(Of Control)(form, "TxtKaikNend").Text = year
         _onForm = Sub(f)
-                      If TypeOf f Is AA02Form Then
-                          Ctl(Of Button)(f, "BtnConfirm").PerformClick()
-                      End If
+                      If TypeOf f Is AA02Form Then Ctl(Of Button)(f, "BtnConfirm").PerformClick()
                   End Sub
         Click(form, "BtnEnter")
         _onForm = Nothing
