@@ -163,64 +163,12 @@ Partial Public Class CF01Form
         Return NXStringUtil.Trim(kmk.Kmk_cd) <> "" AndAlso kmk.Hj_kmk_cd = "   "
     End Function
 
-    ''' <summary>
-    ''' 科目の残高（区分の貸借の向き、補助科目を含む）
-    ''' </summary>
     Private Function KbnZndk(ByVal kmk As T002_knjkmk) As Decimal
-        Dim krkt As Decimal = swkList.Where(Function(s) s.Krkt_kmk_cd = kmk.Kmk_cd).Sum(Function(s) s.Krkt_kmk_kngk.GetValueOrDefault) _
-            + knjkmkList.Where(Function(k) k.Kmk_cd = kmk.Kmk_cd).Sum(Function(k) k.Krkt_kaiszndk_kngk.GetValueOrDefault)
-        Dim kskt As Decimal = swkList.Where(Function(s) s.Kskt_kmk_cd = kmk.Kmk_cd).Sum(Function(s) s.Kskt_kmk_kngk.GetValueOrDefault) _
-            + knjkmkList.Where(Function(k) k.Kmk_cd = kmk.Kmk_cd).Sum(Function(k) k.Kskt_kaiszndk_kngk.GetValueOrDefault)
-        If FskKbnChecker.Check(kmk) = FskKbn.P Then
-            Return kskt - krkt
-        End If
-        Return krkt - kskt
+        Return PAB06Rows.KbnZndk(kmk, swkList, knjkmkList)
     End Function
 
-    ''' <summary>
-    ''' リストの index 行の左（右）側に、見出し・フッター行（PAB06Data）または科目（T002_knjkmk）を置く
-    ''' </summary>
     Private Sub PutRow(ByVal list As List(Of PAB06Data), ByVal index As Integer, ByVal item As Object, ByVal isLeft As Boolean)
-        PadRows(list, index)
-        Dim kmk As T002_knjkmk = TryCast(item, T002_knjkmk)
-        If isLeft Then
-            If kmk Is Nothing Then
-                list.Add(DirectCast(item, PAB06Data))
-            Else
-                Dim row As New PAB06Data
-                MakeDetailRowLeft(row, kmk)
-                list.Add(row)
-            End If
-            Return
-        End If
-        Dim newRcFlg As Boolean = (index >= list.Count)
-        If kmk IsNot Nothing Then
-            Dim row As PAB06Data = If(newRcFlg, New PAB06Data, list(index))
-            MakeDetailRowRight(row, kmk, newRcFlg)
-            If newRcFlg Then
-                list.Add(row)
-            End If
-        ElseIf newRcFlg Then
-            list.Add(DirectCast(item, PAB06Data))
-        Else
-            Dim piece As PAB06Data = DirectCast(item, PAB06Data)
-            list(index).KmkCdRight = piece.KmkCdRight
-            list(index).KmkMeiRight = piece.KmkMeiRight
-            list(index).KgkRight = piece.KgkRight
-            list(index).RowTagRight = piece.RowTagRight
-        End If
-    End Sub
-
-    ''' <summary>
-    ''' リストを count 行まで空白行で埋める
-    ''' </summary>
-    Private Sub PadRows(ByVal list As List(Of PAB06Data), ByVal count As Integer)
-        While list.Count < count
-            Dim row As New PAB06Data
-            row.RowTagLeft = RowKbn.Sub1
-            row.RowTagRight = RowKbn.Sub1
-            list.Add(row)
-        End While
+        PAB06Rows.PutRow(list, index, item, isLeft, Sub(row, kmk) MakeDetailRowLeft(row, kmk), Sub(row, kmk, newRcFlg) MakeDetailRowRight(row, kmk, newRcFlg))
     End Sub
 #End Region
 
