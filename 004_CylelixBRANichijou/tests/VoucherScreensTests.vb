@@ -147,6 +147,31 @@ Public Class VoucherScreensTests
         Assert.Equal(3, Scalar("SELECT swk_trk_umu_kbn FROM T114_gnkssn WHERE trk_no = 1"))
         Assert.True(CBool(Scalar("SELECT swk_kjbn_flg FROM T008_kjbn WHERE kjanbknr_no = 1")))
     End Sub
+
+    <Fact>
+    Public Sub TemplateWithTaxCategoriesIsTakenThroughTheTemplateLookup()
+        '消費税を扱う（本年 対応する、一般課税）
+        Execute("UPDATE T000_khnjh SET tndshhiz_flg = 1, tndshhiz_kbn = 1")
+        Using form As BA01Form = OpenFuriden()
+            _onForm = Sub(f)
+                          Dim list As GcMultiRow = Ctl(Of GcMultiRow)(f, "TblJriList")
+                          list.CurrentCellPosition = New CellPosition(list.Rows.First(Function(r) CStr(r.Cells("LbcKwdMei").Value) = "現金仕入").Index, 0)
+                          Dim enter As BRAButton = Ctl(Of BRAButton)(f, "BtnEnter")
+                          enter.PerformClick(enter, EventArgs.Empty)
+                      End Sub
+            Click(form, "BtnJireiSansho")
+            Assert.Empty(_shown)
+            Dim row As Row = Grid(form).Rows(0)
+            Assert.Equal("601", CStr(row.Cells("CmcKarikataCode").Value))
+            Assert.Equal(CByte(ZeikubunIDNumber.課税1_税率10pc), CByte(CType(row.Cells("CmcKashikatazeikubun").Value, Cylelix.BRA.Common.Player.DisplayItem(Of ZeikubunCode)).Value.IDNumber))
+            row.Cells("TbcKarikataKingaku").Value = "1,100"
+            row.Cells("TbcKashikataKingaku").Value = "1,100"
+            Click(form, "BtnEnter")
+        End Using
+        Dim swk As T001_swk = ReadSwk().Single()
+        Assert.Equal("601", swk.Krkt_kmk_cd)
+        Assert.Equal(CType(ZeikubunIDNumber.課税1_税率10pc, Byte?), swk.Kskt_z_kbn)
+    End Sub
 #End Region
 
 #Region "rules and error paths"

@@ -46,11 +46,24 @@ Namespace Global.Cylelix.BRA.Common.Player
         <Extension()>
         Public Sub SelectComboItem(Of T)(cell As ComboBoxCell, predicate As Func(Of T, Boolean))
             For Each item As Object In cell.Items
-                If TypeOf item Is T AndAlso predicate(DirectCast(item, T)) Then
+                If TypeOf item Is T AndAlso IsMatch(predicate, DirectCast(item, T)) Then
                     cell.Value = item
                     Return
                 End If
             Next
         End Sub
+
+        ''' <summary>
+        ''' 項目が条件に合うかどうか（空項目の Nothing の値を読んで失敗する条件は、?. で読んだ比較と同じく合わないものとする）
+        ''' </summary>
+        ''' <param name="predicate">条件</param>
+        ''' <param name="item">項目</param>
+        Private Function IsMatch(Of T)(predicate As Func(Of T, Boolean), item As T) As Boolean
+            Try
+                Return predicate(item)
+            Catch ex As NullReferenceException
+                Return False
+            End Try
+        End Function
     End Module
 End Namespace
