@@ -119,12 +119,20 @@ Public Class TemplateScreensTests
             CType(grid.Rows(0).Tag, MultiRowTagInfoMnnyryk).IsChanged = True
             Click(form, "BtnEnter")
             Assert.Contains("書き換えた内容", ReadMnnyryk().Select(Function(m) m.Trhk_dtl_mei))
+            FillMenuTemplate(grid, "経費", "通信費", "携帯電話代", "704", "100")
+            Click(form, "BtnEnter")
+            FillMenuTemplate(grid, "経費", "通信費", "借方なし", "", "100")
+            Click(form, "BtnEnter")
+            Assert.Contains(BRAMessageCatalog.GetMessage("AZM000E", "借方科目コード"), _shown)
             _onForm = Sub(f) Press(f, "BtnPrint")
             Click(form, "BtnF1")
             Assert.Contains("書き換えた内容", ReportText())
+            Assert.Contains("事業主貸", ReportText())
+            Assert.Contains("売上（収入）金額", ReportText())
 
             Click(form, "BtnF9")
         End Using
+        Assert.DoesNotContain(BRAMessageCatalog.GetMessage("ZZM499E"), _shown)
         Assert.DoesNotContain("書き換えた内容", ReadMnnyryk().Select(Function(m) m.Trhk_dtl_mei))
         Assert.Equal(standard, ReadMnnyryk()(0).Trhk_dtl_mei)
     End Sub
@@ -259,6 +267,16 @@ Public Class TemplateScreensTests
         grid.Rows(index).Cells("CmcKrktKmkCd").Value = krktKmkCd
         grid.Rows(index).Cells("CmcKsktKmkCd").Value = ksktKmkCd
         CType(grid.Rows(index).Tag, MultiRowTagInfoSwkjr).IsChanged = True
+    End Sub
+
+    ''' <summary>メニュー入力の設定の最終行（空行）に入力する</summary>
+    Private Shared Sub FillMenuTemplate(grid As GcMultiRow, brMei As String, nyMei As String, dtlMei As String, krktKmkCd As String, ksktKmkCd As String)
+        Dim index As Integer = grid.RowCount - 1
+        grid.CurrentCellPosition = New CellPosition(index, "CmcTrhkBrMei")
+        For Each c In {Tuple.Create("CmcTrhkBrMei", brMei), Tuple.Create("CmcTrhkNyMei", nyMei), Tuple.Create("CmcTrhkDtlMei", dtlMei), Tuple.Create("CmcKrktKmkCd", krktKmkCd), Tuple.Create("CmcKsktKmkCd", ksktKmkCd)}
+            grid.Rows(index).Cells(c.Item1).Value = c.Item2
+        Next
+        CType(grid.Rows(index).Tag, MultiRowTagInfoMnnyryk).IsChanged = True
     End Sub
 
     ''' <summary>家事按分の１行に科目とパーセントを入力する</summary>

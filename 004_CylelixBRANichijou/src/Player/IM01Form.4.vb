@@ -468,6 +468,7 @@ Namespace Player
                 iM01Fl.InsertMnnyryk(mnnyrykData)
 
                 '初期処理
+                _selectRowNo = 0
                 InitForm()
                 parentFm.Cursor = Cursors.Default
 

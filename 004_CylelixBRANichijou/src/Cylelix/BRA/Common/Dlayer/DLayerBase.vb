@@ -80,6 +80,15 @@ Namespace Global.Cylelix.BRA.Common.Dlayer
             End Get
         End Property
 
+        ''' <summary>
+        ''' SELECT する列。既定は全列。付加情報（列ではない）を同じ名前の別名で結合する D 層が上書きする。
+        ''' </summary>
+        Protected Overridable ReadOnly Property SelectColumns As String
+            Get
+                Return "*"
+            End Get
+        End Property
+
 #End Region
 
 #Region "接続"
@@ -126,7 +135,7 @@ Namespace Global.Cylelix.BRA.Common.Dlayer
         ''' <param name="values">パラメータ値</param>
         Protected Function SelectList(ByVal where As String, ByVal orderBy As String, ByVal values As Object(),
                                       <CallerMemberName> Optional ByVal methodName As String = "") As List(Of TEntity)
-            Dim sql As String = "SELECT * FROM " & TableName &
+            Dim sql As String = "SELECT " & SelectColumns & " FROM " & TableName &
                 If(String.IsNullOrEmpty(where), "", " WHERE " & where) &
                 If(String.IsNullOrEmpty(orderBy), "", " ORDER BY " & orderBy)
             Return Run(methodName,

@@ -20,6 +20,15 @@ Namespace Global.Cylelix.BRA.Common.Dlayer
         End Sub
 
         ''' <summary>
+        ''' 付加情報：科目名称（借方・貸方・補助科目の名称は行の科目名称）、税区分（消費税区分）
+        ''' </summary>
+        Protected Overrides ReadOnly Property SelectColumns As String
+            Get
+                Return "*, kmk_mei AS kari_kmk_mei, kmk_mei AS kasi_kmk_mei, kmk_mei AS hjkmk_mei, kmk_mei AS hj_kmk_mei, shhz_kbn AS zeikbn_cd"
+            End Get
+        End Property
+
+        ''' <summary>
         ''' 1件追加する
         ''' </summary>
         Public Sub InsertT002knjkmk(ByVal p As T002knjkmkDLayer_InsertT002knjkmkIn)
