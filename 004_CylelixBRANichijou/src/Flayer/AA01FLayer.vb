@@ -521,6 +521,12 @@ Namespace Flayer
                 Dim Tout As Bean.T001swkDLayer_SelectT001swk04ListOut = t001F.SelectT001swk04List
                 '取得した取引先レコードのリストをオブジェクトにセット
                 tblList = Tout.T001_swklist
+                '仕訳の借方・貸方の勘定科目を結合する
+                Dim knjkmkList As List(Of T002_knjkmk) = New T002knjkmkDLayer("AA01").SelectT002knjkmk37List().T002_knjkmklist
+                For Each swk As T001_swk In tblList
+                    swk.ListKanjyoumkst = knjkmkList.Where(Function(k) (k.Kmk_cd = swk.Krkt_kmk_cd AndAlso Trim(k.Hj_kmk_cd) = Trim(swk.Krkt_hj_kmk_cd)) OrElse
+                                                               (k.Kmk_cd = swk.Kskt_kmk_cd AndAlso Trim(k.Hj_kmk_cd) = Trim(swk.Kskt_hj_kmk_cd))).ToList()
+                Next
                 Return tblList
 
             Catch bsex As BRASystemException

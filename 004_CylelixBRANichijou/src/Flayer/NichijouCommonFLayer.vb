@@ -306,6 +306,10 @@ Namespace Flayer
                 Dim t003swkjrDlayer As New T003swkjrDLayer(formId) 'Ｄｌａｙｅｒクラス
                 Dim t003swkjrListOut As T003swkjrDLayer_SelectT003swkjr01ListOut = t003swkjrDlayer.SelectT003swkjr01List() '仕訳事例マスタ取得用Out
                 Dim lstSwkjr As List(Of T003_swkjr) = t003swkjrListOut.T003_swkjrlist
+                For Each swkjr As T003_swkjr In lstSwkjr
+                    swkjr.Karikata_zei_kbn = Global.Cylelix.BRA.Nichijou.Common.ZeikubunCode.Create(swkjr.Krkt_z_kbn)
+                    swkjr.Kashikata_zei_kbn = Global.Cylelix.BRA.Nichijou.Common.ZeikubunCode.Create(swkjr.Kskt_z_kbn)
+                Next
 
                 Return lstSwkjr
             Catch ex As BRASystemException

@@ -20,11 +20,13 @@ Namespace Global.Cylelix.BRA.Common.Dlayer
         End Sub
 
         ''' <summary>
-        ''' 付加情報：科目名称（借方・貸方・補助科目の名称は行の科目名称）、税区分（消費税区分）
+        ''' 付加情報：科目名称（借方・貸方・補助科目の名称は行の科目名称）、税区分（消費税区分）、
+        ''' キーワード（科目コードとカナ）、補助科目の区分（補助科目コードが空白の行は科目そのもの）
         ''' </summary>
         Protected Overrides ReadOnly Property SelectColumns As String
             Get
-                Return "*, kmk_mei AS kari_kmk_mei, kmk_mei AS kasi_kmk_mei, kmk_mei AS hjkmk_mei, kmk_mei AS hj_kmk_mei, shhz_kbn AS zeikbn_cd"
+                Return "*, kmk_mei AS kari_kmk_mei, kmk_mei AS kasi_kmk_mei, kmk_mei AS hjkmk_mei, kmk_mei AS hj_kmk_mei, shhz_kbn AS zeikbn_cd, " &
+                    "kmk_cd || ISNULL(kwd_kana_mei, '') AS kmk_cd_kana, CASE WHEN RTRIM(hj_kmk_cd) = '' THEN 1 ELSE 0 END AS gamenkbn, CASE WHEN RTRIM(hj_kmk_cd) = '' THEN 0 ELSE 1 END AS hkmk_code_kbn"
             End Get
         End Property
 

@@ -20,6 +20,15 @@ Namespace Global.Cylelix.BRA.Common.Dlayer
         End Sub
 
         ''' <summary>
+        ''' 付加情報：摘要の名称
+        ''' </summary>
+        Protected Overrides ReadOnly Property SelectColumns As String
+            Get
+                Return "*, ISNULL(tky_mei, '') AS tkydt_kkn_mei"
+            End Get
+        End Property
+
+        ''' <summary>
         ''' 借方科目または貸方科目が指定の科目の摘要辞書を削除する
         ''' </summary>
         Public Sub DeleteT004tkyjr01(ByVal p As T004tkyjrDLayer_DeleteT004tkyjr01In)
