@@ -50,7 +50,7 @@ Public Class AccountScreensTests
             Click(form, "BtnEnter")
         End Using
 
-        Dim saved As T000_khnjh = New NichijouCommonFLayer().GetKhnjh("TEST")
+        Dim saved As T000_khnjh = FromFile(Function() New NichijouCommonFLayer().GetKhnjh("TEST"))
         Assert.Equal("山田青果店", saved.Jgysho_mei)
         Assert.Equal("12345678", saved.Kain_no)
         Assert.Equal("山田太郎", saved.Jgynusi_mei)
@@ -79,7 +79,7 @@ Public Class AccountScreensTests
             Drive(Sub() form.BtnZeikuritsu.PerformClick())
         End Using
 
-        Dim rates As ISet(Of ZeikubunIDBaseNumber) = flayer.GetAvailable消費税率FromT014税区分制御()
+        Dim rates As ISet(Of ZeikubunIDBaseNumber) = FromFile(Function() flayer.GetAvailable消費税率FromT014税区分制御())
         Assert.DoesNotContain(ZeikubunIDBaseNumber.税率5pc, rates)
         Assert.NotEmpty(rates)
     End Sub
@@ -92,7 +92,7 @@ Public Class AccountScreensTests
             ' 経費に科目を二つ作る
             AddAccount(ab01, "708", "研修費")
             AddAccount(ab01, "708", "図書費")
-            Dim kenshu As T002_knjkmk = Accounts().Single(Function(k) k.Kmk_mei = "研修費")
+            Dim kenshu As T002_knjkmk = FromFile(Function() Accounts()).Single(Function(k) k.Kmk_mei = "研修費")
             Assert.Equal("008", kenshu.Kmk_main_cd)
             Assert.Equal(1, kenshu.Hj_kbn.Value)
             Assert.Single(Accounts(), Function(k) k.Kmk_mei = "図書費")

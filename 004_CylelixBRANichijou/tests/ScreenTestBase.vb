@@ -161,6 +161,12 @@ Public MustInherit Class ScreenTestBase
         Return flayer.SearchSwkList(#1/1/2019#, #12/31/2020#, "TEST").OrderBy(Function(s) s.Dnpy_main_no).ThenBy(Function(s) s.Dnpy_sub_no).ToList()
     End Function
 
+    ''' <summary>接続を閉じてから読む（次の起動と同じくファイルから読むので、コミットされていない書込みは見えない）</summary>
+    Protected Shared Function FromFile(Of T)(read As Func(Of T)) As T
+        DBConnection.CloseDB()
+        Return read()
+    End Function
+
     ''' <summary>開いているデータに SQL を実行する（値は @p0, @p1 … のパラメータ）</summary>
     Protected Shared Sub Execute(sql As String, ParamArray values() As Object)
         Using command As Data.Common.DbCommand = Prepare(sql, values)

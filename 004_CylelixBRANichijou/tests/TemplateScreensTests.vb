@@ -185,7 +185,7 @@ Public Class TemplateScreensTests
             Next
             Click(form, "BtnConfirmYes")
         End Using
-        Dim swk As T001_swk = ReadSwk().Single()
+        Dim swk As T001_swk = FromFile(Function() ReadSwk()).Single()
         Assert.Equal("メニューで入力", swk.Tky_mei)
         Assert.Equal(5000D, swk.Krkt_kmk_kngk)
         Assert.Equal(#6/5/2020#, swk.Denp_date)

@@ -35,7 +35,7 @@ Public Class VoucherScreensTests
             FillRow(form, 1, "704", "2000", "", "", "通信費")
             Click(form, "BtnEnter")
 
-            Dim swk As List(Of T001_swk) = ReadSwk()
+            Dim swk As List(Of T001_swk) = FromFile(Function() ReadSwk())
             Assert.Equal(3, swk.Count)
             Assert.Equal({firstNo, firstNo + 1, firstNo + 1}, swk.Select(Function(s) s.Dnpy_main_no).ToArray())
             Assert.Equal({1, 2, 2}, swk.Select(Function(s) s.Fti_jh_kbn).ToArray())

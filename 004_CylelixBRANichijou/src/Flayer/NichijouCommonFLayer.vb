@@ -1647,6 +1647,7 @@ Namespace Flayer
                         ' This runs even when the switch was already done. With no pending
                         ' changes, LINQ to SQL writes nothing.
                         context.SubmitChanges()
+                        tran.Commit()
 
                     End If
                 End If
