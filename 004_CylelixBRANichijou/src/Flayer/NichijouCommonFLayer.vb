@@ -1651,6 +1651,7 @@ Namespace Flayer
                         ' This runs even when the switch was already done. With no pending
                         ' changes, LINQ to SQL writes nothing.
                         context.SubmitChanges()
+                        tran.Commit()
 
                     End If
                 End If
