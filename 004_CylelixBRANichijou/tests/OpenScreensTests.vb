@@ -138,6 +138,33 @@ Public Class OpenScreensTests
     End Sub
 
     <Fact>
+    Public Sub APasswordDialogLeftUndisposedIsNotLaidOutByTheFinalizerAndTheMenuStillAnswers()
+        CreateDataFile("山田太郎", "2020")
+        Using menu As New HA01Form()
+            Drive(Sub() menu.Show())
+            'IB01A・IJ01 と同じく ShowDialog で表示し破棄しない IJ02 が、違うパスワードのメッセージボックスを所有したまま閉じる
+            Dim laidOutElsewhere As Boolean = False
+            _onForm = Sub(f)
+                          If TypeOf f Is IJ02Form Then
+                              Dim ui As Threading.Thread = Threading.Thread.CurrentThread
+                              AddHandler f.Layout, Sub(s, e) laidOutElsewhere = laidOutElsewhere OrElse Threading.Thread.CurrentThread IsNot ui
+                              DirectCast(f, IJ02Form).TxtPswd.Text = "9999"
+                              Click(f, "BtnEnter")
+                              Click(f, "BtnEsc")
+                          End If
+                      End Sub
+            Drive(Sub() Call New IJ02Form().ShowDialog())
+            _onForm = Nothing
+            _handled.Clear()
+            GC.Collect()
+            GC.WaitForPendingFinalizers()
+            Assert.False(laidOutElsewhere)
+            Click(menu, "BtnBB01")
+            Assert.IsType(Of BB01Form)(menu.MdiChildren.Single())
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub BatchPrintPrintsEachFileAndTheListIsSavedAsCsv()
         CreateDataFile("山田太郎", "2020")
         Execute("INSERT INTO T114_gnkssn(trk_no, gysh_bnr_cd, kmk_cd, hj_kmk_cd, gnkshkyk_ssn_mei, seny_wr_su, swk_trk_umu_kbn, shtk_kngk, nyryk_nend_date, sishksn_date) " &

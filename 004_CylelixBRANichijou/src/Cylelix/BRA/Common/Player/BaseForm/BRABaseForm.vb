@@ -67,6 +67,23 @@ Namespace Global.Cylelix.BRA.Common.Player.BaseForm
         End Function
 #End Region
 
+#Region "レイアウト"
+        ''' <summary>
+        ''' レイアウト（画面を作ったスレッドでだけ行う）
+        ''' </summary>
+        ''' <remarks>
+        ''' ShowDialog で表示して破棄されない画面は、ファイナライザのスレッドで Mono の Form.Dispose(False) が
+        ''' 所有するメッセージボックスの Owner を外し、この画面のレイアウトが走る（フォントが先に解放されていると
+        ''' GDI+ の例外でプログラムが終わる）。メッセージボックス側のファイナライザも同じ。
+        ''' </remarks>
+        Protected Overrides Sub OnLayout(levent As LayoutEventArgs)
+            If Me.InvokeRequired Then
+                Return
+            End If
+            MyBase.OnLayout(levent)
+        End Sub
+#End Region
+
 #Region "処理中表示"
         ''' <summary>
         ''' 処理中表示を出す
