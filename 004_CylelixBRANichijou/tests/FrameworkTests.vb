@@ -53,10 +53,10 @@ Public Class FrameworkTests
     <Fact>
     Public Sub MessageBoxShowsTheCatalogueTextAndAsksByTheIdsLastLetter()
         _answers.Enqueue(DialogResult.OK)
-        Assert.Equal(DialogResult.OK, Drive(Function() BRAMsgBox.Show(Nothing, "AZM016E", "集計期間")))
+        Assert.Equal(DialogResult.OK, Drive(Function() BRAMsgBox.Show(Nothing, "AZM010E", "集計期間")))
         _answers.Enqueue(DialogResult.No)
         Assert.Equal(DialogResult.No, Drive(Function() BRAMsgBox.Show(Nothing, "ABM000I")))
-        Assert.Equal({"集計期間の範囲指定が正しくありません。", "選択した科目を削除します。よろしいですか？"}, _shown)
+        Assert.Equal({"集計期間に無効な日付が入力されました。", "選択した科目を削除します。よろしいですか？"}, _shown)
         Assert.Equal(New MessageBoxButtons() {MessageBoxButtons.OK, MessageBoxButtons.YesNo}, _shownButtons.ToArray())
     End Sub
 

@@ -77,11 +77,14 @@ Public Class OpenScreensTests
     Public Sub FilesAreOpenedOneAfterAnotherForUpdating()
         CreateDataFile("山田太郎", "2020")
         CreateDataFile("鈴木花子", "2020")
+        CreateDataFile("佐藤一郎", "2020")
         Dim opened As New List(Of String)
         For Each turn As Integer In {1, 2}
             Using ib01b As New IB01BForm()
                 Drive(Sub() ib01b.Show())
                 Dim grid = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(ib01b, "TblIB01BList")
+                '事業主名で二件に絞り込む（条件は次も残る）
+                If turn = 1 Then Filter(ib01b, "郎", "")
                 Assert.Equal(2, grid.RowCount)
                 Assert.Equal(turn - 1, grid.Rows.Cast(Of GrapeCity.Win.MultiRow.Row)().Count(Function(r) CStr(r.Cells("LbcStatus").Value) = "済"))
                 '一件目は「開く」、次からは「次へ」
@@ -89,7 +92,7 @@ Public Class OpenScreensTests
             End Using
             opened.Add(DirectCast(BRASession.GetAttribute("NCJ.IF_KhnjhTbl"), T000_khnjh).Jgynusi_mei)
         Next
-        Assert.Equal({"山田太郎", "鈴木花子"}, opened.OrderBy(Function(n) n).ToArray())
+        Assert.Equal({"佐藤一郎", "山田太郎"}, opened.OrderBy(Function(n) n).ToArray())
     End Sub
 
     <Fact>
@@ -150,7 +153,9 @@ Public Class OpenScreensTests
             Drive(Sub() ib01f.Show())
             Dim grid = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(ib01f, "TblIB01FList")
             Assert.Equal(3, grid.RowCount)
-            Dim picked = grid.Rows.Cast(Of GrapeCity.Win.MultiRow.Row)().Single(Function(r) CStr(r.Cells("LbcFileMei").Value) = yamada.File_mei)
+            Filter(ib01f, "山田", "")
+            Dim picked = grid.Rows.Cast(Of GrapeCity.Win.MultiRow.Row)().Single()
+            Assert.Equal(yamada.File_mei, CStr(picked.Cells("LbcFileMei").Value))
             picked.Cells("CkcSelect").Value = True
             _onForm = Sub(f)
                           If TypeOf f Is Cylelix.BRA.BRKSCommon.Player.KZ12Form Then Ctl(Of Button)(f, "BtnPrint").PerformClick()
@@ -171,7 +176,7 @@ Public Class OpenScreensTests
             _onForm = Nothing
         End Using
         Dim csv As String() = File.ReadAllLines(Path.Combine(_dir, "list.csv"), System.Text.Encoding.GetEncoding("Shift_JIS"))
-        Assert.Equal(4, csv.Length)
+        Assert.Equal(2, csv.Length)
         Assert.Contains(csv, Function(l) l.Contains(",山田太郎,") AndAlso l.Contains(yamada.File_mei))
     End Sub
 
@@ -294,12 +299,16 @@ Public Class OpenScreensTests
         Dim suzuki As T500_idx = OpenIdx()
         '開いているデータは別のもの
         CreateDataFile("佐藤一郎", "2020")
+        SetSskCd(yamada.File_mei, "00000001")
+        SetSskCd(suzuki.File_mei, "00000001")
 
         Using menu As New HA01Form(), ib01e As New IB01EForm(menu)
             Drive(Sub() ib01e.Show())
             Dim grid = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(ib01e, "TblIB01EList")
             Assert.Equal(3, grid.RowCount)
-            Dim picked = grid.Rows.Cast(Of GrapeCity.Win.MultiRow.Row)().Where(Function(r) CStr(r.Cells("LbcFileMei").Value) <> OpenIdx().File_mei).ToList()
+            Filter(ib01e, "", "00000001")
+            Dim picked = grid.Rows.Cast(Of GrapeCity.Win.MultiRow.Row)().ToList()
+            Assert.Equal(2, picked.Count)
             picked.ForEach(Sub(r) r.Cells("CkcSelect").Value = True)
             Click(ib01e, "BtnEnter")
             Assert.Equal({"済", "済"}, picked.Select(Function(r) CStr(r.Cells("LbcStatus").Value)).ToArray())
@@ -368,6 +377,32 @@ Public Class OpenScreensTests
         End Using
         Assert.Contains(BRAMessageCatalog.GetMessage("GBM002E"), _shown)
         Assert.Equal("11", BRAUserXml.GetUserXml().NotStartCount)
+    End Sub
+
+    <Fact>
+    Public Sub AFilterWhoseLastUpdateEndsBeforeItStartsIsRefused()
+        CreateDataFile("山田太郎", "2020")
+        Dim stillOpen As Boolean
+        Using ib01b As New IB01BForm()
+            Drive(Sub() ib01b.Show())
+            _onForm = Sub(f)
+                          Dim ib01c As IB01CForm = DirectCast(f, IB01CForm)
+                          ib01c.TxtDateStartYYYY.Text = "2020"
+                          ib01c.TxtDateStartMM.Text = "12"
+                          ib01c.TxtDateStartDD.Text = "31"
+                          ib01c.TxtDateEndYYYY.Text = "2020"
+                          ib01c.TxtDateEndMM.Text = "1"
+                          ib01c.TxtDateEndDD.Text = "1"
+                          Click(f, "BtnEnter")
+                          stillOpen = f.Visible
+                          Click(f, "BtnEsc")
+                      End Sub
+            Click(ib01b, "BtnF11")
+            _onForm = Nothing
+            Assert.Equal(1, Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(ib01b, "TblIB01BList").RowCount)
+        End Using
+        Assert.True(stillOpen)
+        Assert.Equal({"範囲指定が正しくありません。"}, _shown)
     End Sub
 
     <Fact>
@@ -441,6 +476,28 @@ Public Class OpenScreensTests
     Private Sub Type(box As TextBox, text As String)
         box.Text = text
         Drive(Sub() GetType(Control).GetMethod("OnValidated", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(box, {EventArgs.Empty}))
+    End Sub
+
+    ''' <summary>インデックスの行に組織コードを付ける（EC05 で変えたあとと同じ）</summary>
+    Private Shared Sub SetSskCd(fileName As String, sskCd As String)
+        Dim flayer As New SdfFileCommonFLayer()
+        Dim idx As T500_idx = flayer.SearchT500IdxAll("TEST").Single(Function(i) i.File_mei = fileName)
+        idx.Ssk_cd = sskCd
+        flayer.UpdateT500Idx("TEST", idx)
+    End Sub
+
+    ''' <summary>一覧詳細（F11）の検索条件画面（IB01C・IB01G）で事業主名と組織コードを指定して絞り込む</summary>
+    Private Sub Filter(form As Form, name As String, sskCd As String)
+        _onForm = Sub(f)
+                      Ctl(Of TextBox)(f, "TxtName").Text = name
+                      Ctl(Of ComboBox)(f, "cmbSskCdFrom").SelectedItem = sskCd
+                      Ctl(Of ComboBox)(f, "cmbSskCdTo").SelectedItem = sskCd
+                      Click(f, "BtnEnter")
+                      If f.Visible Then Click(f, "BtnEsc")
+                  End Sub
+        Click(form, "BtnF11")
+        _onForm = Nothing
+        Assert.Empty(_shown)
     End Sub
 
     ''' <summary>一覧でファイル名の行を選ぶ</summary>

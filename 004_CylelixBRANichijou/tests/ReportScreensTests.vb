@@ -169,7 +169,7 @@ Public Class ReportScreensTests
             Click(cd01, "BtnConfirm")
             Assert.True(cd01.Visible)
         End Using
-        Assert.Equal({"集計期間の範囲指定が正しくありません。"}, _shown)
+        Assert.Equal({"範囲指定が正しくありません。"}, _shown)
         Assert.Null(BRASession.GetAttribute("NCJ.IF_StkTermTo"))
     End Sub
 #End Region

@@ -32,11 +32,7 @@ Public Class EC01Form
             Dim indexData As List(Of T500_idx) = New List(Of T500_idx)
 
             indexData = myflayer.SearchIndexTblData()
-            '組織コードの選択肢（EC02・EC03・EC05）：インデックスにある組織コードと、先頭に空（指定なし）
-            Dim sskCdList As List(Of String) = (From idx In indexData Where Not String.IsNullOrEmpty(Trim(idx.Ssk_cd)) Select Trim(idx.Ssk_cd)).Distinct.OrderBy(Function(cd) cd).ToList()
-            sskCdList.Insert(0, "")
-            Cylelix.BRA.Nichijou.Common.BRASession.SetAttribute("NCJ.IF_SskCdList", sskCdList)
-            Cylelix.BRA.Nichijou.Common.BRASession.SetAttribute("NCJ.IF_SskCdListWithName", New List(Of String)(sskCdList))
+            Cylelix.BRA.Nichijou.Common.NichijouCommon.SetSskCdList(indexData)
             ' An empty index table disables the four list buttons. Button 5 is never changed by
             ' this scan.
             If indexData.Count = 0 Then

@@ -542,6 +542,7 @@ Namespace Player
                 End If
                 BRASession.SetAttribute("NCJ.IF_IB01List", _ib01List)
 
+                NichijouCommon.SetSskCdList(_sdfComFLayer.SearchT500IdxAll(CON_PGID))
                 Call ICID03GForm.ShowDialog()
 
                 ' The detail dialog may replace the condition, so it is read back from the session

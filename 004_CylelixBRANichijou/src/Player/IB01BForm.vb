@@ -781,6 +781,7 @@ Public Class IB01BForm
             'フル検索フォームがこの時点で_ib01listのデータを必要としています
             BRASession.SetAttribute("NCJ.IF_IB01List", _ib01List)
 
+            NichijouCommon.SetSskCdList(_sdfComFLayer.SearchT500IdxAll(CON_PGID))
             ib01cForm.ShowDialog()
             '検索してきたデータを持ってくる
             _ib01List = CType(BRASession.GetAttribute("NCJ.IF_IB01List"), IB01List)

@@ -500,6 +500,7 @@ Public Class IB01EForm
             'MultiRowデータ情報をセッションに格納
             BRASession.SetAttribute("NCJ.IF_IB01List", _ib01List)
 
+            NichijouCommon.SetSskCdList(_sdfComFLayer.SearchT500IdxAll(CON_PGID))
             frmIB01G.ShowDialog()
 
             ' Whatever the search dialog left in the session is read back here. The list is

@@ -138,6 +138,17 @@ Namespace Global.Cylelix.BRA.Nichijou.Common
             comboBox.SelectedIndex = 0
         End Sub
 
+        ''' <summary>
+        ''' 組織コードの選択肢（EC02・EC03・EC05・IB01C・IB01G）をセッションに格納する：インデックスにある組織コードと、先頭に空（指定なし）
+        ''' </summary>
+        ''' <param name="indexData">インデックスの全行</param>
+        Public Sub SetSskCdList(ByVal indexData As List(Of T500_idx))
+            Dim sskCdList As List(Of String) = (From idx In indexData Where Not String.IsNullOrEmpty(Trim(idx.Ssk_cd)) Select Trim(idx.Ssk_cd)).Distinct.OrderBy(Function(cd) cd).ToList()
+            sskCdList.Insert(0, "")
+            BRASession.SetAttribute("NCJ.IF_SskCdList", sskCdList)
+            BRASession.SetAttribute("NCJ.IF_SskCdListWithName", New List(Of String)(sskCdList))
+        End Sub
+
 #End Region
 
 #Region "データファイル"
