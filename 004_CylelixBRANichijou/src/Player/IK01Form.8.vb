@@ -396,7 +396,7 @@ Partial Public Class IK01Form
         Me.TblSwkjrList.BeginEdit(False)
 
         Exit Sub
-      ElseIf hjkmkCd.Length = 3 Then
+      ElseIf hjkmkCd.Length = 3 AndAlso recKnjkmk.Count > 0 Then
         '補助科目コード桁数が3桁の場合のみ反映
         Me.TblSwkjrList.Rows(rowIndex).Cells("TbcKrktHjKmkCd").Value = hjkmkCd
         Me.TblSwkjrList.Rows(rowIndex).Cells("LbcKrktHjKmkMei").Value = recKnjkmk(0).Kmk_mei
@@ -477,7 +477,7 @@ Partial Public Class IK01Form
         Me.TblSwkjrList.BeginEdit(False)
 
         Exit Sub
-      ElseIf hjkmkCd.Length = 3 Then
+      ElseIf hjkmkCd.Length = 3 AndAlso recKnjkmk.Count > 0 Then
         '補助科目コード桁数が3桁の場合のみ反映
         Me.TblSwkjrList.EndEdit()
 

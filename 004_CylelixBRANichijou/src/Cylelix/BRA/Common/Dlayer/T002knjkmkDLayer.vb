@@ -21,12 +21,14 @@ Namespace Global.Cylelix.BRA.Common.Dlayer
 
         ''' <summary>
         ''' 付加情報：科目名称（借方・貸方・補助科目の名称は行の科目名称）、税区分（消費税区分）、
-        ''' キーワード（科目コードとカナ）、補助科目の区分（補助科目コードが空白の行は科目そのもの）
+        ''' キーワード（科目コードとカナ）、補助科目の区分（補助科目コードが空白の行は科目そのもの）、
+        ''' 預金区分（当座預金・普通預金・定期預金・その他の預金とその補助科目）、補助科目種別（補助科目有無区分。1:補助科目有り）
         ''' </summary>
         Protected Overrides ReadOnly Property SelectColumns As String
             Get
                 Return "*, kmk_mei AS kari_kmk_mei, kmk_mei AS kasi_kmk_mei, kmk_mei AS hjkmk_mei, kmk_mei AS hj_kmk_mei, shhz_kbn AS zeikbn_cd, " &
-                    "kmk_cd || ISNULL(kwd_kana_mei, '') AS kmk_cd_kana, CASE WHEN RTRIM(hj_kmk_cd) = '' THEN 1 ELSE 0 END AS gamenkbn, CASE WHEN RTRIM(hj_kmk_cd) = '' THEN 0 ELSE 1 END AS hkmk_code_kbn"
+                    "kmk_cd || ISNULL(kwd_kana_mei, '') AS kmk_cd_kana, CASE WHEN RTRIM(hj_kmk_cd) = '' THEN 1 ELSE 0 END AS gamenkbn, CASE WHEN RTRIM(hj_kmk_cd) = '' THEN 0 ELSE 1 END AS hkmk_code_kbn, " &
+                    "CASE WHEN kmk_cd IN ('101', '102', '103', '104') THEN 1 ELSE 0 END AS yiknkbn_flg, hj_kmk_umu_kbn AS hj_kmk_cd_shu"
             End Get
         End Property
 

@@ -20,11 +20,11 @@ Namespace Global.Cylelix.BRA.Common.Dlayer
         End Sub
 
         ''' <summary>
-        ''' 付加情報：行の順序（仕訳事例のサブ番号）、借方・貸方の税区分、摘要
+        ''' 付加情報：行の順序（仕訳事例のサブ番号）、摘要
         ''' </summary>
         Protected Overrides ReadOnly Property SelectColumns As String
             Get
-                Return "*, swkjr_sub_no AS seq, swkjr_sub_no AS swkjr_edino, krkt_z_kbn AS krkt_zeikbn_cd, kskt_z_kbn AS kskt_zeikbn_cd, ISNULL(tky_mei, '') AS tkyk"
+                Return "*, swkjr_sub_no AS seq, swkjr_sub_no AS swkjr_edino, ISNULL(tky_mei, '') AS tkyk"
             End Get
         End Property
 

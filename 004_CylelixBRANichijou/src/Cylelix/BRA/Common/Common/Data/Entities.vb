@@ -419,7 +419,7 @@ Namespace Global.Cylelix.BRA.Common.Common
         Public Property ShrGk As Decimal?
         Public Property mae_denp_kbn As Integer
         Public Property Yiknkbn_flg As Boolean
-        Public Property Zeikbn_cd As String
+        Public Property Zeikbn_cd As Byte?
         Public Property GamenKbn As BRACommonConst.GMHJKmk
         Public Property Char_spc_zngk_flg As String
         Public Property Hjkmk_mei As String
@@ -536,12 +536,37 @@ Namespace Global.Cylelix.BRA.Common.Common
         Public Property Seq As Integer
         Public Property Karikata_zei_kbn As Global.Cylelix.BRA.Nichijou.Common.ZeikubunCode
         Public Property Kashikata_zei_kbn As Global.Cylelix.BRA.Nichijou.Common.ZeikubunCode
-        Public Property Ksit_kmk_cd As String
-        Public Property Ssit_kmk_cd As String
-        Public Property Krkt_zeikbn_cd As String
-        Public Property Ksit_zeikbn_cd As String
-        Public Property Kskt_zeikbn_cd As String
-        Public Property Ssit_zeikbn_cd As String
+        ' 借方側（Krkt・Ksit）と貸方側（Kskt・Ssit）の科目・税区分（税区分は Karikata_zei_kbn・Kashikata_zei_kbn と同じ値）
+        Public ReadOnly Property Ksit_kmk_cd As String
+            Get
+                Return Me.Krkt_kmk_cd
+            End Get
+        End Property
+        Public ReadOnly Property Ssit_kmk_cd As String
+            Get
+                Return Me.Kskt_kmk_cd
+            End Get
+        End Property
+        Public ReadOnly Property Krkt_zeikbn_cd As Global.Cylelix.BRA.Nichijou.Common.ZeikubunCode
+            Get
+                Return Me.Karikata_zei_kbn
+            End Get
+        End Property
+        Public ReadOnly Property Ksit_zeikbn_cd As Global.Cylelix.BRA.Nichijou.Common.ZeikubunCode
+            Get
+                Return Me.Karikata_zei_kbn
+            End Get
+        End Property
+        Public ReadOnly Property Kskt_zeikbn_cd As Global.Cylelix.BRA.Nichijou.Common.ZeikubunCode
+            Get
+                Return Me.Kashikata_zei_kbn
+            End Get
+        End Property
+        Public ReadOnly Property Ssit_zeikbn_cd As Global.Cylelix.BRA.Nichijou.Common.ZeikubunCode
+            Get
+                Return Me.Kashikata_zei_kbn
+            End Get
+        End Property
         Public Property Tkyk As Object
         Public Property Trhkbr_kbn As Integer
         Public Property Gyo_hj_kmk_cd As String
