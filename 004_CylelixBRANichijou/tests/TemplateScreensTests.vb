@@ -198,6 +198,36 @@ Public Class TemplateScreensTests
         Assert.Equal(5000D, swk.Krkt_kmk_kngk)
         Assert.Equal(#6/5/2020#, swk.Denp_date)
     End Sub
+
+    <Fact>
+    Public Sub MenuInputRowIsRegisteredAsTemplateOnce()
+        Execute("UPDATE T000_khnjh SET tndshhiz_flg = 1, tndshhiz_kbn = 1")
+        Dim standard As Integer = ReadSwkjr().Count
+        _onForm = Sub(f) If TypeOf f Is FH01Form Then Press(f, "BtnEnter")
+        Using form As BI02Form = FromMenu(Of BI02Form)("BtnBI02")
+            Ctl(Of TextBox)(form, "TxtMenuYear").Text = "2020"
+            Ctl(Of TextBox)(form, "TxtMenuMonth").Text = "6"
+            Ctl(Of TextBox)(form, "TxtMenuDay").Text = "5"
+            Click(form, "BtnMenuNext")
+            For i As Integer = 1 To 15
+                If Ctl(Of Panel)(form, "PnlConfirm").Visible Then Exit For
+                If Ctl(Of GroupBox)(form, "GrpMoney").Visible Then Ctl(Of TextBox)(form, "TxtMoney").Text = "5000"
+                If Ctl(Of GroupBox)(form, "GrpSummary").Visible Then Ctl(Of TextBox)(form, "TxtSummary").Text = "事例にする"
+                For Each list As GcMultiRow In Ctl(Of GroupBox)(form, "GrpMenu").Controls.OfType(Of GcMultiRow)().Where(Function(l) l.Visible AndAlso l.RowCount > 0 AndAlso l.SelectedRows.Count = 0)
+                    list.Rows(0).Selected = True
+                Next
+                Click(form, "BtnMenuNext")
+            Next
+            '税区分のある行を事例にし（FH01 で確定）、同じ行をもう一度事例にしようとする
+            Click(form, "BtnF4")
+            Click(form, "BtnF4")
+        End Using
+        Assert.Equal(standard + 1, ReadSwkjr().Count)
+        Dim added As T003_swkjr = ReadSwkjr().Last()
+        Assert.Equal("事例にする", added.Tky_mei)
+        Assert.True(added.Krkt_z_kbn.HasValue AndAlso added.Kskt_z_kbn.HasValue)
+        Assert.Contains(BRAMessageCatalog.GetMessage("AZM008W"), _shown)
+    End Sub
 #End Region
 
 #Region "rules and error paths"

@@ -68,13 +68,6 @@ Namespace Global.Cylelix.BRA.Common.Player
 
 #Region "メソッド"
         ''' <summary>
-        ''' 空項目かどうか
-        ''' </summary>
-        Public Function IsEmpty() As Boolean
-            Return _isEmpty
-        End Function
-
-        ''' <summary>
         ''' 表示名
         ''' </summary>
         Public Overrides Function ToString() As String
@@ -115,11 +108,11 @@ Namespace Global.Cylelix.BRA.Common.Player
     ''' </summary>
     Public Module DisplayItemExtensions
         ''' <summary>
-        ''' 項目が Nothing または空項目かどうか
+        ''' 項目が Nothing または空項目かどうか（TryCast の結果にそのまま呼べる）
         ''' </summary>
         <Extension()>
         Public Function IsEmpty(Of T)(item As DisplayItem(Of T)) As Boolean
-            Return item Is Nothing OrElse item.IsEmpty()
+            Return item Is Nothing OrElse item.Equals(DisplayItem(Of T).Empty)
         End Function
     End Module
 End Namespace
