@@ -31,11 +31,11 @@ Public Class LedgerScreensTests
 
         Dim bg01 As BG01Form = OpenBG01("100")
 
-        Assert.Equal({"開始残高", "売上", "仕入", "売上"}, Column(bg01, "TbcTkyMei"))
-        Assert.Equal({"", "売上（収入）金額", "仕入金額", "売上（収入）金額"}, Column(bg01, "LbcKmkMei"))
-        Assert.Equal({"", "10,000", "", "5,000"}, Column(bg01, "TbcKrktMoney"))
-        Assert.Equal({"", "", "3,000", ""}, Column(bg01, "TbcKsktMoney"))
-        Assert.Equal({"50,000", "60,000", "57,000", "62,000"}, Column(bg01, "LbcSshkZndk"))
+        Assert.Equal({"開始残高", "売上", "仕入", "売上", ""}, Column(bg01, "TbcTkyMei"))
+        Assert.Equal({"", "売上（収入）金額", "仕入金額", "売上（収入）金額", ""}, Column(bg01, "LbcKmkMei"))
+        Assert.Equal({"", "10,000", "", "5,000", ""}, Column(bg01, "TbcKrktMoney"))
+        Assert.Equal({"", "", "3,000", "", ""}, Column(bg01, "TbcKsktMoney"))
+        Assert.Equal({"50,000", "60,000", "57,000", "62,000", ""}, Column(bg01, "LbcSshkZndk"))
         Assert.Equal("3", FooterValue(bg01, "LbcDenpsu"))
         Assert.Equal("15,000", FooterValue(bg01, "LbcTotalKrktMoney"))
         Assert.Equal("3,000", FooterValue(bg01, "LbcTotalKsktMoney"))
@@ -56,34 +56,56 @@ Public Class LedgerScreensTests
         _onForm = Nothing
 
         Assert.Equal("2020/2/1～2020/12/31", bg01.TxtSetteiKikan.Text)
-        Assert.Equal({"前期繰越", "売上"}, Column(bg01, "TbcTkyMei"))
-        Assert.Equal({"57,000", "62,000"}, Column(bg01, "LbcSshkZndk"))
+        Assert.Equal({"前期繰越", "売上", ""}, Column(bg01, "TbcTkyMei"))
+        Assert.Equal({"57,000", "62,000", ""}, Column(bg01, "LbcSshkZndk"))
         Assert.Empty(_shown)
     End Sub
 
     <Fact>
-    Public Sub CashBookTakesAnEntry()
+    Public Sub CashBookTakesEntriesInItsInputRow()
         CreateDataFileWithVouchers()
-        AddSubAccount("100", "001", "手元現金")
-        AddSubAccount("400", "001", "店頭売上")
 
         Dim bc01 As BC01Form = OpenBC01("Btn22_1BC01")
-        Dim newRow As Integer = bc01.TblSkjmtList.RowCount - 1
-        SetCell(bc01, newRow, "TbcDenpdateMonth", "3")
-        SetCell(bc01, newRow, "TbcDenpdateDay", "10")
-        SetCell(bc01, newRow, "CmcKmkCd", "400")
-        SetCell(bc01, newRow, "TbcHjKmkCd", "001")
-        SetCell(bc01, newRow, "TbcTkyMei", "現金売上")
-        SetCell(bc01, newRow, "TbcKrktMoney", "8000")
-        Click(bc01, "BtnEnter")
+        Assert.True(bc01.BtnF10.Enabled)
+        EnterRow(bc01, "400", "現金売上", "TbcKrktMoney", "8000")
+        EnterRow(bc01, "601", "現金仕入", "TbcKsktMoney", "3000")
         Assert.Empty(_shown)
 
         Dim saved As T001_swk = ReadSwk().Single(Function(s) s.Tky_mei = "現金売上")
         Assert.Equal(#3/10/2020#, saved.Denp_date)
-        Assert.Equal({"100", "001", "400", "001"}, {saved.Krkt_kmk_cd, saved.Krkt_hj_kmk_cd, saved.Kskt_kmk_cd, saved.Kskt_hj_kmk_cd})
+        Assert.Equal({"100", "400"}, {saved.Krkt_kmk_cd, saved.Kskt_kmk_cd})
         Assert.Equal(8000D, saved.Krkt_kmk_kngk.Value)
-        Assert.Contains("現金売上", Column(bc01, "TbcTkyMei"))
+        Assert.Equal({"601", "100"}, ReadSwk().Where(Function(s) s.Tky_mei = "現金仕入").Select(Function(s) {s.Krkt_kmk_cd, s.Kskt_kmk_cd}).Single())
+        Dim balances As String() = Column(bc01, "LbcSshkZndk")
+        Assert.Equal({"70,000", "67,000"}, {balances(Array.IndexOf(Column(bc01, "TbcTkyMei"), "現金売上")), balances(Array.IndexOf(Column(bc01, "TbcTkyMei"), "現金仕入"))})
+    End Sub
+
+    <Fact>
+    Public Sub GeneralLedgerOfOneAccountTakesAnEntry()
+        CreateDataFileWithVouchers()
+
+        Dim bg01 As BG01Form = OpenBG01("102")
+        EnterRow(bg01, "400", "振込売上", "TbcKrktMoney", "4000")
+
         Assert.Empty(_shown)
+        Dim saved As T001_swk = ReadSwk().Single(Function(s) s.Tky_mei = "振込売上")
+        Assert.Equal({"102", "400"}, {saved.Krkt_kmk_cd, saved.Kskt_kmk_cd})
+        Assert.Contains("6,000", Column(bg01, "LbcSshkZndk"))
+    End Sub
+
+    <Fact>
+    Public Sub BookOpenedAfterOneClosedWithTheCloseBoxTakesItsOwnAccount()
+        CreateDataFileWithVouchers()
+        Drive(Sub() OpenBC01("Btn22_1BC01").Close())
+
+        Dim bc01 As BC01Form = OpenBC01("Btn22_4BC01")
+        Assert.DoesNotContain("売上", Column(bc01, "TbcTkyMei"))
+        EnterRow(bc01, "400", "掛売上", "TbcKrktMoney", "20000")
+
+        Assert.Empty(_shown)
+        Dim saved As T001_swk = ReadSwk().Single(Function(s) s.Tky_mei = "掛売上")
+        Assert.Equal({"107", "400"}, {saved.Krkt_kmk_cd, saved.Kskt_kmk_cd})
+        Assert.Contains("20,000", Column(bc01, "LbcSshkZndk"))
     End Sub
 
     <Fact>
@@ -123,8 +145,8 @@ Public Class LedgerScreensTests
         Click(bg01, "BtnF11")
         _onForm = Nothing
 
-        Assert.Equal({"開始残高", "売上"}, Column(bg01, "TbcTkyMei"))
-        Assert.Equal({"", "5"}, Column(bg01, "TbcDenpdateDay"))
+        Assert.Equal({"開始残高", "売上", ""}, Column(bg01, "TbcTkyMei"))
+        Assert.Equal({"", "5", "5"}, Column(bg01, "TbcDenpdateDay"))
         Dim kept As FB01List = DirectCast(BRASession.GetAttribute("NCJ.IF_FB01List"), FB01List)
         Assert.Equal({"400", "400"}, {kept.KjKmkCodeStart, kept.KjKmkCodeEnd})
         Assert.Empty(_shown)
@@ -151,7 +173,7 @@ Public Class LedgerScreensTests
         Assert.Contains("範囲指定が正しくありません", Assert.Single(_shown))
         Assert.True(stillOpen)
         Assert.False(DirectCast(BRASession.GetAttribute("NCJ.IF_SelectFlag"), Boolean))
-        Assert.Equal(4, bg01.TblSkjmtList.RowCount)
+        Assert.Equal(5, bg01.TblSkjmtList.RowCount)
     End Sub
 
     <Fact>
@@ -242,12 +264,15 @@ Public Class LedgerScreensTests
         Return bc01
     End Function
 
-    ''' <summary>補助科目を作る（AB03 の登録と同じ）</summary>
-    Private Shared Sub AddSubAccount(kmkCd As String, hjKmkCd As String, name As String)
-        Dim parent As T002_knjkmk = New T002knjkmkDLayer("TEST").SelectT002knjkmk37List().T002_knjkmklist.Single(Function(k) k.Kmk_cd = kmkCd AndAlso k.Hj_kmk_cd = "   ")
-        Call New AB03FLayer().UpdateHjkmk("1", New T002_knjkmk With {
-            .Kmk_main_cd = parent.Kmk_main_cd, .Kmk_sub_cd = parent.Kmk_sub_cd, .Kmk_cd = kmkCd, .Hj_kmk_cd = hjKmkCd, .Kmk_mei = name,
-            .Fsk_kbn = parent.Fsk_kbn, .Hj_kbn = parent.Hj_kbn, .Hj_kmk_umu_kbn = 2})
+    ''' <summary>入力行（最後の行）に 3/10 の取引を入れて登録する</summary>
+    Private Sub EnterRow(bg01 As BG01Form, kmkCd As String, tky As String, moneyCell As String, money As String)
+        Dim newRow As Integer = bg01.TblSkjmtList.RowCount - 1
+        SetCell(bg01, newRow, "TbcDenpdateMonth", "3")
+        SetCell(bg01, newRow, "TbcDenpdateDay", "10")
+        SetCell(bg01, newRow, "CmcKmkCd", kmkCd)
+        SetCell(bg01, newRow, "TbcTkyMei", tky)
+        SetCell(bg01, newRow, moneyCell, money)
+        Click(bg01, "BtnEnter")
     End Sub
 
     ''' <summary>元帳のセルに値を入れる（行は入力の行に移ってから）</summary>

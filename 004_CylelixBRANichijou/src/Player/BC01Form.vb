@@ -281,6 +281,9 @@ Namespace Player
                         BRASession.SetAttribute("NCJ.IF_TitleKmkList", _titleKmkList)
                     End If
 
+                    ' 帳簿に開いた科目（タイトル科目リスト）を単票とする（1科目だけなら FormLoad2 が入力行を出す）
+                    _knjkmkList.Where(Function(k) _titleKmkList.Exists(Function(t) t.Kmk_cd = k.Kmk_cd AndAlso t.Hj_kmk_cd = k.Hj_kmk_cd)).ToList().ForEach(Sub(k) k.mae_denp_kbn = 1)
+
                     'フィルタリングした仕訳取得
                     _skjmtList = _nchjCmmn.CreateSwkListByKmk(_swkList, _titleKmk, _gmhjJun, _hojokmkMode)
 

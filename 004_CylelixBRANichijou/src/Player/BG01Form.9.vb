@@ -241,6 +241,9 @@ Partial Public Class BG01Form
                 _gmhjJun = 0
             End If
 
+            ' 元帳に開いた科目（タイトル科目リスト）を単票とする（1科目だけなら FormLoad2 が入力行を出す）
+            _knjkmkList.Where(Function(k) _titleKmkList.Exists(Function(t) t.Kmk_cd = k.Kmk_cd AndAlso t.Hj_kmk_cd = k.Hj_kmk_cd)).ToList().ForEach(Sub(k) k.mae_denp_kbn = 1)
+
             ' This must come after every change to _gmhjJun and _titleKmk above, because the list
             ' is built from their final values.
             _skjmtList = _nchjCmmn.CreateSwkListByKmk(_swkList, _titleKmk, _gmhjJun, _hojokmkMode)
