@@ -98,6 +98,14 @@ Partial Public Class BG01Form
         End Try
     End Sub
 
+    ''' <summary>
+    ''' 閉じるボタン（×）で閉じた場合も、Esc と同じくセッション情報を削除する
+    ''' </summary>
+    Private Sub BG01Form_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+        deleteSession()
+        If Not CBool(If(BRASession.GetAttribute("NCJ.NCJ_IF_Sni"), False)) Then BRASession.RemoveAttribute("NCJ.IF_NyryklockMode")
+    End Sub
+
     Private Sub BG01Form_Shown(sender As Object, e As EventArgs) Handles Me.Shown
         If IsInDesignMode() Then
             Return
