@@ -47,11 +47,14 @@ Public Class JournalScreensTests
     Public Sub TypedRowIsSaved()
         AddVouchers({#6/5/2019#, "既存"})
         Using form As BB01Form = OpenJournal()
-            FillRow(form, 1, "25", "100", "2500", "400", "入力した仕訳")
+            FillRow(form, 1, "25", "", "2500", "", "入力した仕訳")
+            Pick(form, 1, "CmcKrktKmkCd", "100")
+            Pick(form, 1, "CmcKsktKmkCd", "400")
             Click(form, "BtnEnter")
         End Using
         Dim swk As List(Of T001_swk) = ReadSwk()
         Assert.Equal(2, swk.Count)
+        Assert.Equal("100", swk(1).Krkt_kmk_cd)
         Assert.Equal("入力した仕訳", swk(1).Tky_mei)
         Assert.Equal(#6/25/2019#, swk(1).Denp_date)
         Assert.Equal(CType(2500D, Decimal?), swk(1).Kskt_kmk_kngk)
@@ -278,6 +281,15 @@ Public Class JournalScreensTests
         CType(row.Tag, MultiRowTagInfoSwk).IsChanged = True
         CType(row.Tag, MultiRowTagInfoSwk).IsRowNothing = False
         BRASession.SetAttribute("NCJ.IF_KoshinFlg", True)
+    End Sub
+
+    ''' <summary>科目のセルで一覧を開き、コードで始まる項目（「　100 現金」など）を選ぶ</summary>
+    Private Shared Sub Pick(form As Form, index As Integer, cellName As String, kmkCd As String)
+        Current(form, index, cellName)
+        Dim grid As GcMultiRow = Ctl(Of GcMultiRow)(form, "TblSwkList")
+        grid.BeginEdit(False)
+        Dim list As ComboBoxEditingControl = CType(grid.EditingControl, ComboBoxEditingControl)
+        list.SelectedIndex = list.Items.Cast(Of Object).ToList().FindIndex(Function(item) CStr(item).Trim().StartsWith(kmkCd & " "))
     End Sub
 
     Private Shared Sub PressEnter(f As Form)
