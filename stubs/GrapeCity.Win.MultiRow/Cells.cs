@@ -88,7 +88,7 @@ namespace GrapeCity.Win.MultiRow
             get
             {
                 var g = Grid;
-                if (g != null && g.IsEditing(this)) return g.EditingValue();
+                if (g != null && g.IsEditing(this)) return g.EditingValue(this);
                 return FormattedValue;
             }
         }
@@ -237,7 +237,7 @@ namespace GrapeCity.Win.MultiRow
         }
     }
 
-    /// <summary>Holds a Boolean; a click or Space flips it.</summary>
+    /// <summary>Holds a Boolean; a click or Space flips its edited state, which the Value takes when the edit ends.</summary>
     public class CheckBoxCell : Cell
     {
         public ContentAlignment CheckAlign { get; set; }
