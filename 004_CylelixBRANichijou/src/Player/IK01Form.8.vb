@@ -246,7 +246,7 @@ Partial Public Class IK01Form
           ' the exception is rethrown to the caller.
           recKnjkmk = (From item As T002_knjkmk In Me._knjkmkTbl
                           Where item.Kmk_cd = kmk_cd _
-                          AndAlso item.Hjkmk_cd = BRAConst.EMPTY_STR Select item).ToList()(0)
+                          AndAlso NXStringUtil.Trim(item.Hjkmk_cd) = BRAConst.EMPTY_STR Select item).ToList()(0)
         End If
 
         '補助科目有り無し区分 ==1(有り)の場合、補助科目へフォーカス移動
