@@ -82,7 +82,7 @@ namespace GrapeCity.Win.MultiRow
             }
         }
 
-        /// <summary>While the cell is edited, the editing control's text; otherwise the formatted value.</summary>
+        /// <summary>While the cell is edited, what the user typed, picked or ticked (or the value set since); otherwise the formatted value.</summary>
         public object EditedFormattedValue
         {
             get
