@@ -82,13 +82,13 @@ namespace GrapeCity.Win.MultiRow
             }
         }
 
-        /// <summary>While the cell is edited, the editing control's text; otherwise the formatted value.</summary>
+        /// <summary>While the cell is edited, what the user typed, picked or ticked (or the value set since); otherwise the formatted value.</summary>
         public object EditedFormattedValue
         {
             get
             {
                 var g = Grid;
-                if (g != null && g.IsEditing(this)) return g.EditingValue();
+                if (g != null && g.IsEditing(this)) return g.EditingValue(this);
                 return FormattedValue;
             }
         }
@@ -237,7 +237,7 @@ namespace GrapeCity.Win.MultiRow
         }
     }
 
-    /// <summary>Holds a Boolean; a click or Space flips it.</summary>
+    /// <summary>Holds a Boolean; a click or Space flips its edited state, which the Value takes when the edit ends.</summary>
     public class CheckBoxCell : Cell
     {
         public ContentAlignment CheckAlign { get; set; }
