@@ -82,6 +82,25 @@ Namespace Global.Cylelix.BRA.Common.Player.BaseForm
             End If
             MyBase.OnLayout(levent)
         End Sub
+
+        ''' <summary>
+        ''' ドッキング（MDI 子画面の Fill は持たない。最大化した MDI 子画面は親の領域を埋める）
+        ''' </summary>
+        ''' <remarks>
+        ''' Mono では最大化した MDI 子画面に Fill を持たせると、MDI の最大化と Fill の配置が互いに大きさを変え続け、
+        ''' Resize が止まらない（画面が描けず、入力もできない）。
+        ''' </remarks>
+        Public Overrides Property Dock As DockStyle
+            Get
+                Return MyBase.Dock
+            End Get
+            Set(value As DockStyle)
+                If value = DockStyle.Fill AndAlso Me.IsMdiChild Then
+                    Return
+                End If
+                MyBase.Dock = value
+            End Set
+        End Property
 #End Region
 
 #Region "処理中表示"
