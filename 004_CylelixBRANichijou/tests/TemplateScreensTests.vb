@@ -177,20 +177,7 @@ Public Class TemplateScreensTests
     <Fact>
     Public Sub MenuInputTransactionIsSavedAsAJournalRow()
         Using form As BI02Form = FromMenu(Of BI02Form)("BtnBI02")
-            Ctl(Of TextBox)(form, "TxtMenuYear").Text = "2020"
-            Ctl(Of TextBox)(form, "TxtMenuMonth").Text = "6"
-            Ctl(Of TextBox)(form, "TxtMenuDay").Text = "5"
-            Click(form, "BtnMenuNext")
-            'どの質問でも一覧の先頭を選び、金額と摘要を入れて、確認まで進む
-            For i As Integer = 1 To 15
-                If Ctl(Of Panel)(form, "PnlConfirm").Visible Then Exit For
-                If Ctl(Of GroupBox)(form, "GrpMoney").Visible Then Ctl(Of TextBox)(form, "TxtMoney").Text = "5000"
-                If Ctl(Of GroupBox)(form, "GrpSummary").Visible Then Ctl(Of TextBox)(form, "TxtSummary").Text = "メニューで入力"
-                For Each list As GcMultiRow In Ctl(Of GroupBox)(form, "GrpMenu").Controls.OfType(Of GcMultiRow)().Where(Function(l) l.Visible AndAlso l.RowCount > 0 AndAlso l.SelectedRows.Count = 0)
-                    list.Rows(0).Selected = True
-                Next
-                Click(form, "BtnMenuNext")
-            Next
+            AnswerMenuInput(form, "メニューで入力")
             Click(form, "BtnConfirmYes")
         End Using
         Dim swk As T001_swk = FromFile(Function() ReadSwk()).Single()
@@ -205,19 +192,7 @@ Public Class TemplateScreensTests
         Dim standard As Integer = ReadSwkjr().Count
         _onForm = Sub(f) If TypeOf f Is FH01Form Then Press(f, "BtnEnter")
         Using form As BI02Form = FromMenu(Of BI02Form)("BtnBI02")
-            Ctl(Of TextBox)(form, "TxtMenuYear").Text = "2020"
-            Ctl(Of TextBox)(form, "TxtMenuMonth").Text = "6"
-            Ctl(Of TextBox)(form, "TxtMenuDay").Text = "5"
-            Click(form, "BtnMenuNext")
-            For i As Integer = 1 To 15
-                If Ctl(Of Panel)(form, "PnlConfirm").Visible Then Exit For
-                If Ctl(Of GroupBox)(form, "GrpMoney").Visible Then Ctl(Of TextBox)(form, "TxtMoney").Text = "5000"
-                If Ctl(Of GroupBox)(form, "GrpSummary").Visible Then Ctl(Of TextBox)(form, "TxtSummary").Text = "事例にする"
-                For Each list As GcMultiRow In Ctl(Of GroupBox)(form, "GrpMenu").Controls.OfType(Of GcMultiRow)().Where(Function(l) l.Visible AndAlso l.RowCount > 0 AndAlso l.SelectedRows.Count = 0)
-                    list.Rows(0).Selected = True
-                Next
-                Click(form, "BtnMenuNext")
-            Next
+            AnswerMenuInput(form, "事例にする")
             '税区分のある行を事例にし（FH01 で確定）、同じ行をもう一度事例にしようとする
             Click(form, "BtnF4")
             Click(form, "BtnF4")
@@ -258,6 +233,23 @@ Public Class TemplateScreensTests
 
 #Region "helpers"
     ''' <summary>メニューを開く</summary>
+    ''' <summary>メニュー入力で 2020/6/5 を入れ、どの質問でも一覧の先頭を選び、金額と摘要を入れて、確認まで進む</summary>
+    Private Sub AnswerMenuInput(form As BI02Form, summary As String)
+        Ctl(Of TextBox)(form, "TxtMenuYear").Text = "2020"
+        Ctl(Of TextBox)(form, "TxtMenuMonth").Text = "6"
+        Ctl(Of TextBox)(form, "TxtMenuDay").Text = "5"
+        Click(form, "BtnMenuNext")
+        For i As Integer = 1 To 15
+            If Ctl(Of Panel)(form, "PnlConfirm").Visible Then Exit For
+            If Ctl(Of GroupBox)(form, "GrpMoney").Visible Then Ctl(Of TextBox)(form, "TxtMoney").Text = "5000"
+            If Ctl(Of GroupBox)(form, "GrpSummary").Visible Then Ctl(Of TextBox)(form, "TxtSummary").Text = summary
+            For Each list As GcMultiRow In Ctl(Of GroupBox)(form, "GrpMenu").Controls.OfType(Of GcMultiRow)().Where(Function(l) l.Visible AndAlso l.RowCount > 0 AndAlso l.SelectedRows.Count = 0)
+                list.Rows(0).Selected = True
+            Next
+            Click(form, "BtnMenuNext")
+        Next
+    End Sub
+
     Private Function OpenMenu() As HA01Form
         Dim menu As New HA01Form()
         Drive(Sub() menu.Show())
