@@ -103,6 +103,15 @@ Public Class FrameworkTests
     End Sub
 
     <Fact>
+    Public Sub KeyBarOfAnInheritedScreenStaysInsideItsWindow()
+        Using form As New AA01Form()
+            Dim esc As Control = form.Controls.Find("BtnEsc", False).Single()
+            Assert.InRange(esc.Bottom, 1, form.ClientSize.Height)
+            Assert.InRange(esc.Right, 1, form.ClientSize.Width)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub MenuOpensAScreenInsideItselfWithTheOpenFilesSessionRows()
         CreateDataFile("山田太郎", "2020")
         Using menu As New HA01Form()

@@ -19,6 +19,10 @@ Namespace Global.Cylelix.BRA.Common.Player.BaseForm
         ''' </summary>
         Private _loadingLabel As Label
         Private _loadingCursor As Cursor
+        ''' <summary>
+        ''' 自動スケーリングで拡大済みの子コントロール
+        ''' </summary>
+        Private _scaledControls As New List(Of Control)
 #End Region
 
 #Region "コンストラクタ"
@@ -82,6 +86,36 @@ Namespace Global.Cylelix.BRA.Common.Player.BaseForm
             End If
             MyBase.OnLayout(levent)
         End Sub
+
+        ''' <summary>
+        ''' 自動スケーリング（フォントの大きさに合わせて画面を拡大する）
+        ''' </summary>
+        ''' <remarks>
+        ''' Mono では MS UI Gothic の代わりのフォントが 6x12 より大きく、継承した画面の InitializeComponent ごとに拡大される。
+        ''' 子コントロールは一度だけ拡大し（基底フォームのキー欄が二重に拡大されて画面の下に外れないように）、
+        ''' 拡大した画面が作業領域に収まらない場合は収まる倍率に抑える。
+        ''' </remarks>
+        Protected Overrides Sub ScaleControl(factor As SizeF, specified As BoundsSpecified)
+            Dim area As Rectangle = Screen.FromControl(Me).WorkingArea
+            Dim fit As Single = Math.Max(1.0F, CSng(Math.Min(area.Width / Me.Width, area.Height / Me.Height)))
+            factor = New SizeF(Math.Min(factor.Width, fit), Math.Min(factor.Height, fit))
+            MyBase.ScaleControl(factor, specified)
+            For Each child As Control In Me.Controls
+                If Not _scaledControls.Contains(child) Then
+                    _scaledControls.Add(child)
+                    child.Scale(factor)
+                End If
+            Next
+        End Sub
+
+        ''' <summary>
+        ''' 子コントロールは ScaleControl で拡大する
+        ''' </summary>
+        Protected Overrides ReadOnly Property ScaleChildren As Boolean
+            Get
+                Return False
+            End Get
+        End Property
 
         ''' <summary>
         ''' ドッキング（MDI 子画面の Fill は持たない。最大化した MDI 子画面は親の領域を埋める）
