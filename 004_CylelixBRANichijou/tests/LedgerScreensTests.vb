@@ -109,6 +109,19 @@ Public Class LedgerScreensTests
     End Sub
 
     <Fact>
+    Public Sub BookOpenedAfterTheJournalClosedWithTheCloseBoxShowsItsAccount()
+        CreateDataFileWithVouchers()
+        OpenMenu()
+        Dim bb01 As New BB01Form(ZeikubunCodes())
+        ShowChild(bb01)
+        Drive(Sub() bb01.Close())
+
+        Dim bc01 As BC01Form = OpenBC01("Btn22_1BC01")
+        Assert.Empty(_shown)
+        Assert.Contains("仕入", Column(bc01, "TbcTkyMei"))
+    End Sub
+
+    <Fact>
     Public Sub LedgerRowCorrectedInCorrectionModeIsSaved()
         CreateDataFileWithVouchers()
         Dim bg01 As BG01Form = OpenBG01("100")

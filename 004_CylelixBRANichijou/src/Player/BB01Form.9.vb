@@ -418,6 +418,20 @@ Partial Public Class BB01Form
     End Sub
 
     ''' <summary>
+    ''' 閉じるボタン（×）で閉じた場合も、Esc と同じく画面のセッション情報を削除する
+    ''' </summary>
+    Private Sub BB01Form_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+        For Each key As String In {"NCJ.IF_SelectFlag", "NCJ.IF_ButtonKbnFlag", "NCJ.IF_BA01SwkList", "NCJ.IF_FG02SelectedKmkList", "NCJ.IF_GamenID",
+                                   "NCJ.IF_GamenHyojiMode", "NCJ.IF_ToFg02KmkList", "NCJ.NCJ_IF_GymKbn", "NCJ.IF_SelKsnSriswk", "NCJ.IF_KoshinFlg",
+                                   "NCJ.IF_SbrkmzmSwkTbl", "NCJ.IF_SwkTbl", "NCJ.IF_SwkKbn", "NCJ.NCJ_IF_SwkjrTbl", "NCJ.IF_SwkHenshumotoFlg",
+                                   "NCJ.IF_KrktKmkCode", "NCJ.IF_KrktHjoKmkCode", "NCJ.IF_ShokiHyoji", "NCJ.IF_SetKknStrDate", "NCJ.IF_SetKknEndDate",
+                                   "NCJ.IF_KsktKmkCode", "NCJ.IF_KsktHjoKmkCode", "NCJ.IF_TkyjrTbl", "NCJ.IF_TorokukaishiGyo", "NCJ.NCJ_IF_FkgKbn",
+                                   "NCJ.IF_BA01_KoshinFlg", "NCJ.IF_GamenHyojiJun", "NCJ.IF_FB01List"}
+            BRASession.RemoveAttribute(key)
+        Next
+    End Sub
+
+    ''' <summary>
     ''' フォーム初期表示処理
     ''' </summary>
     ''' <param name="sender">イベントの発生元</param>

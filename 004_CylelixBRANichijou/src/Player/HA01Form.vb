@@ -659,7 +659,7 @@ Public Class HA01Form
             ' 子画面の表示中はメニューを隠す（子画面の「メニューへ」で戻る）
             Dim hasChild As Boolean = Me.MdiChildren.Any(Function(f) Not f.IsDisposed AndAlso f.Visible)
             PnlMenu.Visible = Not hasChild
-            MnsMenu.Enabled = Not hasChild
+            MnuFile.Enabled = Not hasChild
             If Not hasChild Then
                 ' メニューから開く画面の呼出元画面ID
                 BRASession.SetAttribute("NCJ.IF_GamenID", CON_PGID)
