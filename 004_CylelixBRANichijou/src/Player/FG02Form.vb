@@ -1378,11 +1378,11 @@ Public Class FG02Form
 
             Else
                 ' ②－2．品目の選択/解除
-                If TblKmkList.CurrentRow.Selected Then
-                    TblKmkList.CurrentRow.DefaultCellStyle = New NamedCellStyle("RowsDefaultCellSelectedStyle1")
+                If row.Selected Then
+                    row.DefaultCellStyle = New NamedCellStyle("RowsDefaultCellSelectedStyle1")
 
                 Else
-                    TblKmkList.CurrentRow.DefaultCellStyle = New NamedCellStyle("RowsDefaultCellStyle2_White")
+                    row.DefaultCellStyle = New NamedCellStyle("RowsDefaultCellStyle2_White")
 
                 End If
 
