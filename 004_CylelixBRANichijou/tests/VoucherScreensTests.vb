@@ -154,8 +154,8 @@ Public Class VoucherScreensTests
         Execute("UPDATE T000_khnjh SET tndshhiz_flg = 1, tndshhiz_kbn = 1")
         Using form As BA01Form = OpenFuriden()
             _onForm = Sub(f)
-                          Dim list As GcMultiRow = Ctl(Of GcMultiRow)(f, "TblJriList")
-                          list.CurrentCellPosition = New CellPosition(list.Rows.First(Function(r) CStr(r.Cells("LbcKwdMei").Value) = "現金仕入").Index, 0)
+                          Ctl(Of Control)(f, "TxtKwdMei").Text = "現金仕入"
+                          Click(f, "BtnSearch")
                           Dim enter As BRAButton = Ctl(Of BRAButton)(f, "BtnEnter")
                           enter.PerformClick(enter, EventArgs.Empty)
                       End Sub
