@@ -52,13 +52,22 @@ Public Class JournalScreensTests
             Pick(form, 1, "CmcKsktKmkCd", "400")
             Click(form, "BtnEnter")
         End Using
-        Dim swk As List(Of T001_swk) = ReadSwk()
+        Dim swk As List(Of T001_swk) = FromFile(AddressOf ReadSwk)
         Assert.Equal(2, swk.Count)
         Assert.Equal("100", swk(1).Krkt_kmk_cd)
         Assert.Equal("入力した仕訳", swk(1).Tky_mei)
         Assert.Equal(#6/25/2019#, swk(1).Denp_date)
         Assert.Equal(CType(2500D, Decimal?), swk(1).Kskt_kmk_kngk)
         Assert.Equal("400", swk(1).Kskt_kmk_cd)
+        '補助科目なしは他の画面と同じく空白３文字、印刷した仕訳帳の行は両方の科目名を持つ
+        Assert.Equal({"   ", "   "}, {swk(1).Krkt_hj_kmk_cd, swk(1).Kskt_hj_kmk_cd})
+        Using form As BB01Form = OpenJournal()
+            _onForm = Sub(f) Click(f, "BtnPrint")
+            Click(form, "BtnF1")
+        End Using
+        Dim printed As String = File.ReadAllLines(Directory.GetFiles(Path.Combine(_dir, "report")).Single()).Single(Function(l) l.Contains("入力した仕訳"))
+        Assert.Contains("KnjouKmkmiShu=現金", printed)
+        Assert.Contains("KsktKnjKmkmSh=売上", printed)
     End Sub
 
     <Fact>

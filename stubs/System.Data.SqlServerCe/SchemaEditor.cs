@@ -3,6 +3,7 @@
 // ADD [CONSTRAINT c] PRIMARY KEY (…), ALTER COLUMN c <type> [NOT NULL] | DROP DEFAULT | SET DEFAULT x,
 // DROP COLUMN c, DROP [CONSTRAINT] <primary key or index name> (the names INFORMATION_SCHEMA.INDEXES gives).
 // What SQLite cannot alter in place is done by rebuilding the table with its rows, inside a savepoint.
+// A rebuilt table, or one with an added column, gets its NCHAR(n) padding triggers (TSqlDialect.PadTriggers) anew.
 using System;
 using System.Collections.Generic;
 using System.Linq;
@@ -87,6 +88,7 @@ namespace System.Data.SqlServerCe
             try
             {
                 Execute(cn, "ALTER TABLE [" + table + "] ADD COLUMN " + TSqlDialect.Join(TSqlDialect.ColumnDefinition(def)));
+                Pad(cn, table);
             }
             catch (SqliteException) when (def.Exists(k => k.Is("NOT") || k.Is("DEFAULT")))
             {
@@ -206,6 +208,7 @@ namespace System.Data.SqlServerCe
                 Execute(cn, "DROP TABLE [" + table + "]");
                 Execute(cn, "ALTER TABLE [" + temp + "] RENAME TO [" + table + "]");
                 foreach (string index in indexes) Execute(cn, index);
+                Pad(cn, table);
                 Execute(cn, "RELEASE ce_alter");
             }
             catch
@@ -214,6 +217,14 @@ namespace System.Data.SqlServerCe
                 Execute(cn, "RELEASE ce_alter");
                 throw;
             }
+        }
+
+        /// <summary>Makes the table's padding triggers again for its columns as they are now.</summary>
+        private static void Pad(SqliteConnection cn, string table)
+        {
+            Execute(cn, "DROP TRIGGER IF EXISTS [" + table + "_ce_pad]; DROP TRIGGER IF EXISTS [" + table + "_ce_repad]");
+            string pad = TSqlDialect.PadTriggers(table, Columns(cn, table, new List<string>()).Select(c => new KeyValuePair<string, string>(c.Name, c.Type)));
+            if (pad.Length > 0) Execute(cn, pad);
         }
 
         internal static void Execute(SqliteConnection cn, string sql)

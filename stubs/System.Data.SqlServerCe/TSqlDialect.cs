@@ -2,7 +2,8 @@
 // This file rewrites the T-SQL that the program and LINQ to SQL send into SQLite's dialect, so that the
 // given SQL stays as written: TOP (n) → LIMIT n, 'TRUE'/'FALSE' → 1/0, N'…' → '…', GETDATE(),
 // CONVERT(type, x[, style]), DATEPART, ISNULL, LEN, @@IDENTITY, INFORMATION_SCHEMA views, and character
-// columns declared with SQLite's RTRIM collation so that comparisons ignore trailing blanks as SQL Server does.
+// columns declared with SQLite's RTRIM collation so that comparisons ignore trailing blanks as SQL Server does;
+// NCHAR(n) / CHAR(n) columns keep what is written to them padded with blanks to n, by triggers.
 using System;
 using System.Collections.Generic;
 using System.Globalization;
@@ -394,7 +395,29 @@ namespace System.Data.SqlServerCe
                 o.AddRange(ColumnDefinition(parts[p]));
             }
             o.AddRange(t.Skip(close));
+            string pad = PadTriggers(t[open - 1].Name, parts.Where(d => d.Count > 1).Select(d => new KeyValuePair<string, string>(d[0].Name, Join(d.Skip(1)))));
+            if (pad.Length > 0) o.Add(new Token(TokenKind.Word, "; " + pad));
             return o;
+        }
+
+        /// <summary>
+        /// Triggers that pad each NCHAR(n) / CHAR(n) column (name, type) of the table with blanks to n after every
+        /// INSERT and UPDATE, as SQL Server keeps fixed-width text ('' is kept as n blanks); "" when it has none.
+        /// </summary>
+        internal static string PadTriggers(string table, IEnumerable<KeyValuePair<string, string>> columns)
+        {
+            var set = new List<string>();
+            foreach (var c in columns)
+            {
+                string[] type = c.Value.Split('(', ')');
+                string name = type[0].Trim().ToUpperInvariant();
+                if ((name == "NCHAR" || name == "CHAR") && type.Length > 1 && int.TryParse(type[1], out int n))
+                    set.Add("[" + c.Key + "] = substr([" + c.Key + "] || '" + new string(' ', n) + "', 1, max(" + n + ", length([" + c.Key + "])))");
+            }
+            if (set.Count == 0) return "";
+            string pad = " BEGIN UPDATE [" + table + "] SET " + string.Join(", ", set) + " WHERE rowid = NEW.rowid; END";
+            return "CREATE TRIGGER [" + table + "_ce_pad] AFTER INSERT ON [" + table + "]" + pad
+                + "; CREATE TRIGGER [" + table + "_ce_repad] AFTER UPDATE ON [" + table + "]" + pad;
         }
 
         /// <summary>
