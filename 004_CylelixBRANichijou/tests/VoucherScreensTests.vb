@@ -163,14 +163,16 @@ Public Class VoucherScreensTests
             Assert.Empty(_shown)
             Dim row As Row = Grid(form).Rows(0)
             Assert.Equal("601", CStr(row.Cells("CmcKarikataCode").Value))
-            Assert.Equal(CByte(ZeikubunIDNumber.課税1_税率10pc), CByte(CType(row.Cells("CmcKashikatazeikubun").Value, Cylelix.BRA.Common.Player.DisplayItem(Of ZeikubunCode)).Value.IDNumber))
+            Assert.Equal(CByte(ZeikubunIDNumber.課税1_税率10pc), CByte(CType(row.Cells("CmcKarikatazeikubun").Value, Cylelix.BRA.Common.Player.DisplayItem(Of ZeikubunCode)).Value.IDNumber))
             row.Cells("TbcKarikataKingaku").Value = "1,100"
             row.Cells("TbcKashikataKingaku").Value = "1,100"
             Click(form, "BtnEnter")
         End Using
-        Dim swk As T001_swk = ReadSwk().Single()
+        '事例の税区分は科目の税区分のまま（601 仕入金額 課税10%、100 現金 税外等）
+        Dim swk As T001_swk = FromFile(Function() ReadSwk()).Single()
         Assert.Equal("601", swk.Krkt_kmk_cd)
-        Assert.Equal(CType(ZeikubunIDNumber.課税1_税率10pc, Byte?), swk.Kskt_z_kbn)
+        Assert.Equal(CType(ZeikubunIDNumber.課税1_税率10pc, Byte?), swk.Krkt_z_kbn)
+        Assert.Equal(CType(ZeikubunIDNumber.税外等, Byte?), swk.Kskt_z_kbn)
     End Sub
 #End Region
 
