@@ -203,6 +203,18 @@ Public Class TemplateScreensTests
         Assert.True(added.Krkt_z_kbn.HasValue AndAlso added.Kskt_z_kbn.HasValue)
         Assert.Contains(BRAMessageCatalog.GetMessage("AZM008W"), _shown)
     End Sub
+
+    <Fact>
+    Public Sub MenuInputSummaryIsRegisteredOnce()
+        Using form As BI02Form = FromMenu(Of BI02Form)("BtnBI02")
+            AnswerMenuInput(form, "摘要にする")
+            '補助科目のない行の摘要を辞書に登録し、同じ摘要をもう一度登録しようとする
+            Click(form, "BtnF8")
+            Click(form, "BtnF8")
+        End Using
+        Assert.Equal(1, FromFile(Function() Scalar("SELECT COUNT(*) FROM T004_tkyjr WHERE tky_mei = @p0", "摘要にする")))
+        Assert.Contains(BRAMessageCatalog.GetMessage("AZM014W"), _shown)
+    End Sub
 #End Region
 
 #Region "rules and error paths"

@@ -147,7 +147,7 @@ Partial Public Class BI02Form
             Else
                 Dim TempTkyjr = boriTkyjr.Where(Function(tkyj) _
                                     tkyj.Krkt_hj_kmk_cd Is Nothing OrElse _
-                                    tkyj.Krkt_hj_kmk_cd = "")
+                                    Trim(tkyj.Krkt_hj_kmk_cd) = "")
                 boriTkyjr = TempTkyjr.ToList
             End If
 
@@ -169,7 +169,7 @@ Partial Public Class BI02Form
             Else
                 Dim TempTkyjr = boriTkyjr.Where(Function(tkyj) _
                                     tkyj.Kskt_hj_kmk_cd Is Nothing OrElse _
-                                    tkyj.Kskt_hj_kmk_cd = "")
+                                    Trim(tkyj.Kskt_hj_kmk_cd) = "")
                 boriTkyjr = TempTkyjr.ToList
             End If
 
@@ -232,13 +232,13 @@ Partial Public Class BI02Form
             '科目マスタから科目コードと補助科目コードが一致するデータを抽出する。
             Dim BoriTempTbl As List(Of T002_knjkmk)
 
-            ' An empty auxiliary code matches only master rows whose auxiliary is Nothing or "". A
+            ' An empty auxiliary code matches only master rows whose auxiliary is Nothing or blank. A
             ' code that exists in the master only with auxiliaries is rejected here.
             If "".Equals(hjkmkCd) Then
                 BoriTempTbl = _knjkmkTbl.Where(Function(kmk) _
                                kmk.Kmk_cd = kmkCd AndAlso _
                                (kmk.Hj_kmk_cd Is Nothing OrElse _
-                                kmk.Hj_kmk_cd = "")).ToList
+                                Trim(kmk.Hj_kmk_cd) = "")).ToList
             Else
                 BoriTempTbl = _knjkmkTbl.Where(Function(kmk) _
                                kmk.Kmk_cd = kmkCd AndAlso _

@@ -547,10 +547,10 @@ Partial Public Class BI02Form
                 strittTbl2 = (From T3Rec In strittTbl2
                               Where T3Rec.Krkt_hjkmk_cd.Equals(krktHjKmkCd) OrElse T3Rec.Kskt_hjkmk_cd.Equals(krktHjKmkCd)).ToList()
             Else
-                ' An empty sub-account matches templates whose debit or credit sub-account is an
-                ' empty string, not Nothing.
+                ' An empty sub-account matches templates whose debit or credit sub-account is blank
+                ' (three spaces, as the code columns hand it back).
                 strittTbl2 = (From T3Rec In strittTbl2
-                              Where T3Rec.Krkt_hjkmk_cd.Equals("") OrElse T3Rec.Kskt_hjkmk_cd.Equals("")).ToList()
+                              Where Trim(T3Rec.Krkt_hjkmk_cd).Equals("") OrElse Trim(T3Rec.Kskt_hjkmk_cd).Equals("")).ToList()
             End If
             ' The summary must match exactly. An empty summary only matches templates with an
             ' empty summary.
@@ -567,7 +567,7 @@ Partial Public Class BI02Form
                               Where T3Rec.Krkt_hjkmk_cd.Equals(ksktHjKmkCd) OrElse T3Rec.Kskt_hjkmk_cd.Equals(ksktHjKmkCd)).ToList()
             Else
                 strittTbl2 = (From T3Rec In strittTbl2
-                              Where T3Rec.Krkt_hjkmk_cd.Equals("") OrElse T3Rec.Kskt_hjkmk_cd.Equals("")).ToList()
+                              Where Trim(T3Rec.Krkt_hjkmk_cd).Equals("") OrElse Trim(T3Rec.Kskt_hjkmk_cd).Equals("")).ToList()
             End If
             If Not ksktZeiKbn Is Nothing Then
                 strittTbl2 = (From T3Rec In strittTbl2
