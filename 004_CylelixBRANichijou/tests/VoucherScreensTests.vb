@@ -164,6 +164,10 @@ Public Class VoucherScreensTests
             Dim row As Row = Grid(form).Rows(0)
             Assert.Equal("601", CStr(row.Cells("CmcKarikataCode").Value))
             Assert.Equal(CByte(ZeikubunIDNumber.課税1_税率10pc), CByte(CType(row.Cells("CmcKarikatazeikubun").Value, Cylelix.BRA.Common.Player.DisplayItem(Of ZeikubunCode)).Value.IDNumber))
+            '取り込んだ事例（補助科目は空白）をもう一度事例設定しても、登録済み（AZM008W）で事例登録画面は開かない
+            _onForm = Sub(f) f.Close()
+            Click(form, "BtnJireiSettei")
+            Assert.Contains(BRAMessageCatalog.GetMessage("AZM008W"), _shown)
             row.Cells("TbcKarikataKingaku").Value = "1,100"
             row.Cells("TbcKashikataKingaku").Value = "1,100"
             Click(form, "BtnEnter")

@@ -109,9 +109,9 @@ Partial Public Class BA01Form
                 ' 表示中の行の（借方勘定科目コード、借方補助科目コード、借方税区分、貸方勘定科目コード、貸方補助科目コード、貸方税区分）が一致する
                 Dim listTarget As List(Of T003_swkjr) = allSummary.Where(Function(w) w.Seq = rowNo AndAlso
                                                                              w.Karikata_kmk_cd = kariKmkCd AndAlso
-                                                                             w.Karikata_hjo_kmk_cd = kariHjoKmkCd AndAlso
+                                                                             Trim(w.Karikata_hjo_kmk_cd) = kariHjoKmkCd AndAlso
                                                                              w.Kashikata_kmk_cd = kashiKmkCd AndAlso
-                                                                             w.Kashikata_hjo_kmk_cd = kashiHjoKmkCd AndAlso
+                                                                             Trim(w.Kashikata_hjo_kmk_cd) = kashiHjoKmkCd AndAlso
                                                                              w.Tekiyo = tekiyo).ToList()
                 Dim listTargetWork As List(Of T003_swkjr)
                 kariZei = TryCast(TblFrkeDnpyNyryList.Rows(i).Cells("CmcKarikatazeikubun").Value, DisplayItem(Of ZeikubunCode))
