@@ -102,14 +102,19 @@ Public Class JournalScreensTests
 
     <Fact>
     Public Sub JournalPrintsToTheReportFile()
-        AddVouchers({#6/5/2019#, "印刷する仕訳"})
+        AddSubAccount("102", "001", "みずほ銀行")
+        AddVouchers({#6/5/2019#, "印刷する仕訳", "102", 1000D})
+        Execute("UPDATE T001_swk SET krkt_hj_kmk_cd = @p0", "001")
         Using form As BB01Form = OpenJournal()
             _onForm = Sub(f) Click(f, "BtnPrint")
             Click(form, "BtnF1")
         End Using
         Dim reports As String() = Directory.GetFiles(Path.Combine(_dir, "report"))
         Assert.NotEmpty(reports)
-        Assert.Contains("印刷する仕訳", File.ReadAllText(reports(0)))
+        '補助科目のある行は科目名と補助科目名を持つ
+        Dim printed As String = File.ReadAllLines(reports(0)).Single(Function(l) l.Contains("印刷する仕訳"))
+        Assert.Contains("KnjouKmkmiShu=普通預金", printed)
+        Assert.Contains("HjoKmkMiShu=みずほ銀行", printed)
     End Sub
 
     <Fact>

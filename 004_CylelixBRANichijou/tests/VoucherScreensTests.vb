@@ -91,8 +91,10 @@ Public Class VoucherScreensTests
 
     <Fact>
     Public Sub VoucherPrintsToTheReportFile()
+        AddSubAccount("102", "001", "みずほ銀行")
         Using form As BA01Form = OpenFuriden()
-            FillRow(form, 0, "100", "1000", "400", "1000", "印刷する伝票")
+            FillRow(form, 0, "102", "1000", "400", "1000", "印刷する伝票")
+            Grid(form).Rows(0).Cells("TbcKarikatahojokamokuCode").Value = "001"
             Click(form, "BtnEnter")
             Click(form, "BtnBefore")
             _onForm = Sub(f)
@@ -106,7 +108,10 @@ Public Class VoucherScreensTests
         Assert.True(Directory.Exists(Path.Combine(_dir, "report")), String.Join("|", _shown))
         Dim reports As String() = Directory.GetFiles(Path.Combine(_dir, "report"))
         Assert.NotEmpty(reports)
-        Assert.Contains("印刷する伝票", File.ReadAllText(reports(0)))
+        '補助科目のある行は科目名と補助科目名を持つ
+        Dim printed As String = File.ReadAllLines(reports(0)).Single(Function(l) l.Contains("印刷する伝票"))
+        Assert.Contains("KnjouKmkmiShu=普通預金", printed)
+        Assert.Contains("HjoKmkMiShu=みずほ銀行", printed)
     End Sub
 
     <Fact>

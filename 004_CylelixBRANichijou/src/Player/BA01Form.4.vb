@@ -208,7 +208,7 @@ Partial Public Class BA01Form
                             HDataEntity.HjoKmkMiShu = ""
                         Else
                             Dim _subKnkjkmkLst = (From dr1 In _knjkmkTbl
-                                           Where dr1.Kmk_cd = _swk.Krkt_hj_kmk_cd
+                                           Where dr1.Kmk_cd = _swk.Krkt_kmk_cd AndAlso dr1.Hj_kmk_cd = _swk.Krkt_hj_kmk_cd
                                            Select dr1).ToList()
                             HDataEntity.KnjouKmkmiShu = NXStringUtil.Trim(ConverNullToEmpty(_knjkmkLst(0).Kmk_mei))
                             HDataEntity.HjoKmkMiShu = NXStringUtil.Trim(ConverNullToEmpty(_subKnkjkmkLst(0).Kmk_mei))
@@ -238,7 +238,7 @@ Partial Public Class BA01Form
                             HDataEntity.KsktHjKmkmSh = ""
                         Else
                             Dim _subKnkjkmkLst = (From dr1 In _knjkmkTbl
-                                           Where dr1.Kmk_cd = _swk.Kskt_hj_kmk_cd
+                                           Where dr1.Kmk_cd = _swk.Kskt_kmk_cd AndAlso dr1.Hj_kmk_cd = _swk.Kskt_hj_kmk_cd
                                            Select dr1).ToList()
                             HDataEntity.KsktKnjKmkmSh = NXStringUtil.Trim(ConverNullToEmpty(_knjkmkLst_2(0).Kmk_mei))
                             HDataEntity.KsktHjKmkmSh = NXStringUtil.Trim(ConverNullToEmpty(_subKnkjkmkLst(0).Kmk_mei))
