@@ -8,6 +8,7 @@ Imports Cylelix.BRA.Nichijou
 Imports Cylelix.BRA.Nichijou.Common
 Imports Cylelix.BRA.Nichijou.Flayer
 Imports Cylelix.BRA.Nichijou.Player
+Imports GrapeCity.Win.MultiRow
 
 ''' <summary>
 ''' 共通部品（issue 8–12）：テンプレートとインデックスのデータファイル、F層を通した仕訳の読み書き、
@@ -99,6 +100,26 @@ Public Class FrameworkTests
             Drive(Sub() form.Show())
             GetType(Form).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(form, {New KeyEventArgs(Keys.Escape)})
             Assert.False(form.Visible)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub EscOnAScreenOfTheMenuClosesOnlyTheScreen()
+        CreateDataFile("山田太郎", "2020")
+        Using menu As New HA01Form()
+            Drive(Sub() menu.Show())
+            Click(menu, "BtnBA01")
+            Dim screen As Form = menu.MdiChildren.Single()
+            ' 金額のセル（テキストの入力欄）に入力した後で Esc、保存の確認に「いいえ」（閉じた画面の明細は編集に戻らない）
+            Dim grid As GcMultiRow = Ctl(Of GcMultiRow)(screen, "TblFrkeDnpyNyryList")
+            grid.Rows(0).Cells("TbcKarikataKingaku").Value = "1,000"
+            grid.CurrentCellPosition = New CellPosition(0, "TbcKarikataKingaku")
+            BRASession.SetAttribute("NCJ.IF_Ba01Gamen_KoshinFlg", True)
+            _answers.Enqueue(DialogResult.No)
+            Drive(Sub() GetType(Form).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(screen, {New KeyEventArgs(Keys.Escape)}))
+            Assert.True(screen.IsDisposed)
+            Assert.True(menu.Visible)
+            Assert.Equal({BRAMessageCatalog.GetMessage("AZM037I")}, _shown)
         End Using
     End Sub
 
