@@ -48,6 +48,22 @@ Public Class VoucherScreensTests
     End Sub
 
     <Fact>
+    Public Sub AccountCodeTypedIntoItsCellIsTaken()
+        Using form As BA01Form = OpenFuriden()
+            FillRow(form, 0, "", "5000", "400", "5000", "コード入力")
+            Grid(form).CurrentCellPosition = New CellPosition(0, "CmcKarikataCode")
+            Grid(form).BeginEdit(False)
+            Dim editor As ComboBoxEditingControl = CType(Grid(form).EditingControl, ComboBoxEditingControl)
+            For Each digit As Char In "100"
+                editor.Text &= digit
+            Next
+            Assert.Equal("現金", CStr(Grid(form).Rows(0).Cells("LbcKarikatakamokuName").Value))
+            Click(form, "BtnEnter")
+        End Using
+        Assert.Equal("100", FromFile(Function() ReadSwk()).Single().Krkt_kmk_cd)
+    End Sub
+
+    <Fact>
     Public Sub PreviousAndNextShowSavedVouchers_CorrectionReplacesTheRows()
         Using form As BA01Form = OpenFuriden()
             FillRow(form, 0, "100", "1000", "400", "1000", "一件目")
