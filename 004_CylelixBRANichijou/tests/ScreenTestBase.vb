@@ -158,8 +158,8 @@ Public MustInherit Class ScreenTestBase
 
     ''' <summary>科目に補助科目を置く（科目の行を写し、科目は補助科目ありになる。AB03 で作ったときと同じ行）</summary>
     Protected Shared Sub AddSubAccount(kmkCd As String, hjKmkCd As String, name As String)
-        Execute("INSERT INTO T002_knjkmk (kmk_main_cd, kmk_sub_cd, kmk_cd, hj_kmk_cd, kmk_mei, kurors_flg, siz_flg, rbyo_flg, inshk_flg, knchk_flg, srvc_flg, unso_flg, nogy_flg, fdsnchnti_flg, othe_flg, hj_kbn, shhz_kbn, hj_kmk_umu_kbn, sishksn_date) " &
-                "SELECT kmk_main_cd, kmk_sub_cd, kmk_cd, @p1, @p2, kurors_flg, siz_flg, rbyo_flg, inshk_flg, knchk_flg, srvc_flg, unso_flg, nogy_flg, fdsnchnti_flg, othe_flg, hj_kbn, shhz_kbn, 2, sishksn_date FROM T002_knjkmk WHERE kmk_cd = @p0 AND hj_kmk_cd = '   '", kmkCd, hjKmkCd, name)
+        Execute("INSERT INTO T002_knjkmk (kmk_main_cd, kmk_sub_cd, kmk_cd, hj_kmk_cd, kmk_mei, kurors_flg, siz_flg, rbyo_flg, inshk_flg, knchk_flg, srvc_flg, unso_flg, nogy_flg, fdsnchnti_flg, othe_flg, hj_kbn, shhz_kbn, knikz_flg, hj_kmk_umu_kbn, sishksn_date) " &
+                "SELECT kmk_main_cd, kmk_sub_cd, kmk_cd, @p1, @p2, kurors_flg, siz_flg, rbyo_flg, inshk_flg, knchk_flg, srvc_flg, unso_flg, nogy_flg, fdsnchnti_flg, othe_flg, hj_kbn, shhz_kbn, knikz_flg, 2, sishksn_date FROM T002_knjkmk WHERE kmk_cd = @p0 AND hj_kmk_cd = '   '", kmkCd, hjKmkCd, name)
         Execute("UPDATE T002_knjkmk SET hj_kmk_umu_kbn = 1 WHERE kmk_cd = @p0 AND hj_kmk_cd = '   '", kmkCd)
     End Sub
 

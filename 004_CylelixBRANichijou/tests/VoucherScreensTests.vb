@@ -157,13 +157,23 @@ Public Class VoucherScreensTests
     Public Sub TemplateWithTaxCategoriesIsTakenThroughTheTemplateLookup()
         '消費税を扱う（本年 対応する、一般課税）
         Execute("UPDATE T000_khnjh SET tndshhiz_flg = 1, tndshhiz_kbn = 1")
+        '補助科目のある事例（102 普通預金－001 みずほ銀行）は補助科目名を表示する
+        AddSubAccount("102", "001", "みずほ銀行")
+        Execute("INSERT INTO T003_swkjr(swk_kbn, swkjr_no, swkjr_sub_no, kwd_mei, fkg_kbn, krkt_kmk_cd, krkt_hj_kmk_cd, krkt_z_kbn, kskt_kmk_cd, kskt_hj_kmk_cd, kskt_z_kbn, tky_mei, sishksn_date) " &
+                "VALUES (1, 90, 1, 'みずほ預入', 1, '102', '001', 8, '100', '   ', 8, '預入', '2019-10-01')")
+        Dim keyword As String = "みずほ預入"
+        _onForm = Sub(f)
+                      Ctl(Of Control)(f, "TxtKwdMei").Text = keyword
+                      Click(f, "BtnSearch")
+                      Dim enter As BRAButton = Ctl(Of BRAButton)(f, "BtnEnter")
+                      enter.PerformClick(enter, EventArgs.Empty)
+                  End Sub
         Using form As BA01Form = OpenFuriden()
-            _onForm = Sub(f)
-                          Ctl(Of Control)(f, "TxtKwdMei").Text = "現金仕入"
-                          Click(f, "BtnSearch")
-                          Dim enter As BRAButton = Ctl(Of BRAButton)(f, "BtnEnter")
-                          enter.PerformClick(enter, EventArgs.Empty)
-                      End Sub
+            Click(form, "BtnJireiSansho")
+            Assert.Equal("みずほ銀行", CStr(Grid(form).Rows(0).Cells("LbcKarikatahojokamokuName").Value))
+        End Using
+        keyword = "現金仕入"
+        Using form As BA01Form = OpenFuriden()
             Click(form, "BtnJireiSansho")
             Assert.Empty(_shown)
             Dim row As Row = Grid(form).Rows(0)

@@ -69,7 +69,7 @@ Partial Public Class BA01Form
             ElseIf kashikataHojoCode.Length = 3 Then
                 TblFrkeDnpyNyryList.EndEdit()
                 DirectCast(TblFrkeDnpyNyryList.Rows(rowIndex), GrapeCity.Win.MultiRow.Section).Cells("TbcKashikatahojokamokuCode").Value = kashikataHojoCode
-                DirectCast(TblFrkeDnpyNyryList.Rows(rowIndex), GrapeCity.Win.MultiRow.Section).Cells("LbcKashikatahojokamokuName").Value = knjmsbt(0).Kmk_mei
+                DirectCast(TblFrkeDnpyNyryList.Rows(rowIndex), GrapeCity.Win.MultiRow.Section).Cells("LbcKashikatahojokamokuName").Value = knjmsbt.Where(Function(k) NXStringUtil.Trim(ConverNullToEmpty(k.Hj_kmk_cd)) = kashikataHojoCode).Select(Function(k) k.Kmk_mei).FirstOrDefault()
                 _needClear = False
                 TblFrkeDnpyNyryList.BeginEdit(False)
             Else
@@ -129,7 +129,7 @@ Partial Public Class BA01Form
             ElseIf karikataHojoCode.Length = 3 Then
                 TblFrkeDnpyNyryList.EndEdit()
                 DirectCast(TblFrkeDnpyNyryList.Rows(rowIndex), GrapeCity.Win.MultiRow.Section).Cells("TbcKarikatahojokamokuCode").Value = karikataHojoCode
-                DirectCast(TblFrkeDnpyNyryList.Rows(rowIndex), GrapeCity.Win.MultiRow.Section).Cells("LbcKarikatahojokamokuName").Value = knjmsbt(0).Kmk_mei
+                DirectCast(TblFrkeDnpyNyryList.Rows(rowIndex), GrapeCity.Win.MultiRow.Section).Cells("LbcKarikatahojokamokuName").Value = knjmsbt.Where(Function(k) NXStringUtil.Trim(ConverNullToEmpty(k.Hj_kmk_cd)) = karikataHojoCode).Select(Function(k) k.Kmk_mei).FirstOrDefault()
                 _needClear = False
                 TblFrkeDnpyNyryList.BeginEdit(False)
             Else
