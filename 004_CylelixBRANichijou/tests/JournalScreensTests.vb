@@ -108,6 +108,16 @@ Public Class JournalScreensTests
         Using form As BB01Form = OpenJournal()
             _onForm = Sub(f) Click(f, "BtnPrint")
             Click(form, "BtnF1")
+            '補助科目コードを入力すると補助科目名（科目名の普通預金ではない）を表示する
+            Pick(form, 1, "CmcKrktKmkCd", "102")
+            Current(form, 1, "TbcKrktHjKmkCd")
+            Dim grid As GcMultiRow = Ctl(Of GcMultiRow)(form, "TblSwkList")
+            grid.BeginEdit(False)
+            grid.EditingControl.Text = ""
+            For Each digit As Char In "001"
+                grid.EditingControl.Text &= digit
+            Next
+            Assert.Equal("みずほ銀行", CStr(grid.Rows(1).Cells("LbcKrktHjKmkMei").Value))
         End Using
         Dim reports As String() = Directory.GetFiles(Path.Combine(_dir, "report"))
         Assert.NotEmpty(reports)

@@ -424,8 +424,7 @@ Partial Public Class BB01Form
                 '補助科目マスタにヒットした場合のみ補助科目名表示
                 TblSwkList.EndEdit()
                 TblSwkList.Rows(rowIndex).Cells("TbcKrktHjKmkCd").Value = txtKrktHjKmkCd '補助科目コードを設定
-                ' The name shown is Kmk_mei of the first master row that has this account code.
-                TblSwkList.Rows(rowIndex).Cells("LbcKrktHjKmkMei").Value = listKrktKmk(0).Kmk_mei '補助科目名を設定
+                TblSwkList.Rows(rowIndex).Cells("LbcKrktHjKmkMei").Value = If(listKrktHjKmkCd.Count > 0, listKrktHjKmkCd(0).Kmk_mei, "") '補助科目名を設定
                 _needClear = False
                 TblSwkList.BeginEdit(False)
                 Exit Sub
@@ -497,9 +496,7 @@ Partial Public Class BB01Form
                 '補助科目マスタにヒットした場合のみ補助科目名表示
                 TblSwkList.EndEdit()
                 TblSwkList.Rows(rowIndex).Cells("TbcKsktHjKmkCd").Value = txtKsktHjKmkCd    '補助科目コードを設定
-                ' The name shown is Kmk_mei of the first master row that has this credit account
-                ' code.
-                TblSwkList.Rows(rowIndex).Cells("LbcKsktHjKmkMei").Value = listKsktKmk(0).Kmk_mei  '補助科目名を設定
+                TblSwkList.Rows(rowIndex).Cells("LbcKsktHjKmkMei").Value = If(listKsktHjKmkCd.Count > 0, listKsktHjKmkCd(0).Kmk_mei, "")  '補助科目名を設定
                 _needClear = False
                 TblSwkList.BeginEdit(False)
                 Exit Sub
