@@ -144,4 +144,20 @@ Public Class FrameworkTests
             Assert.NotNull(BRASession.GetAttribute("NCJ.IF_CdTbl"))
         End Using
     End Sub
+
+    <Fact>
+    Public Sub ScreensOfTheMenuLieInsideItsArea()
+        CreateDataFile("山田太郎", "2020")
+        ' メニュー入力の質問欄（表示時に中央へ置く）、振替伝票入力の Esc（閉じる）は、メニューの領域の内（右半分まで）にある
+        For Each item As String() In {New String() {"BtnBI02", "PnlMenu"}, New String() {"BtnBA01", "BtnClose"}}
+            Using menu As New HA01Form()
+                Drive(Sub() menu.Show())
+                Click(menu, item(0))
+                Dim area As MdiClient = menu.Controls.OfType(Of MdiClient)().Single()
+                Dim screen As Form = menu.MdiChildren.Single()
+                Dim shown As System.Drawing.Rectangle = area.RectangleToClient(screen.RectangleToScreen(Ctl(Of Control)(screen, item(1)).Bounds))
+                Assert.True(area.ClientRectangle.Contains(shown) AndAlso shown.Right > area.ClientSize.Width \ 2, item(1) & shown.ToString())
+            End Using
+        Next
+    End Sub
 End Class

@@ -503,6 +503,8 @@ Public Class HA01Form
             If frm Is Nothing Then
                 Return
             End If
+            ' 子画面はメニューを隠した領域に開く（画面は表示時の大きさで配置を決める）
+            PnlMenu.Visible = False
             frm.MdiParent = Me
             frm.WindowState = FormWindowState.Maximized
             frm.Show()

@@ -109,6 +109,23 @@ Namespace Global.Cylelix.BRA.Common.Player.BaseForm
         End Sub
 
         ''' <summary>
+        ''' 親の変更（MDI 子画面になった場合、拡大した画面が MDI の領域に収まらなければ収まる倍率に縮める）
+        ''' </summary>
+        ''' <remarks>自動スケーリングは画面を作るとき（MDI 親を持つ前）に行われ、作業領域までしか抑えられない。</remarks>
+        Protected Overrides Sub OnParentChanged(e As EventArgs)
+            MyBase.OnParentChanged(e)
+            If Me.Parent Is Nothing OrElse Not Me.IsMdiChild Then
+                Return
+            End If
+            Dim area As Size = Me.Parent.ClientSize
+            Dim fit As Single = CSng(Math.Min(area.Width / Me.ClientSize.Width, area.Height / Me.ClientSize.Height))
+            If fit < 1.0F AndAlso _scaledControls.Count > 0 Then
+                _scaledControls.Clear()
+                Me.Scale(New SizeF(fit, fit))
+            End If
+        End Sub
+
+        ''' <summary>
         ''' 子コントロールは ScaleControl で拡大する
         ''' </summary>
         Protected Overrides ReadOnly Property ScaleChildren As Boolean
