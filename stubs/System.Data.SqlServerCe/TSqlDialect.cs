@@ -402,22 +402,27 @@ namespace System.Data.SqlServerCe
 
         /// <summary>
         /// Triggers that pad each NCHAR(n) / CHAR(n) column (name, type) of the table with blanks to n after every
-        /// INSERT and UPDATE, as SQL Server keeps fixed-width text ('' is kept as n blanks); "" when it has none.
+        /// INSERT and every UPDATE of such a column, as SQL Server keeps fixed-width text ('' is kept as n blanks);
+        /// "" when it has none.
         /// </summary>
         internal static string PadTriggers(string table, IEnumerable<KeyValuePair<string, string>> columns)
         {
+            var names = new List<string>();
             var set = new List<string>();
             foreach (var c in columns)
             {
                 string[] type = c.Value.Split('(', ')');
                 string name = type[0].Trim().ToUpperInvariant();
                 if ((name == "NCHAR" || name == "CHAR") && type.Length > 1 && int.TryParse(type[1], out int n))
+                {
+                    names.Add("[" + c.Key + "]");
                     set.Add("[" + c.Key + "] = substr([" + c.Key + "] || '" + new string(' ', n) + "', 1, max(" + n + ", length([" + c.Key + "])))");
+                }
             }
             if (set.Count == 0) return "";
             string pad = " BEGIN UPDATE [" + table + "] SET " + string.Join(", ", set) + " WHERE rowid = NEW.rowid; END";
             return "CREATE TRIGGER [" + table + "_ce_pad] AFTER INSERT ON [" + table + "]" + pad
-                + "; CREATE TRIGGER [" + table + "_ce_repad] AFTER UPDATE ON [" + table + "]" + pad;
+                + "; CREATE TRIGGER [" + table + "_ce_repad] AFTER UPDATE OF " + string.Join(", ", names) + " ON [" + table + "]" + pad;
         }
 
         /// <summary>
