@@ -37,6 +37,7 @@ namespace Bra.Client.App.StartMenu.Forms
             set
             {
                 this.separatorChar = value;
+                this.separator = new string(value, 1);
             }
         }
 
@@ -76,6 +77,7 @@ namespace Bra.Client.App.StartMenu.Forms
 
         /// <summary>
         /// MaxLength and the separator string are taken from the field values at construction.
+        /// The separator string is updated whenever SeparatorChar is set.
         /// </summary>
         public LicenseKeyTextBox()
             : base()
