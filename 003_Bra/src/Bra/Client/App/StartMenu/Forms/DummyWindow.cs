@@ -16,17 +16,17 @@ namespace Bra.Client.App.StartMenu.Forms
 		public DummyWindow(Int32 x, Int32 y)
 		{
 			// Width and height are zero so the window occupies no area.
-			CreateParams a = new CreateParams();
-			a.ExStyle = 0x80;
-			a.Style = unchecked((int)0x80080008);
-			a.X = x;
-			a.Y = y;
-			a.Height = 0;
-			a.Width = 0;
-			a.Height = 0;
+			CreateParams cp = new CreateParams();
+			cp.ExStyle = 0x80;
+			cp.Style = unchecked((int)0x80080008);
+			cp.X = x;
+			cp.Y = y;
+			cp.Height = 0;
+			cp.Width = 0;
+			cp.Height = 0;
 
 			// The handle is created first because ShowWindow below reads this.Handle.
-			CreateHandle(a);
+			CreateHandle(cp);
 			ShowWindow(this.Handle, 4);
 		}
 
