@@ -112,9 +112,9 @@ namespace Bra.Client.App.StartMenu
     /// </summary>
     public static bool StartSupportTool(IntPtr windowHandle)
     {
-      var psi = Path.Combine(AppDataModel.Instance.ProgramFolder, "nrs.exe");
+      var fileName = Path.Combine(AppDataModel.Instance.ProgramFolder, "nrs.exe");
       var shell = new TccomShellExecute(windowHandle);
-      return shell.ExecuteWithMonitor(psi);
+      return shell.ExecuteWithMonitor(fileName);
     }
 
     public static bool StartLauncher(IntPtr windowHandle, bool withPatameter = true)
