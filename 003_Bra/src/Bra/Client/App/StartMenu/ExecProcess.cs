@@ -112,19 +112,19 @@ namespace Bra.Client.App.StartMenu
     /// </summary>
     public static bool StartSupportTool(IntPtr windowHandle)
     {
-      var fileName = Path.Combine(AppDataModel.Instance.ProgramFolder, "nrs.exe");
+      var fileName = Path.Combine(AppDataModel.Instance.ProgramFolder, SupportTool.FileName);
       var shell = new TccomShellExecute(windowHandle);
       return shell.ExecuteWithMonitor(fileName);
     }
 
     public static bool StartLauncher(IntPtr windowHandle, bool withPatameter = true)
     {
-      var checkFileName = Path.Combine(AppDataModel.Instance.ProgramFolder, "BRALaunch.exe");
+      var checkFileName = Path.Combine(AppDataModel.Instance.ProgramFolder, BraLaunch.FileName);
 
       ProcessStartInfo psi = null;
       // By default the launcher gets "/Launch". Passing false starts it with no arguments.
       if (withPatameter)
-        psi = new ProcessStartInfo(checkFileName, "/Launch");
+        psi = new ProcessStartInfo(checkFileName, BraLaunch.Parameter);
       else
         psi = new ProcessStartInfo(checkFileName);
 

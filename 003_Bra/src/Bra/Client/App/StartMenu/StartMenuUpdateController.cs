@@ -73,7 +73,7 @@ namespace Bra.Client.App.StartMenu
                 DownloadFileInfo downloadFile = new DownloadFileInfo();
                 downloadFile.ServerFilePath = string.Format(@"{0}\{1}\{2}",
                                                             // program subfolder
-                                                            "StartMenu",
+                                                            DownloadServer.StartMenuFolderName,
                                                             version, setupProgramFile);
                 downloadFile.LocalFilePath = Path.Combine(SetupUtility.GetTempDirectory(),
                                                           setupProgramFile);
@@ -157,8 +157,8 @@ namespace Bra.Client.App.StartMenu
             programFile = string.Empty;
 
             // Version.xml取得
-            string tempVersionFile = Path.Combine(SetupUtility.GetTempDirectory(), "Version.xml");
-            string serverVersionFile = string.Format(@"{0}\{1}", "StartMenu", "Version.xml");
+            string tempVersionFile = Path.Combine(SetupUtility.GetTempDirectory(), DownloadServer.StartMenuVersionFileName);
+            string serverVersionFile = string.Format(@"{0}\{1}", DownloadServer.StartMenuFolderName, DownloadServer.StartMenuVersionFileName);
             this.manager.DownloadFile(serverVersionFile, tempVersionFile, TcfdlOverWriteType.Always);
 
             // VersionInfoファイルから値読み込み
