@@ -65,8 +65,8 @@ namespace Bra.Client.App.StartMenu
         /// <returns>テンポラリサブフォルダのパス</returns>
         public static string GetTempSubDirectory(string prefix = null)
         {
-            string reguler = String.Format("{0}{1:X4}{2:X8}", prefix ?? String.Empty, Process.GetCurrentProcess().Id, Environment.TickCount);
-            string path = Path.Combine(GetTempDirectory(), reguler);
+            string subDirectoryName = String.Format("{0}{1:X4}{2:X8}", prefix ?? String.Empty, Process.GetCurrentProcess().Id, Environment.TickCount);
+            string path = Path.Combine(GetTempDirectory(), subDirectoryName);
             Directory.CreateDirectory(path);
 
             return path;
