@@ -36,16 +36,11 @@ namespace BRALaunch
                 string userfilepath;
                 string conf_path_2014;
                 string conf_path_2015;
-                string userfile2014;
-                string userfile2015;
 
                 // 前バージョンにあわせる
                 userfilepath = Path.Combine( Environment.GetFolderPath( Environment.SpecialFolder.Personal ),  BRACONF);
-                userfile2014 = Path.Combine( userfilepath ,  CONFFILE2014 );
-                userfile2015 = Path.Combine( userfilepath ,  CONFFILE2015 );
-
-                conf_path_2014 = userfile2014;
-                conf_path_2015 = userfile2015;
+                conf_path_2014 = Path.Combine( userfilepath ,  CONFFILE2014 );
+                conf_path_2015 = Path.Combine( userfilepath ,  CONFFILE2015 );
 
                 // Nothing is read or changed unless both yearly files exist.
                 if( File.Exists( conf_path_2014 ) && File.Exists( conf_path_2015 ) )
