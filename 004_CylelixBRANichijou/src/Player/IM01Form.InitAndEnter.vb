@@ -171,20 +171,20 @@ Partial Public Class IM01Form
 
                 ' Takes the first name with a matching code. The label is blank when the code is
                 ' not in _kmkList.
-                Dim kamokuMei_countryside() As String = _kmkList.Where(Function(m) m.Kmk_cd = krktKmkCd) _
+                Dim kamokuMei_krkt() As String = _kmkList.Where(Function(m) m.Kmk_cd = krktKmkCd) _
                                                                 .Select(Function(m) m.Kmk_nm).ToArray()
-                If (kamokuMei_countryside.Length <> 0) Then
-                    row.Cells("LbcKrktKmkMei").Value = kamokuMei_countryside(0)
+                If (kamokuMei_krkt.Length <> 0) Then
+                    row.Cells("LbcKrktKmkMei").Value = kamokuMei_krkt(0)
                 Else
                     row.Cells("LbcKrktKmkMei").Value = ""
                 End If
 
                 row.Cells("CmcKsktKmkCd").Value = ksktKmkCd
 
-                Dim kamokuMei_countryside2() As String = _kmkList.Where(Function(m) m.Kmk_cd = ksktKmkCd) _
+                Dim kamokuMei_kskt() As String = _kmkList.Where(Function(m) m.Kmk_cd = ksktKmkCd) _
                                                                 .Select(Function(m) m.Kmk_nm).ToArray()
-                If (kamokuMei_countryside2.Length <> 0) Then
-                    row.Cells("LbcKsktKmkMei").Value = kamokuMei_countryside2(0)
+                If (kamokuMei_kskt.Length <> 0) Then
+                    row.Cells("LbcKsktKmkMei").Value = kamokuMei_kskt(0)
                 Else
                     row.Cells("LbcKsktKmkMei").Value = ""
                 End If
