@@ -196,11 +196,11 @@ Partial Public Class AA01Form
 
                 ' When _swkList is Nothing the list is empty, so only the two totals above decide.
                 ' _knjkmkList has no such fallback and must be non-null here.
-                Dim swkLstContainsWelfareSvc As List(Of T001_swk)
+                Dim swkLstContainsSpcBunrui As List(Of T001_swk)
                 If Me._swkList IsNot Nothing Then
                     ' A journal entry with several matching lines appears once per line. Only
                     ' Count > 0 is used, so the duplicates do not change the outcome.
-                    swkLstContainsWelfareSvc = (From joinRow In (From swk As T001_swk In Me._swkList
+                    swkLstContainsSpcBunrui = (From joinRow In (From swk As T001_swk In Me._swkList
                                                                  From knjkmk As T002_knjkmk In swk.ListKanjyoumkst
                                                                 ) Where (String.Equals(joinRow.knjkmk.GetFieldValue("FldSpcBunruiCd"), SpcBunruiCd_Chinryousen_Waribiki_ShiharaiNushi) Or
                                                                          String.Equals(joinRow.knjkmk.GetFieldValue("FldSpcBunruiCd"), SpcBunruiCd_Sonota_ShiharaiNushi) Or
@@ -208,14 +208,14 @@ Partial Public Class AA01Form
                                                                          String.Equals(joinRow.knjkmk.GetFieldValue("FldSpcBunruiCd"), SpcBunruiCd_Sonota_Uke)) And
                                                                          (joinRow.knjkmk.GetFieldValue("FldTni") <= 3)).Select(Function(joinRow) joinRow.swk).ToList()
                 Else
-                    swkLstContainsWelfareSvc = New List(Of T001_swk)
+                    swkLstContainsSpcBunrui = New List(Of T001_swk)
                 End If
 
                 ' Any one of three things blocks the switch: a journal entry that carries a
                 ' matching line, a positive TaisyakuGk total on the paying-side codes, or a
                 ' positive ShrGk total on the receiving-side codes. Only lines with FldTni of 3 or
                 ' less are counted.
-                If swkLstContainsWelfareSvc.Count > 0 OrElse
+                If swkLstContainsSpcBunrui.Count > 0 OrElse
                         FudousanShotokuGaku_ShiharaiNushi > 0 OrElse
                             FudousanShotokuGaku_Uke > 0 Then
 
@@ -273,18 +273,18 @@ Partial Public Class AA01Form
                                            Where (String.Equals(knjkmk.GetFieldValue("FldSpcBunruiCd"), SpcBunruiCd_Nougyoushotoku_Uke)) And
                                                  (knjkmk.GetFieldValue("FldTni") <= 3)).Sum(Function(knjkmk As T002_knjkmk) knjkmk.ShrGk)
 
-                Dim swkLstContainsWelfareSvc As List(Of T001_swk)
+                Dim swkLstContainsSpcBunrui As List(Of T001_swk)
                 If Me._swkList IsNot Nothing Then
-                    swkLstContainsWelfareSvc = (From joinRow In (From swk As T001_swk In Me._swkList
+                    swkLstContainsSpcBunrui = (From joinRow In (From swk As T001_swk In Me._swkList
                                                                  From knjkmk As T002_knjkmk In swk.ListKanjyoumkst
                                                                 ) Where (String.Equals(joinRow.knjkmk.GetFieldValue("FldSpcBunruiCd"), SpcBunruiCd_Nougyoushotoku_ShiharaiNushi) Or
                                                                          String.Equals(joinRow.knjkmk.GetFieldValue("FldSpcBunruiCd"), SpcBunruiCd_Nougyoushotoku_Uke)) And
                                                                          (joinRow.knjkmk.GetFieldValue("FldTni") <= 3)).Select(Function(joinRow) joinRow.swk).ToList()
                 Else
-                    swkLstContainsWelfareSvc = New List(Of T001_swk)
+                    swkLstContainsSpcBunrui = New List(Of T001_swk)
                 End If
 
-                If swkLstContainsWelfareSvc.Count > 0 OrElse
+                If swkLstContainsSpcBunrui.Count > 0 OrElse
                         FudousanShotokuGaku_ShiharaiNushi > 0 OrElse
                             FudousanShotokuGaku_Uke > 0 Then
 
@@ -349,18 +349,18 @@ Partial Public Class AA01Form
                                            Where (String.Equals(knjkmk.GetFieldValue("FldSpcBunruiCd"), SpcBunruiCd_Nougyoushotoku_Uke)) And
                                                  (knjkmk.GetFieldValue("FldTni") <= 3)).Sum(Function(knjkmk As T002_knjkmk) knjkmk.ShrGk)
 
-                Dim swkLstContainsWelfareSvc As List(Of T001_swk)
+                Dim swkLstContainsSpcBunrui As List(Of T001_swk)
                 If Me._swkList IsNot Nothing Then
-                    swkLstContainsWelfareSvc = (From joinRow In (From swk As T001_swk In Me._swkList
+                    swkLstContainsSpcBunrui = (From joinRow In (From swk As T001_swk In Me._swkList
                                                                  From knjkmk As T002_knjkmk In swk.ListKanjyoumkst
                                                                 ) Where (String.Equals(joinRow.knjkmk.GetFieldValue("FldSpcBunruiCd"), SpcBunruiCd_Nougyoushotoku_ShiharaiNushi) Or
                                                                          String.Equals(joinRow.knjkmk.GetFieldValue("FldSpcBunruiCd"), SpcBunruiCd_Nougyoushotoku_Uke)) And
                                                                          (joinRow.knjkmk.GetFieldValue("FldTni") <= 3)).Select(Function(joinRow) joinRow.swk).ToList()
                 Else
-                    swkLstContainsWelfareSvc = New List(Of T001_swk)
+                    swkLstContainsSpcBunrui = New List(Of T001_swk)
                 End If
 
-                If swkLstContainsWelfareSvc.Count > 0 OrElse
+                If swkLstContainsSpcBunrui.Count > 0 OrElse
                         FudousanShotokuGaku_ShiharaiNushi > 0 OrElse
                             FudousanShotokuGaku_Uke > 0 Then
 
