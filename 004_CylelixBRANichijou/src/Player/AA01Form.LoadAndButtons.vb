@@ -184,7 +184,7 @@ Namespace Player
                 ' as 会計. When Data_kbn is 2, it edits it as 公益. Everything else, including a
                 ' missing table, falls through to a new profile. Data_kbn must have a value once
                 ' the table is present.
-                If _gamenId.Equals("HA01") AndAlso _khnjhTbl IsNot Nothing AndAlso CInt(_khnjhTbl.Data_kbn.Value).Equals(1) Then
+                If _gamenId.Equals("HA01") AndAlso _khnjhTbl IsNot Nothing AndAlso _khnjhTbl.Data_kbn.Value.Equals(NCJConst.NCJ_DATA_KBN_KAIKEI) Then
                     '会計
                     _sinnkiFlg = False
 
@@ -219,7 +219,7 @@ Namespace Player
 
                     SetUpdateKaikei()
 
-                ElseIf _gamenId.Equals("HA01") AndAlso _khnjhTbl IsNot Nothing AndAlso CInt(_khnjhTbl.Data_kbn.Value).Equals(2) Then
+                ElseIf _gamenId.Equals("HA01") AndAlso _khnjhTbl IsNot Nothing AndAlso _khnjhTbl.Data_kbn.Value.Equals(NCJConst.NCJ_DATA_KBN_KESAN) Then
                     '公益
                     _sinnkiFlg = False
 

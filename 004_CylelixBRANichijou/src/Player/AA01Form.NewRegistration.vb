@@ -226,7 +226,7 @@ Namespace Player
                         endTime = DateTime.Parse(flgEnd)                                                '会計期間終了
                         _khnjhTbl.Kaikkknend_date = endTime
 
-                        _khnjhTbl.Data_kbn = 1                                                          'データ区分
+                        _khnjhTbl.Data_kbn = NCJConst.NCJ_DATA_KBN_KAIKEI                               'データ区分
                         _khnjhTbl.Kaik_nend = CInt(TxtKaikNend.Text)                                    '会計年度
                         _khnjhTbl.Sishksnusr_mei = UserInfo.UserId                                      '資潮更新者名
                         ' Only this edition gets the release start date, set to the same 1 January
