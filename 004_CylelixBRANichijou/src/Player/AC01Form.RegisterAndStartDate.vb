@@ -60,7 +60,7 @@ Partial Public Class AC01Form
                 zenki_kaiszndk_kngk = New T002_knjkmk
 
                 ''繰越データ登録用
-                If alt_kmk(i).Fsk_kbn = 1 Then
+                If alt_kmk(i).Fsk_kbn = C_FSK_KBN_KARIKATA Then
 
                     ' Only an empty string counts as zero here.
                     If Object.Equals(TblKshznList.Rows(i).Cells("TbcZanko").Value, "") Then
@@ -71,7 +71,7 @@ Partial Public Class AC01Form
                         zenki_kaiszndk_kngk.Krkt_kaiszndk_kngk = CDec(CType(TblKshznList.Rows(i).Cells("TbcZanko").Value, String).Replace(",", ""))
                     End If
                 Else
-                    If alt_kmk(i).Fsk_kbn = 2 Then
+                    If alt_kmk(i).Fsk_kbn = C_FSK_KBN_KASHIKATA Then
                         If Object.Equals(TblKshznList.Rows(i).Cells("TbcZanko").Value, "") Then
                             zenki_kaiszndk_kngk.Kskt_kaiszndk_kngk = 0
                         Else
@@ -84,7 +84,7 @@ Partial Public Class AC01Form
             For i = 0 To TblKshznList.Rows.Count - 1
                 '開始時点データ登録用
                 If alt_kmk(i).Hj_kmk_umu_kbn = 2 Or alt_kmk(i).Hj_kmk_umu_kbn = 3 Then
-                    If alt_kmk(i).Fsk_kbn = 1 Then
+                    If alt_kmk(i).Fsk_kbn = C_FSK_KBN_KARIKATA Then
                         ' Only rows whose entered amount differs from the value at the same index
                         ' in _tagInfoSave are sent. _tagInfoSave must therefore hold one value per
                         ' grid row, in row order.
@@ -131,7 +131,7 @@ Partial Public Class AC01Form
                             upBefor_alt_kmk.Add(bf_kmk)
                         End If
                     Else
-                        If alt_kmk(i).Fsk_kbn = 2 Then
+                        If alt_kmk(i).Fsk_kbn = C_FSK_KBN_KASHIKATA Then
                             If _tagInfoSave(i) <> kskt_zndk_kngk_List(i).Kskt_kaiszndk_kngk Then
                                 '変更後の開始時点データ作成
                                 bf_kmk = New T002_knjkmk
