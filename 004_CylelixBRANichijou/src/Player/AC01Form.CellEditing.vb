@@ -163,7 +163,7 @@ Partial Public Class AC01Form
                 _selectedStr = textBoxEditingControl.SelectedText
                 _selectionStartPos = textBoxEditingControl.SelectionStart
 
-                _motoStr = CType(textBoxEditingControl, TextBox).Text.ToString()
+                _motoStr = textBoxEditingControl.Text
 
                 _checkResult = NichijouCommon.IsCanInput(
                             cCell.Name,

@@ -325,7 +325,7 @@ Partial Public Class AC01Form
     Private Sub TxtKasTs_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TxtKasTs.Leave
 
         '月入力可制御
-        TxtKasTs.Text = DateTimeCommon.CovertMonth(TxtKasTs.Text.ToString())
+        TxtKasTs.Text = DateTimeCommon.CovertMonth(TxtKasTs.Text)
         ' callUpdateViewTs runs only while the flag is True. Lowering the flag during the call
         ' stops a nested Leave from calling it again. The Text assignment above can raise
         ' TextChanged first.
@@ -424,7 +424,7 @@ Partial Public Class AC01Form
     Private Sub TxtKasHi_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TxtKasHi.Leave
 
         '日入力可制御
-        TxtKasHi.Text = DateTimeCommon.CovertDay(TxtKasHi.Text.ToString())
+        TxtKasHi.Text = DateTimeCommon.CovertDay(TxtKasHi.Text)
         ' This is the same guard as for the month box, applied to callUpdateViewHi.
         If _TxtKasHi_Leave_flag Then
             _TxtKasHi_Leave_flag = False
