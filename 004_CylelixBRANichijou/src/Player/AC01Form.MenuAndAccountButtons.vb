@@ -194,7 +194,7 @@ Namespace Player
         ''' <param name="sender"></param>
         ''' <param name="e"></param>
         ''' <remarks></remarks>
-        Private Sub CmbKmkKbn_SelectedIndexChanged(sender As Object, e As EventArgs) Handles CmbKmkKbn.SelectionChangeCommitted
+        Private Sub CmbKmkKbn_SelectionChangeCommitted(sender As Object, e As EventArgs) Handles CmbKmkKbn.SelectionChangeCommitted
             ' メソッド名取得
             Dim mName As String = MethodBase.GetCurrentMethod().Name
             ' This is wired to SelectionChangeCommitted, so only a user's choice runs it; setting
