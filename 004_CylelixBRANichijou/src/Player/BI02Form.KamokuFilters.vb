@@ -11,15 +11,15 @@ Namespace Player
 
 
 #Region "プロパティ"
-        Partial Friend Class fa
-            Public cqf As String
+        Partial Friend Class HojoAriKamokuSelector
+            Public KmkCd As String
             ''' <summary>【補助科目コード】が設定されている【科目コード】を返します。</summary>
             Public Function IsHojoAriKamoku(ByVal k As T002_knjkmk) As Boolean
                 ' Only the exact three-space value counts as unset. A record must have main, sub
-                ' and subsidiary codes all set before its account code is compared with cqf.
+                ' and subsidiary codes all set before its account code is compared with KmkCd.
                 If (k.Kmk_main_cd = "   ") OrElse (k.Kmk_sub_cd = "   ") OrElse (k.Hj_kmk_cd = "   ") Then Return False
 
-                If k.Kmk_cd <> cqf Then Return False
+                If k.Kmk_cd <> KmkCd Then Return False
 
                 Return True
             End Function
@@ -29,7 +29,7 @@ Namespace Player
             Public KmkCd As String
             ''' <summary>【補助科目コード】が設定されている【科目コード】を返します。</summary>
             Public Function IsMatch(ByVal k As T002_knjkmk) As Boolean
-                ' Same rule as fa.IsHojoAriKamoku, with KmkCd in place of cqf.
+                ' Same rule as HojoAriKamokuSelector.IsHojoAriKamoku.
                 If (k.Kmk_main_cd = "   ") OrElse (k.Kmk_sub_cd = "   ") OrElse (k.Hj_kmk_cd = "   ") Then Return False
 
                 If k.Kmk_cd <> KmkCd Then Return False
