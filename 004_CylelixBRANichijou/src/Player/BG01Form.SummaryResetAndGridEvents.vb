@@ -402,7 +402,7 @@ Partial Public Class BG01Form
                     AndAlso DirectCast(TblSkjmtList.Rows(e.SectionIndex), GrapeCity.Win.MultiRow.Section).Selectable = True Then
                     ' A right click on the row header makes cell index 1 current instead of the
                     ' header cell.
-                    If DirectCast(TblSkjmtList.Template.Row.Cells(e.CellIndex), GrapeCity.Win.MultiRow.Cell).GetType() = GetType(GrapeCity.Win.MultiRow.RowHeaderCell) Then
+                    If TblSkjmtList.Template.Row.Cells(e.CellIndex).GetType() = GetType(GrapeCity.Win.MultiRow.RowHeaderCell) Then
                         TblSkjmtList.CurrentCellPosition = New CellPosition(e.Scope, e.RowIndex, 1)
                     Else
                         TblSkjmtList.CurrentCellPosition = New CellPosition(e.Scope, e.RowIndex, e.CellIndex)

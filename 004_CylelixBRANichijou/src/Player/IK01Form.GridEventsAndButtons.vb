@@ -131,7 +131,7 @@ Partial Public Class IK01Form
             End If
 
             ' A click on the row header moves the current cell to column 1 of the clicked row.
-            If CType(TblSwkjrList.Template.Row.Cells(e.CellIndex).GetType, Type) Is GetType(GrapeCity.Win.MultiRow.RowHeaderCell) Then
+            If TblSwkjrList.Template.Row.Cells(e.CellIndex).GetType Is GetType(GrapeCity.Win.MultiRow.RowHeaderCell) Then
                 TblSwkjrList.CurrentCellPosition = New GrapeCity.Win.MultiRow.CellPosition( _
                                                         e.Scope, e.RowIndex, 1)
             Else
