@@ -792,8 +792,7 @@ Partial Public Class BG01Form
     ''' Always returns False, so the early return in OnLoad is never taken.
     ''' </summary>
     Public Function IsInDesignMode() As Boolean
-        Dim result = False
-        Return result
+        Return False
     End Function
 
     ''' <summary>全ての項目の値を設定する</summary>

@@ -282,8 +282,7 @@ Partial Public Class BI02Form
 
             ' DateTime.Parse throws FormatException for an impossible combination such as month 2
             ' and day 30, and that exception reaches the caller.
-            Dim dateStr As DateTime = DateTime.Parse(String.Format("{0}/{1}/{2}", year, month, day))
-            Return dateStr
+            Return DateTime.Parse(String.Format("{0}/{1}/{2}", year, month, day))
         Catch ex As Exception
             Throw ex
         Finally
