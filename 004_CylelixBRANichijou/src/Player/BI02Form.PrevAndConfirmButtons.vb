@@ -190,7 +190,7 @@ Partial Public Class BI02Form
     '「確定」ボタンクリック(UC_日常日計登録)
     Private Sub BtnConfirmYes_Click(sender As Object, e As EventArgs) Handles BtnConfirmYes.Click
 
-        Dim iF00 As BI02Flayer
+        Dim bi02FLayer As BI02Flayer
         Dim funcNm As String = System.Reflection.MethodBase.GetCurrentMethod().Name
 
         Dim commonPLayer As New NichijouCommonPLayer
@@ -319,8 +319,8 @@ Partial Public Class BI02Form
 
             swkArray.Add(swk)
 
-            iF00 = New BI02Flayer
-            iF00.UpdateMenuInput(_knjkmkTbl, _khnjhTbl, swkArray)
+            bi02FLayer = New BI02Flayer
+            bi02FLayer.UpdateMenuInput(_knjkmkTbl, _khnjhTbl, swkArray)
 
             ' Back to the date entry step. The voucher is already saved, so a failure from here on
             ' does not undo it.

@@ -25,8 +25,8 @@ Namespace Player
             'ログ出力開始
             Dim methodName As String = System.Reflection.MethodBase.GetCurrentMethod().Name
             ' IndexOf returns -1 when the edited text is not one of the combo items. So index <>
-            ' sep means the value was picked from the list, and index = sep means it was typed.
-            Const sep As Integer = -1
+            ' notFound means the value was picked from the list, and index = notFound means it was typed.
+            Const notFound As Integer = -1
             Dim rCn As New Regex("^[A-Za-z0-9]+$")
             Dim rK As New Regex("^[\uFF61-\uFF9F].*")
             Try
@@ -49,7 +49,7 @@ Namespace Player
                 ' list position picks the master row.
                 Dim index = grCell.Items.IndexOf(grCell.EditedFormattedValue)
                 Dim kmkMst As KnjkmkMst
-                If index <> sep Then
+                If index <> notFound Then
                     kmkMst = _knjkmkMstList.Item(index)
                     TblSwkjrList.Rows(rowIndex).Cells("CmcKrktKmkCd").Value = kmkMst.KjkmkCd
                     TblSwkjrList.Rows(rowIndex).Cells("LbcKrktKmkMei").Value = kmkMst.KjkmkMei
@@ -151,13 +151,13 @@ Namespace Player
                     End If
                 End If
                 '科目コードが三個文字の場合
-                If ((logingCode.Length = 3) AndAlso (index = sep)) Then
+                If ((logingCode.Length = 3) AndAlso (index = notFound)) Then
                     TblSwkjrList.CurrentCellPosition = New CellPosition(TblSwkjrList.CurrentRow.Index, "TbcKrktHjKmkCd")
                     If TblSwkjrList.CurrentRow.Cells("TbcKrktHjKmkCd").ReadOnly Then
                         TblSwkjrList.CurrentCellPosition = New CellPosition(TblSwkjrList.CurrentRow.Index, "CmcKsktKmkCd")
                     End If
                     TblSwkjrList.BeginEdit(False)
-                ElseIf ((index <> sep)) Then
+                ElseIf ((index <> notFound)) Then
                     Dim cb As ComboBoxEditingControl
                     'MultiRowのEditingColumnはコンボボックスの場合
                     If getCurrentMultiRow.EditingControl IsNot Nothing Then
