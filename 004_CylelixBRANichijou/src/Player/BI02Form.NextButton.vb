@@ -565,8 +565,7 @@ Partial Public Class BI02Form
                 Dim commonPlayer2 As New NichijouCommonPLayer
                 ' A summary containing surrogate characters is rejected. _summary already holds
                 ' the text even when it is rejected.
-                Dim boo As Boolean = commonPlayer2.IsStringSurrogate(_summary)
-                If boo Then
+                If commonPlayer2.IsStringSurrogate(_summary) Then
                     BRAMsgBox.Show(Me, "AZM022E", New String() {})
                     Exit Sub
                 Else
