@@ -128,8 +128,8 @@ Namespace Player
                             End If
 
                             ' This runs whatever the match count, again from _titleKmk.
-                            Dim debitAccountItem = TryCast(TblSkjmtList.SelectedRows(0).Cells("CmcKsktZeiKbn").Value, DisplayItem(Of ZeikubunCode))
-                            If Not debitAccountItem.IsEmpty Then
+                            Dim ksktZeikubun = TryCast(TblSkjmtList.SelectedRows(0).Cells("CmcKsktZeiKbn").Value, DisplayItem(Of ZeikubunCode))
+                            If Not ksktZeikubun.IsEmpty Then
                                 ' 消費税区分校正(貸方)
                                 PresetZKbn(_titleKmk, TblSkjmtList.SelectedRows(0).Index, "CmcKsktZeiKbn")
                             End If
