@@ -239,7 +239,7 @@ Partial Public Class IK01Form
 
 #Region "モード変更コンボボックス"
 
-    Private Sub CmbModeHenshu_DropDownClosed(sender As Object, e As System.EventArgs) Handles CmbTrhkbr.DropDownClosed
+    Private Sub CmbTrhkbr_DropDownClosed(sender As Object, e As System.EventArgs) Handles CmbTrhkbr.DropDownClosed
         ' Every drop-down choice is undone by restoring the stored index. _Pre_CmbTrhkbr_Value
         ' must be a valid index of CmbTrhkbr.
         Me.CmbTrhkbr.SelectedIndex = _Pre_CmbTrhkbr_Value
