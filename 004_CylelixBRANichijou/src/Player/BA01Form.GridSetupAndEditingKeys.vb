@@ -46,11 +46,8 @@ Partial Public Class BA01Form
             ' keeps these values even if the date boxes change later.
             TblFrkeDnpyNyryList.ShortcutKeyManager.Register(New BA01CustomNext(Keys.Enter, TxtYear.Text, TxtMonth.Text, TxtDay.Text), Keys.Enter)
             TblFrkeDnpyNyryList.ShortcutKeyManager.Register(New BA01CustomNext(Keys.Tab, TxtYear.Text, TxtMonth.Text, TxtDay.Text), Keys.Tab)
-            ' Back (8) Or LButton (1) is 9, the value of Keys.Tab, so this registers Shift+Tab.
-            TblFrkeDnpyNyryList.ShortcutKeyManager.Register(New BA01CustomNext(Keys.Shift Or Keys.Back Or Keys.LButton, TxtYear.Text, TxtMonth.Text, TxtDay.Text), Keys.Shift Or Keys.Back Or Keys.LButton)
-            ' MButton (4) Or LButton (1) Or Back (8) is 13, the value of Keys.Enter, so this
-            ' registers Shift+Enter.
-            TblFrkeDnpyNyryList.ShortcutKeyManager.Register(New BA01CustomNext(Keys.Shift Or Keys.MButton Or Keys.LButton Or Keys.Back, TxtYear.Text, TxtMonth.Text, TxtDay.Text), Keys.Shift Or Keys.MButton Or Keys.LButton Or Keys.Back)
+            TblFrkeDnpyNyryList.ShortcutKeyManager.Register(New BA01CustomNext(Keys.Shift Or Keys.Tab, TxtYear.Text, TxtMonth.Text, TxtDay.Text), Keys.Shift Or Keys.Tab)
+            TblFrkeDnpyNyryList.ShortcutKeyManager.Register(New BA01CustomNext(Keys.Shift Or Keys.Enter, TxtYear.Text, TxtMonth.Text, TxtDay.Text), Keys.Shift Or Keys.Enter)
             TblFrkeDnpyNyryList.ShortcutKeyManager.Register(New BA01CustomNext(Keys.Shift Or Keys.Left, TxtYear.Text, TxtMonth.Text, TxtDay.Text), Keys.Shift Or Keys.Left)
             TblFrkeDnpyNyryList.ShortcutKeyManager.Register(New BA01CustomNext(Keys.Shift Or Keys.Right, TxtYear.Text, TxtMonth.Text, TxtDay.Text), Keys.Shift Or Keys.Right)
 
