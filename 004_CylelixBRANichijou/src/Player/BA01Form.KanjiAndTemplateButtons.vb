@@ -136,12 +136,12 @@ Partial Public Class BA01Form
             ' Single mode saves one entry with Fkg_kbn 1. Otherwise every row up to _lastInputRow
             ' is saved with Fkg_kbn 2.
             If _isSingle Then
-                strTekiyo = ConverNullToEmpty(CType(TblFrkeDnpyNyryList.CurrentRow, GrapeCity.Win.MultiRow.Section).Cells.Item("TbcTekiyo").Value)
+                strTekiyo = ConverNullToEmpty(TblFrkeDnpyNyryList.CurrentRow.Cells.Item("TbcTekiyo").Value)
 
                 If plo.IsStringSurrogate(strTekiyo) Then '絵文字が入っている場合
 
                     Call BRAMsgBox.Show(Me, "AZM022E")
-                    Me.TblFrkeDnpyNyryList.CurrentCellPosition = New CellPosition(CType(TblFrkeDnpyNyryList.CurrentRow, GrapeCity.Win.MultiRow.Section).Index, "TbcTekiyo")
+                    Me.TblFrkeDnpyNyryList.CurrentCellPosition = New CellPosition(TblFrkeDnpyNyryList.CurrentRow.Index, "TbcTekiyo")
                     TblFrkeDnpyNyryList.BeginEdit(False)
                     Exit Try
                 End If
@@ -153,21 +153,21 @@ Partial Public Class BA01Form
                 Dim swkjr As New Cylelix.BRA.Common.Common.T003_swkjr
                 ' When the tax class is empty, Krkt_z_kbn is left unset. CByte throws
                 ' OverflowException for an IDNumber above 255, and the Catch block reports it.
-                Dim dtKrktZeikbn As DisplayItem(Of Common.ZeikubunCode) = TryCast(CType(TblFrkeDnpyNyryList.SelectedRows.Item(0), GrapeCity.Win.MultiRow.Section).Cells.Item("CmcKarikatazeikubun").Value, DisplayItem(Of Common.ZeikubunCode))
+                Dim dtKrktZeikbn As DisplayItem(Of Common.ZeikubunCode) = TryCast(TblFrkeDnpyNyryList.SelectedRows.Item(0).Cells.Item("CmcKarikatazeikubun").Value, DisplayItem(Of Common.ZeikubunCode))
                 If Not dtKrktZeikbn.IsEmpty() Then
                     swkjr.Krkt_z_kbn = CByte(dtKrktZeikbn.Value.IDNumber)
                 End If
                 ' Account codes are taken from EditedFormattedValue, the text the combo shows.
                 ' Sub-account codes and the description are taken from Value.
-                swkjr.Krkt_kmk_cd = ConverNullToEmpty(CType(TblFrkeDnpyNyryList.SelectedRows.Item(0), GrapeCity.Win.MultiRow.Section).Cells.Item("CmcKarikataCode").EditedFormattedValue)
-                swkjr.Krkt_hj_kmk_cd = ConverNullToEmpty(CType(TblFrkeDnpyNyryList.SelectedRows.Item(0), GrapeCity.Win.MultiRow.Section).Cells.Item("TbcKarikatahojokamokuCode").Value)
-                swkjr.Tky_mei = ConverNullToEmpty(CType(TblFrkeDnpyNyryList.SelectedRows.Item(0), GrapeCity.Win.MultiRow.Section).Cells.Item("TbcTekiyo").Value)
-                Dim dtKsktZeikbn As DisplayItem(Of Common.ZeikubunCode) = TryCast(CType(TblFrkeDnpyNyryList.SelectedRows.Item(0), GrapeCity.Win.MultiRow.Section).Cells.Item("CmcKashikatazeikubun").Value, DisplayItem(Of Common.ZeikubunCode))
+                swkjr.Krkt_kmk_cd = ConverNullToEmpty(TblFrkeDnpyNyryList.SelectedRows.Item(0).Cells.Item("CmcKarikataCode").EditedFormattedValue)
+                swkjr.Krkt_hj_kmk_cd = ConverNullToEmpty(TblFrkeDnpyNyryList.SelectedRows.Item(0).Cells.Item("TbcKarikatahojokamokuCode").Value)
+                swkjr.Tky_mei = ConverNullToEmpty(TblFrkeDnpyNyryList.SelectedRows.Item(0).Cells.Item("TbcTekiyo").Value)
+                Dim dtKsktZeikbn As DisplayItem(Of Common.ZeikubunCode) = TryCast(TblFrkeDnpyNyryList.SelectedRows.Item(0).Cells.Item("CmcKashikatazeikubun").Value, DisplayItem(Of Common.ZeikubunCode))
                 If Not dtKsktZeikbn.IsEmpty() Then
                     swkjr.Kskt_z_kbn = CByte(dtKsktZeikbn.Value.IDNumber)
                 End If
-                swkjr.Kskt_kmk_cd = ConverNullToEmpty(CType(TblFrkeDnpyNyryList.SelectedRows.Item(0), GrapeCity.Win.MultiRow.Section).Cells.Item("CmcKashikataCode").EditedFormattedValue)
-                swkjr.Kskt_hj_kmk_cd = ConverNullToEmpty(CType(TblFrkeDnpyNyryList.SelectedRows.Item(0), GrapeCity.Win.MultiRow.Section).Cells.Item("TbcKashikatahojokamokuCode").Value)
+                swkjr.Kskt_kmk_cd = ConverNullToEmpty(TblFrkeDnpyNyryList.SelectedRows.Item(0).Cells.Item("CmcKashikataCode").EditedFormattedValue)
+                swkjr.Kskt_hj_kmk_cd = ConverNullToEmpty(TblFrkeDnpyNyryList.SelectedRows.Item(0).Cells.Item("TbcKashikatahojokamokuCode").Value)
                 swkjr.Fkg_kbn = CByte(1)
                 swkList.Add(swkjr)
 
@@ -176,7 +176,7 @@ Partial Public Class BA01Form
                 '全レコードの事例内容チェック
                 For i = 0 To _lastInputRow
                     '摘要
-                    strTekiyo = ConverNullToEmpty(CType(TblFrkeDnpyNyryList.Rows(i), GrapeCity.Win.MultiRow.Section).Cells.Item("TbcTekiyo").Value)
+                    strTekiyo = ConverNullToEmpty(TblFrkeDnpyNyryList.Rows(i).Cells.Item("TbcTekiyo").Value)
                     If plo.IsStringSurrogate(strTekiyo) Then '絵文字が入っている場合
 
                         ' The message shows a 1-based row number, so row index 2 is reported as
@@ -196,19 +196,19 @@ Partial Public Class BA01Form
                 Dim j As Integer
                 For j = 0 To _lastInputRow
                     Dim swkjr As New Cylelix.BRA.Common.Common.T003_swkjr
-                    Dim dtKrktZeikbn As DisplayItem(Of Common.ZeikubunCode) = TryCast(CType(TblFrkeDnpyNyryList.Rows(j), GrapeCity.Win.MultiRow.Section).Cells.Item("CmcKarikatazeikubun").Value, DisplayItem(Of Common.ZeikubunCode))
+                    Dim dtKrktZeikbn As DisplayItem(Of Common.ZeikubunCode) = TryCast(TblFrkeDnpyNyryList.Rows(j).Cells.Item("CmcKarikatazeikubun").Value, DisplayItem(Of Common.ZeikubunCode))
                     If Not dtKrktZeikbn.IsEmpty() Then
                         swkjr.Krkt_z_kbn = CByte(dtKrktZeikbn.Value.IDNumber)
                     End If
-                    swkjr.Krkt_kmk_cd = ConverNullToEmpty(CType(TblFrkeDnpyNyryList.Rows(j), GrapeCity.Win.MultiRow.Section).Cells.Item("CmcKarikataCode").EditedFormattedValue)
-                    swkjr.Krkt_hj_kmk_cd = ConverNullToEmpty(CType(TblFrkeDnpyNyryList.Rows(j), GrapeCity.Win.MultiRow.Section).Cells.Item("TbcKarikatahojokamokuCode").Value)
-                    swkjr.Tky_mei = ConverNullToEmpty(CType(TblFrkeDnpyNyryList.Rows(j), GrapeCity.Win.MultiRow.Section).Cells.Item("TbcTekiyo").Value)
-                    Dim dtKsktZeikbn As DisplayItem(Of Common.ZeikubunCode) = TryCast(CType(TblFrkeDnpyNyryList.Rows(j), GrapeCity.Win.MultiRow.Section).Cells.Item("CmcKashikatazeikubun").Value, DisplayItem(Of Common.ZeikubunCode))
+                    swkjr.Krkt_kmk_cd = ConverNullToEmpty(TblFrkeDnpyNyryList.Rows(j).Cells.Item("CmcKarikataCode").EditedFormattedValue)
+                    swkjr.Krkt_hj_kmk_cd = ConverNullToEmpty(TblFrkeDnpyNyryList.Rows(j).Cells.Item("TbcKarikatahojokamokuCode").Value)
+                    swkjr.Tky_mei = ConverNullToEmpty(TblFrkeDnpyNyryList.Rows(j).Cells.Item("TbcTekiyo").Value)
+                    Dim dtKsktZeikbn As DisplayItem(Of Common.ZeikubunCode) = TryCast(TblFrkeDnpyNyryList.Rows(j).Cells.Item("CmcKashikatazeikubun").Value, DisplayItem(Of Common.ZeikubunCode))
                     If Not dtKsktZeikbn.IsEmpty() Then
                         swkjr.Kskt_z_kbn = CByte(dtKsktZeikbn.Value.IDNumber)
                     End If
-                    swkjr.Kskt_kmk_cd = ConverNullToEmpty(CType(TblFrkeDnpyNyryList.Rows(j), GrapeCity.Win.MultiRow.Section).Cells.Item("CmcKashikataCode").EditedFormattedValue)
-                    swkjr.Kskt_hj_kmk_cd = ConverNullToEmpty(CType(TblFrkeDnpyNyryList.Rows(j), GrapeCity.Win.MultiRow.Section).Cells.Item("TbcKashikatahojokamokuCode").Value)
+                    swkjr.Kskt_kmk_cd = ConverNullToEmpty(TblFrkeDnpyNyryList.Rows(j).Cells.Item("CmcKashikataCode").EditedFormattedValue)
+                    swkjr.Kskt_hj_kmk_cd = ConverNullToEmpty(TblFrkeDnpyNyryList.Rows(j).Cells.Item("TbcKashikatahojokamokuCode").Value)
                     swkjr.Fkg_kbn = CByte(2)
                     swkList.Add(swkjr)
 
@@ -289,8 +289,8 @@ Partial Public Class BA01Form
                 ' Every cell of every row is blanked, including rows beyond the template count, so
                 ' no earlier input survives.
                 For j = 0 To TblFrkeDnpyNyryList.RowCount - 1
-                    For k = 0 To CType(TblFrkeDnpyNyryList.Rows(j), GrapeCity.Win.MultiRow.Section).Cells.Count - 1
-                        CType(TblFrkeDnpyNyryList.Rows(j), GrapeCity.Win.MultiRow.Section).Cells.Item(k).Value = ""
+                    For k = 0 To TblFrkeDnpyNyryList.Rows(j).Cells.Count - 1
+                        TblFrkeDnpyNyryList.Rows(j).Cells.Item(k).Value = ""
                     Next
                 Next
 
@@ -303,17 +303,17 @@ Partial Public Class BA01Form
 
                     ''入力された値をクリア
                     TblFrkeDnpyNyryList.EndEdit()
-                    CType(TblFrkeDnpyNyryList.Rows(idx), GrapeCity.Win.MultiRow.Section).Cells.Item("TbcKashikataKingaku").Value = ""
-                    CType(TblFrkeDnpyNyryList.Rows(idx), GrapeCity.Win.MultiRow.Section).Cells.Item("TbcKarikataKingaku").Value = ""
+                    TblFrkeDnpyNyryList.Rows(idx).Cells.Item("TbcKashikataKingaku").Value = ""
+                    TblFrkeDnpyNyryList.Rows(idx).Cells.Item("TbcKarikataKingaku").Value = ""
 
                     ''事例内容設定
-                    CType(TblFrkeDnpyNyryList.Rows(idx), GrapeCity.Win.MultiRow.Section).Cells.Item("TbcTekiyo").Value = jireishoko.Tky_mei
+                    TblFrkeDnpyNyryList.Rows(idx).Cells.Item("TbcTekiyo").Value = jireishoko.Tky_mei
                     ' Only the account codes are trimmed, which lets the value match the combo's
                     ' codes.
-                    CType(TblFrkeDnpyNyryList.Rows(idx), GrapeCity.Win.MultiRow.Section).Cells.Item("CmcKarikataCode").Value = NXStringUtil.Trim(jireishoko.Krkt_kmk_cd)
-                    CType(TblFrkeDnpyNyryList.Rows(idx), GrapeCity.Win.MultiRow.Section).Cells.Item("TbcKarikatahojokamokuCode").Value = jireishoko.Krkt_hj_kmk_cd
-                    CType(TblFrkeDnpyNyryList.Rows(idx), GrapeCity.Win.MultiRow.Section).Cells.Item("CmcKashikataCode").Value = NXStringUtil.Trim(jireishoko.Kskt_kmk_cd)
-                    CType(TblFrkeDnpyNyryList.Rows(idx), GrapeCity.Win.MultiRow.Section).Cells.Item("TbcKashikatahojokamokuCode").Value = jireishoko.Kskt_hj_kmk_cd
+                    TblFrkeDnpyNyryList.Rows(idx).Cells.Item("CmcKarikataCode").Value = NXStringUtil.Trim(jireishoko.Krkt_kmk_cd)
+                    TblFrkeDnpyNyryList.Rows(idx).Cells.Item("TbcKarikatahojokamokuCode").Value = jireishoko.Krkt_hj_kmk_cd
+                    TblFrkeDnpyNyryList.Rows(idx).Cells.Item("CmcKashikataCode").Value = NXStringUtil.Trim(jireishoko.Kskt_kmk_cd)
+                    TblFrkeDnpyNyryList.Rows(idx).Cells.Item("TbcKashikatahojokamokuCode").Value = jireishoko.Kskt_hj_kmk_cd
                     ' A template without a tax class selects the first combo item instead of
                     ' leaving the previous choice.
                     If (Not jireishoko.Krkt_z_kbn.HasValue) Then
@@ -331,16 +331,16 @@ Partial Public Class BA01Form
                     _isLoad = True '***** 初期処理中にセット
 
                     '借方科目コード
-                    CmcKrktCd_CellEditedFormattedValueChanged(CType(TblFrkeDnpyNyryList.Rows(idx), GrapeCity.Win.MultiRow.Section).Index)
+                    CmcKrktCd_CellEditedFormattedValueChanged(TblFrkeDnpyNyryList.Rows(idx).Index)
 
                     '貸方科目コード
-                    CmcKsktCd_CellEditedFormattedValueChanged(CType(TblFrkeDnpyNyryList.Rows(idx), GrapeCity.Win.MultiRow.Section).Index)
+                    CmcKsktCd_CellEditedFormattedValueChanged(TblFrkeDnpyNyryList.Rows(idx).Index)
 
                     '借方補助科目コード
-                    TbcKrkthjkmkCd_CellEditedFormattedValueChanged(CType(TblFrkeDnpyNyryList.Rows(idx), GrapeCity.Win.MultiRow.Section).Index)
+                    TbcKrkthjkmkCd_CellEditedFormattedValueChanged(TblFrkeDnpyNyryList.Rows(idx).Index)
 
                     '貸方補助科目コード
-                    TbcKskthjkmkCd_CellEditedFormattedValueChanged(CType(TblFrkeDnpyNyryList.Rows(idx), GrapeCity.Win.MultiRow.Section).Index)
+                    TbcKskthjkmkCd_CellEditedFormattedValueChanged(TblFrkeDnpyNyryList.Rows(idx).Index)
 
                     _isLoad = False '***** 初期処理中を解除
 

@@ -32,7 +32,7 @@ Partial Public Class BA01Form
 
             ' EditedFormattedValue holds the text still being typed, before the cell commits. Null
             ' becomes empty, so an empty cell fails the length check.
-            Dim inputValue = NXStringUtil.Trim(ConverNullToEmpty(DirectCast(TblFrkeDnpyNyryList.Rows(rowIndex), GrapeCity.Win.MultiRow.Section).Cells("CmcKashikataCode").EditedFormattedValue))
+            Dim inputValue = NXStringUtil.Trim(ConverNullToEmpty(TblFrkeDnpyNyryList.Rows(rowIndex).Cells("CmcKashikataCode").EditedFormattedValue))
 
             Dim kashikataHojoCode As String
 
@@ -43,14 +43,14 @@ Partial Public Class BA01Form
                 ' Editing is ended before Value is written and begun again afterwards, so the
                 ' writes land outside an active cell edit.
                 TblFrkeDnpyNyryList.EndEdit()
-                DirectCast(TblFrkeDnpyNyryList.Rows(rowIndex), GrapeCity.Win.MultiRow.Section).Cells("TbcKashikatahojokamokuCode").Value = ""
-                DirectCast(TblFrkeDnpyNyryList.Rows(rowIndex), GrapeCity.Win.MultiRow.Section).Cells("LbcKashikatahojokamokuName").Value = ""
+                TblFrkeDnpyNyryList.Rows(rowIndex).Cells("TbcKashikatahojokamokuCode").Value = ""
+                TblFrkeDnpyNyryList.Rows(rowIndex).Cells("LbcKashikatahojokamokuName").Value = ""
                 TblFrkeDnpyNyryList.BeginEdit(False)
                 Exit Sub
             End If
 
 
-            kashikataHojoCode = NXStringUtil.Trim(ConverNullToEmpty(DirectCast(TblFrkeDnpyNyryList.Rows(rowIndex), GrapeCity.Win.MultiRow.Section).Cells("TbcKashikatahojokamokuCode").EditedFormattedValue))
+            kashikataHojoCode = NXStringUtil.Trim(ConverNullToEmpty(TblFrkeDnpyNyryList.Rows(rowIndex).Cells("TbcKashikatahojokamokuCode").EditedFormattedValue))
 
             '勘定科目
             Dim knjmsbt As List(Of T002_knjkmk) = (From nm As T002_knjkmk In kntl Where nm.Kmk_cd = inputValue).ToList()
@@ -63,20 +63,20 @@ Partial Public Class BA01Form
             ' row.
             If knjmsbt.Count = 0 AndAlso hjkmkkmkcd.Count = 0 Then
                 TblFrkeDnpyNyryList.EndEdit()
-                DirectCast(TblFrkeDnpyNyryList.Rows(rowIndex), GrapeCity.Win.MultiRow.Section).Cells("TbcKashikatahojokamokuCode").Value = ""
-                DirectCast(TblFrkeDnpyNyryList.Rows(rowIndex), GrapeCity.Win.MultiRow.Section).Cells("LbcKashikatahojokamokuName").Value = ""
+                TblFrkeDnpyNyryList.Rows(rowIndex).Cells("TbcKashikatahojokamokuCode").Value = ""
+                TblFrkeDnpyNyryList.Rows(rowIndex).Cells("LbcKashikatahojokamokuName").Value = ""
                 TblFrkeDnpyNyryList.BeginEdit(False)
             ElseIf kashikataHojoCode.Length = 3 Then
                 TblFrkeDnpyNyryList.EndEdit()
-                DirectCast(TblFrkeDnpyNyryList.Rows(rowIndex), GrapeCity.Win.MultiRow.Section).Cells("TbcKashikatahojokamokuCode").Value = kashikataHojoCode
-                DirectCast(TblFrkeDnpyNyryList.Rows(rowIndex), GrapeCity.Win.MultiRow.Section).Cells("LbcKashikatahojokamokuName").Value = knjmsbt.Where(Function(k) NXStringUtil.Trim(ConverNullToEmpty(k.Hj_kmk_cd)) = kashikataHojoCode).Select(Function(k) k.Kmk_mei).FirstOrDefault()
+                TblFrkeDnpyNyryList.Rows(rowIndex).Cells("TbcKashikatahojokamokuCode").Value = kashikataHojoCode
+                TblFrkeDnpyNyryList.Rows(rowIndex).Cells("LbcKashikatahojokamokuName").Value = knjmsbt.Where(Function(k) NXStringUtil.Trim(ConverNullToEmpty(k.Hj_kmk_cd)) = kashikataHojoCode).Select(Function(k) k.Kmk_mei).FirstOrDefault()
                 _needClear = False
                 TblFrkeDnpyNyryList.BeginEdit(False)
             Else
                 ' In this branch _needClear still holds True from the start of the method, so the
                 ' name cell is cleared.
                 If _needClear Then
-                    DirectCast(TblFrkeDnpyNyryList.Rows(rowIndex), GrapeCity.Win.MultiRow.Section).Cells("LbcKashikatahojokamokuName").Value = ""
+                    TblFrkeDnpyNyryList.Rows(rowIndex).Cells("LbcKashikatahojokamokuName").Value = ""
                     TblFrkeDnpyNyryList.BeginEdit(False)
                 End If
                 TblFrkeDnpyNyryList.BeginEdit(False)
@@ -100,20 +100,20 @@ Partial Public Class BA01Form
 
             Dim kntl = DirectCast(BRASession.GetAttribute("NCJ.IF_KnjkmkTbl"), List(Of T002_knjkmk))
 
-            Dim inputValue = NXStringUtil.Trim(ConverNullToEmpty(DirectCast(TblFrkeDnpyNyryList.Rows(rowIndex), GrapeCity.Win.MultiRow.Section).Cells("CmcKarikataCode").EditedFormattedValue))
+            Dim inputValue = NXStringUtil.Trim(ConverNullToEmpty(TblFrkeDnpyNyryList.Rows(rowIndex).Cells("CmcKarikataCode").EditedFormattedValue))
 
             Dim karikataHojoCode As String
 
 
             If inputValue.Length <> 3 Then
                 TblFrkeDnpyNyryList.EndEdit()
-                DirectCast(TblFrkeDnpyNyryList.Rows(rowIndex), GrapeCity.Win.MultiRow.Section).Cells("TbcKarikatahojokamokuCode").Value = ""
-                DirectCast(TblFrkeDnpyNyryList.Rows(rowIndex), GrapeCity.Win.MultiRow.Section).Cells("LbcKarikatahojokamokuName").Value = ""
+                TblFrkeDnpyNyryList.Rows(rowIndex).Cells("TbcKarikatahojokamokuCode").Value = ""
+                TblFrkeDnpyNyryList.Rows(rowIndex).Cells("LbcKarikatahojokamokuName").Value = ""
                 TblFrkeDnpyNyryList.BeginEdit(False)
                 Exit Sub
             End If
 
-            karikataHojoCode = NXStringUtil.Trim(ConverNullToEmpty(DirectCast(TblFrkeDnpyNyryList.Rows(rowIndex), GrapeCity.Win.MultiRow.Section).Cells("TbcKarikatahojokamokuCode").EditedFormattedValue))
+            karikataHojoCode = NXStringUtil.Trim(ConverNullToEmpty(TblFrkeDnpyNyryList.Rows(rowIndex).Cells("TbcKarikatahojokamokuCode").EditedFormattedValue))
 
             '勘定科目
             Dim knjmsbt As List(Of T002_knjkmk) = (From nm As T002_knjkmk In kntl Where nm.Kmk_cd = inputValue).ToList()
@@ -123,18 +123,18 @@ Partial Public Class BA01Form
 
             If knjmsbt.Count = 0 AndAlso hjkmkkmkcd.Count = 0 Then
                 TblFrkeDnpyNyryList.EndEdit()
-                DirectCast(TblFrkeDnpyNyryList.Rows(rowIndex), GrapeCity.Win.MultiRow.Section).Cells("TbcKarikatahojokamokuCode").Value = ""
-                DirectCast(TblFrkeDnpyNyryList.Rows(rowIndex), GrapeCity.Win.MultiRow.Section).Cells("LbcKarikatahojokamokuName").Value = ""
+                TblFrkeDnpyNyryList.Rows(rowIndex).Cells("TbcKarikatahojokamokuCode").Value = ""
+                TblFrkeDnpyNyryList.Rows(rowIndex).Cells("LbcKarikatahojokamokuName").Value = ""
                 TblFrkeDnpyNyryList.BeginEdit(False)
             ElseIf karikataHojoCode.Length = 3 Then
                 TblFrkeDnpyNyryList.EndEdit()
-                DirectCast(TblFrkeDnpyNyryList.Rows(rowIndex), GrapeCity.Win.MultiRow.Section).Cells("TbcKarikatahojokamokuCode").Value = karikataHojoCode
-                DirectCast(TblFrkeDnpyNyryList.Rows(rowIndex), GrapeCity.Win.MultiRow.Section).Cells("LbcKarikatahojokamokuName").Value = knjmsbt.Where(Function(k) NXStringUtil.Trim(ConverNullToEmpty(k.Hj_kmk_cd)) = karikataHojoCode).Select(Function(k) k.Kmk_mei).FirstOrDefault()
+                TblFrkeDnpyNyryList.Rows(rowIndex).Cells("TbcKarikatahojokamokuCode").Value = karikataHojoCode
+                TblFrkeDnpyNyryList.Rows(rowIndex).Cells("LbcKarikatahojokamokuName").Value = knjmsbt.Where(Function(k) NXStringUtil.Trim(ConverNullToEmpty(k.Hj_kmk_cd)) = karikataHojoCode).Select(Function(k) k.Kmk_mei).FirstOrDefault()
                 _needClear = False
                 TblFrkeDnpyNyryList.BeginEdit(False)
             Else
                 If _needClear Then
-                    DirectCast(TblFrkeDnpyNyryList.Rows(rowIndex), GrapeCity.Win.MultiRow.Section).Cells("LbcKarikatahojokamokuName").Value = ""
+                    TblFrkeDnpyNyryList.Rows(rowIndex).Cells("LbcKarikatahojokamokuName").Value = ""
                     TblFrkeDnpyNyryList.BeginEdit(False)
                 End If
                 TblFrkeDnpyNyryList.BeginEdit(False)
