@@ -25,8 +25,8 @@ Partial Public Class BA01Form
     Private Function CheckOnBtnEnterClick() As Boolean
         Dim methodName As String = MethodBase.GetCurrentMethod().Name
         Dim tblkrkt As GrapeCity.Win.MultiRow.Row
-        Dim teki As String
-        Dim khurpy As String
+        Dim hi As String
+        Dim tsuki As String
         Dim nen As String
         Dim aSwk As List(Of Cylelix.BRA.Common.Common.T001_swk)
         Dim aSwkJkn1 As Date = New Date()
@@ -45,8 +45,8 @@ Partial Public Class BA01Form
             nyryklockTbl = Cylelix.BRA.Nichijou.Common.BRASession.GetAttribute("NCJ.IF_NyryklockTbl")
 
             nen = NXStringUtil.Trim(ConverNullToEmpty(Me.TxtYear.Text))
-            khurpy = NXStringUtil.Trim(ConverNullToEmpty(Me.TxtMonth.Text))
-            teki = NXStringUtil.Trim(ConverNullToEmpty(Me.TxtDay.Text))
+            tsuki = NXStringUtil.Trim(ConverNullToEmpty(Me.TxtMonth.Text))
+            hi = NXStringUtil.Trim(ConverNullToEmpty(Me.TxtDay.Text))
 
             Dim cbValidator As New ZeikubunComboBoxValidator("AZM001E")
 
@@ -64,9 +64,9 @@ Partial Public Class BA01Form
             docText = New System.Text.StringBuilder()
             docText.Append(nen)
             docText.Append("/")
-            docText.Append(khurpy)
+            docText.Append(tsuki)
             docText.Append("/")
-            docText.Append(teki)
+            docText.Append(hi)
 
             ' The date is parsed from year, month and day joined with "/", so Date.Parse throws if
             ' they do not form a real date, and the exception reaches the caller through the

@@ -12,15 +12,15 @@ Partial Public Class BA01Form
     Inherits Cylelix.BRA.Common.Player.BaseForm.BRABaseForm
 
     Private Sub BtnPrint_Click(sender As System.Object, e As System.EventArgs) Handles BtnPrint.Click
-        Dim KinouMouseGakukei As Decimal
-        Dim KinouMouseGakukei2 As Decimal
+        Dim kariTotal As Decimal
+        Dim kashiTotal As Decimal
         Dim _swk As T001_swk
         Dim _knjkmkLst As List(Of T002_knjkmk)
         Dim _knjkmkLst_2 As List(Of T002_knjkmk)
-        Dim autoName As String = Reflection.MethodBase.GetCurrentMethod().Name
+        Dim methodName As String = Reflection.MethodBase.GetCurrentMethod().Name
 
         Try
-            _logger.WriteInfoLog(autoName, "METHOD_START", Nothing, Nothing)
+            _logger.WriteInfoLog(methodName, "METHOD_START", Nothing, Nothing)
 
             'フォーカス制御
             RemoveHandler TblFrkeDnpyNyryList.GotFocus, AddressOf TblFrkeDnpyNyryList_GotFocus
@@ -175,7 +175,7 @@ Partial Public Class BA01Form
                         HDataEntity.KrktKmkKngk = ""
                     Else
                         HDataEntity.KrktKmkKngk = NXNumberFormat.Format("-###,###,###,###,##0", "+△-,.\,.", _swk.Krkt_kmk_kngk)
-                        KinouMouseGakukei += _swk.Krkt_kmk_kngk
+                        kariTotal += _swk.Krkt_kmk_kngk
                     End If
 
                     HDataEntity.KrktZikbnMi = ""
@@ -253,7 +253,7 @@ Partial Public Class BA01Form
                         HDataEntity.KsktKmkKngk = ""
                     Else
                         HDataEntity.KsktKmkKngk = NXNumberFormat.Format("-###,###,###,###,##0", "+△-,.\,.", _swk.Kskt_kmk_kngk)
-                        KinouMouseGakukei2 += _swk.Kskt_kmk_kngk
+                        kashiTotal += _swk.Kskt_kmk_kngk
                     End If
 
                     HDataEntity.KsktZikbnMi = ""
@@ -310,8 +310,8 @@ Partial Public Class BA01Form
                 TotalDataEntity.DnpyuMisu = CStr(DnpyuMisu)
                 TotalDataEntity.ChuhyuKbn = 2
 
-                TotalDataEntity.KrktKngkGuki = NXNumberFormat.Format("-###,###,###,###,##0", "+△-,.\,.", KinouMouseGakukei)
-                TotalDataEntity.KsktKngkGuki = NXNumberFormat.Format("-###,###,###,###,##0", "+△-,.\,.", KinouMouseGakukei2)
+                TotalDataEntity.KrktKngkGuki = NXNumberFormat.Format("-###,###,###,###,##0", "+△-,.\,.", kariTotal)
+                TotalDataEntity.KsktKngkGuki = NXNumberFormat.Format("-###,###,###,###,##0", "+△-,.\,.", kashiTotal)
                 PrintDataList.Add(TotalDataEntity)
 
                 ' Every 24th row, counting the totals row, is marked. For example, indexes 23 and
@@ -387,7 +387,7 @@ Partial Public Class BA01Form
             BRASession.RemoveAttribute("NCJ.IF_PrintKmkCdFlg")
             BRASession.RemoveAttribute("NCJ.IF_PageBreakTsukitaniFlg")
         Catch ex As Exception
-            _logger.WriteErrorLog(autoName, ex, "ZZM499E", Nothing)
+            _logger.WriteErrorLog(methodName, ex, "ZZM499E", Nothing)
             BRAExceptionHandler.Execute(Me, ex)
         Finally
             TblFrkeDnpyNyryList.BeginEdit(True)
@@ -396,7 +396,7 @@ Partial Public Class BA01Form
             RemoveHandler TblFrkeDnpyNyryList.GotFocus, AddressOf TblFrkeDnpyNyryList_GotFocus
             AddHandler TblFrkeDnpyNyryList.GotFocus, AddressOf TblFrkeDnpyNyryList_GotFocus
 
-            _logger.WriteInfoLog(autoName, "METHOD_END", Nothing, Nothing)
+            _logger.WriteInfoLog(methodName, "METHOD_END", Nothing, Nothing)
         End Try
     End Sub
 End Class

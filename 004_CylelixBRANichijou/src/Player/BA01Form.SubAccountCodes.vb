@@ -28,7 +28,7 @@ Partial Public Class BA01Form
 
             ' The account master list is cached in the session under "NCJ.IF_KnjkmkTbl", and both
             ' lookups below run against it.
-            Dim kntl = DirectCast(BRASession.GetAttribute("NCJ.IF_KnjkmkTbl"), List(Of T002_knjkmk))
+            Dim knjkmkList = DirectCast(BRASession.GetAttribute("NCJ.IF_KnjkmkTbl"), List(Of T002_knjkmk))
 
             ' EditedFormattedValue holds the text still being typed, before the cell commits. Null
             ' becomes empty, so an empty cell fails the length check.
@@ -53,15 +53,15 @@ Partial Public Class BA01Form
             kashikataHojoCode = NXStringUtil.Trim(ConverNullToEmpty(TblFrkeDnpyNyryList.Rows(rowIndex).Cells("TbcKashikatahojokamokuCode").EditedFormattedValue))
 
             '勘定科目
-            Dim knjmsbt As List(Of T002_knjkmk) = (From nm As T002_knjkmk In kntl Where nm.Kmk_cd = inputValue).ToList()
+            Dim kmkList As List(Of T002_knjkmk) = (From nm As T002_knjkmk In knjkmkList Where nm.Kmk_cd = inputValue).ToList()
 
             '補助科目
-            Dim hjkmkkmkcd As List(Of T002_knjkmk) = (From ho As T002_knjkmk In kntl Where ho.Hjokmk_cd = kashikataHojoCode).ToList()
+            Dim hjkmkList As List(Of T002_knjkmk) = (From ho As T002_knjkmk In knjkmkList Where ho.Hjokmk_cd = kashikataHojoCode).ToList()
 
             ' Both cells are cleared only when neither the account code nor the sub-account code
             ' occurs anywhere in the table. The sub-account match is not tied to the same account
             ' row.
-            If knjmsbt.Count = 0 AndAlso hjkmkkmkcd.Count = 0 Then
+            If kmkList.Count = 0 AndAlso hjkmkList.Count = 0 Then
                 TblFrkeDnpyNyryList.EndEdit()
                 TblFrkeDnpyNyryList.Rows(rowIndex).Cells("TbcKashikatahojokamokuCode").Value = ""
                 TblFrkeDnpyNyryList.Rows(rowIndex).Cells("LbcKashikatahojokamokuName").Value = ""
@@ -69,7 +69,7 @@ Partial Public Class BA01Form
             ElseIf kashikataHojoCode.Length = 3 Then
                 TblFrkeDnpyNyryList.EndEdit()
                 TblFrkeDnpyNyryList.Rows(rowIndex).Cells("TbcKashikatahojokamokuCode").Value = kashikataHojoCode
-                TblFrkeDnpyNyryList.Rows(rowIndex).Cells("LbcKashikatahojokamokuName").Value = knjmsbt.Where(Function(k) NXStringUtil.Trim(ConverNullToEmpty(k.Hj_kmk_cd)) = kashikataHojoCode).Select(Function(k) k.Kmk_mei).FirstOrDefault()
+                TblFrkeDnpyNyryList.Rows(rowIndex).Cells("LbcKashikatahojokamokuName").Value = kmkList.Where(Function(k) NXStringUtil.Trim(ConverNullToEmpty(k.Hj_kmk_cd)) = kashikataHojoCode).Select(Function(k) k.Kmk_mei).FirstOrDefault()
                 _needClear = False
                 TblFrkeDnpyNyryList.BeginEdit(False)
             Else
@@ -98,7 +98,7 @@ Partial Public Class BA01Form
 
             _needClear = True
 
-            Dim kntl = DirectCast(BRASession.GetAttribute("NCJ.IF_KnjkmkTbl"), List(Of T002_knjkmk))
+            Dim knjkmkList = DirectCast(BRASession.GetAttribute("NCJ.IF_KnjkmkTbl"), List(Of T002_knjkmk))
 
             Dim inputValue = NXStringUtil.Trim(ConverNullToEmpty(TblFrkeDnpyNyryList.Rows(rowIndex).Cells("CmcKarikataCode").EditedFormattedValue))
 
@@ -116,12 +116,12 @@ Partial Public Class BA01Form
             karikataHojoCode = NXStringUtil.Trim(ConverNullToEmpty(TblFrkeDnpyNyryList.Rows(rowIndex).Cells("TbcKarikatahojokamokuCode").EditedFormattedValue))
 
             '勘定科目
-            Dim knjmsbt As List(Of T002_knjkmk) = (From nm As T002_knjkmk In kntl Where nm.Kmk_cd = inputValue).ToList()
+            Dim kmkList As List(Of T002_knjkmk) = (From nm As T002_knjkmk In knjkmkList Where nm.Kmk_cd = inputValue).ToList()
 
             '補助科目
-            Dim hjkmkkmkcd As List(Of T002_knjkmk) = (From ho As T002_knjkmk In kntl Where ho.Hjokmk_cd = karikataHojoCode).ToList()
+            Dim hjkmkList As List(Of T002_knjkmk) = (From ho As T002_knjkmk In knjkmkList Where ho.Hjokmk_cd = karikataHojoCode).ToList()
 
-            If knjmsbt.Count = 0 AndAlso hjkmkkmkcd.Count = 0 Then
+            If kmkList.Count = 0 AndAlso hjkmkList.Count = 0 Then
                 TblFrkeDnpyNyryList.EndEdit()
                 TblFrkeDnpyNyryList.Rows(rowIndex).Cells("TbcKarikatahojokamokuCode").Value = ""
                 TblFrkeDnpyNyryList.Rows(rowIndex).Cells("LbcKarikatahojokamokuName").Value = ""
@@ -129,7 +129,7 @@ Partial Public Class BA01Form
             ElseIf karikataHojoCode.Length = 3 Then
                 TblFrkeDnpyNyryList.EndEdit()
                 TblFrkeDnpyNyryList.Rows(rowIndex).Cells("TbcKarikatahojokamokuCode").Value = karikataHojoCode
-                TblFrkeDnpyNyryList.Rows(rowIndex).Cells("LbcKarikatahojokamokuName").Value = knjmsbt.Where(Function(k) NXStringUtil.Trim(ConverNullToEmpty(k.Hj_kmk_cd)) = karikataHojoCode).Select(Function(k) k.Kmk_mei).FirstOrDefault()
+                TblFrkeDnpyNyryList.Rows(rowIndex).Cells("LbcKarikatahojokamokuName").Value = kmkList.Where(Function(k) NXStringUtil.Trim(ConverNullToEmpty(k.Hj_kmk_cd)) = karikataHojoCode).Select(Function(k) k.Kmk_mei).FirstOrDefault()
                 _needClear = False
                 TblFrkeDnpyNyryList.BeginEdit(False)
             Else

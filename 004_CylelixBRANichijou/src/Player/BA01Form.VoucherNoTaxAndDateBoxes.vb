@@ -105,13 +105,13 @@ Partial Public Class BA01Form
 
     Private Sub SetKrktZeiKbn(rowIndex As Integer)
         Dim strBackName As String = System.Reflection.MethodBase.GetCurrentMethod.Name
-        Dim lenDate As String
+        Dim vYear As String
         Dim TmpKrktKmkCode As String
         Dim TmpHjKmkCode As String
 
         Dim longStart As Integer = -1
-        Dim syousai As String
-        Dim kjDay As String
+        Dim vMonth As String
+        Dim vDay As String
         Dim hanIDate As Date = New Date
 
         Dim hankakuKana As New Regex("^[｡-ﾟ].*")
@@ -133,23 +133,23 @@ Partial Public Class BA01Form
             TmpHjKmkCode = NXStringUtil.Trim(ConverNullToEmpty(TblFrkeDnpyNyryList.Rows(rowIndex).Cells("TbcKarikatahojokamokuCode").Value))
             Dim HjKmkCode As String = TmpHjKmkCode
 
-            lenDate = NXStringUtil.Trim(TxtYear.Text)
-            syousai = NXStringUtil.Trim(TxtMonth.Text)
-            kjDay = NXStringUtil.Trim(TxtDay.Text)
+            vYear = NXStringUtil.Trim(TxtYear.Text)
+            vMonth = NXStringUtil.Trim(TxtMonth.Text)
+            vDay = NXStringUtil.Trim(TxtDay.Text)
 
             Dim TndZkKbnFlg As Boolean
             Dim TndZkKbnKbn As Integer
             '消費税伝票起票区分チェック
-            If DateTimeUtils.CheckDateExist(lenDate, syousai, kjDay) = False Then
+            If DateTimeUtils.CheckDateExist(vYear, vMonth, vDay) = False Then
                 TndZkKbnFlg = _khnjh.Tndshhiz_flg
                 TndZkKbnKbn = _khnjh.Tndshhiz_kbn
             Else
                 Dim buff As New StringBuilder
-                buff.Append(lenDate)
+                buff.Append(vYear)
                 buff.Append("/")
-                buff.Append(syousai)
+                buff.Append(vMonth)
                 buff.Append("/")
-                buff.Append(kjDay)
+                buff.Append(vDay)
 
                 hanIDate = DateTime.Parse(buff.ToString)
                 '期首繰越終了日以前の場合
@@ -223,13 +223,13 @@ Partial Public Class BA01Form
 
     Private Sub SetKsktZeiKbn(rowIndex As Integer)
         Dim strBackName As String = System.Reflection.MethodBase.GetCurrentMethod.Name
-        Dim lenDate As String
+        Dim vYear As String
         Dim TmpKsktKmkCode As String
         Dim TmpHjKmkCode As String
 
         Dim longStart As Integer = -1
-        Dim syousai As String
-        Dim kjDay As String
+        Dim vMonth As String
+        Dim vDay As String
         Dim hanIDate As Date = New Date
 
         Dim hankakuKana As New Regex("^[｡-ﾟ].*")
@@ -251,23 +251,23 @@ Partial Public Class BA01Form
             TmpHjKmkCode = NXStringUtil.Trim(ConverNullToEmpty(TblFrkeDnpyNyryList.Rows(rowIndex).Cells("TbcKashikatahojokamokuCode").Value))
             Dim HjKmkCode As String = TmpHjKmkCode
 
-            lenDate = NXStringUtil.Trim(TxtYear.Text)
-            syousai = NXStringUtil.Trim(TxtMonth.Text)
-            kjDay = NXStringUtil.Trim(TxtDay.Text)
+            vYear = NXStringUtil.Trim(TxtYear.Text)
+            vMonth = NXStringUtil.Trim(TxtMonth.Text)
+            vDay = NXStringUtil.Trim(TxtDay.Text)
 
             Dim TndZkKbnFlg As Boolean
             Dim TndZkKbnKbn As Integer
             '消費税伝票起票区分チェック
-            If DateTimeUtils.CheckDateExist(lenDate, syousai, kjDay) = False Then
+            If DateTimeUtils.CheckDateExist(vYear, vMonth, vDay) = False Then
                 TndZkKbnFlg = _khnjh.Tndshhiz_flg
                 TndZkKbnKbn = _khnjh.Tndshhiz_kbn
             Else
                 Dim buff As New StringBuilder
-                buff.Append(lenDate)
+                buff.Append(vYear)
                 buff.Append("/")
-                buff.Append(syousai)
+                buff.Append(vMonth)
                 buff.Append("/")
-                buff.Append(kjDay)
+                buff.Append(vDay)
 
                 hanIDate = DateTime.Parse(buff.ToString)
                 '期首繰越終了日以前の場合
