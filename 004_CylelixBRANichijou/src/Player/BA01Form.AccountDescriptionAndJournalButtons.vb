@@ -163,7 +163,7 @@ Partial Public Class BA01Form
                 ' its name is the account name. Otherwise its name is the sub-account name, and
                 ' the account name comes from the parent row in _knjkmkTbl. If no parent row
                 ' exists, (0) throws and the general handler below deals with it.
-                If "   ".Equals(selectedKmkList(0).Hj_kmk_cd) Then
+                If HJ_KMK_CD_NASHI.Equals(selectedKmkList(0).Hj_kmk_cd) Then
                     '３－4.補助科目コードの設定値 ＝ "   "の場合、科目名称、補助科目名称を設定する
                     TblFrkeDnpyNyryList.CurrentRow.Cells("LbcKarikatakamokuName").Value = selectedKmkList(0).Kmk_mei
                     TblFrkeDnpyNyryList.CurrentRow.Cells("LbcKarikatahojokamokuName").Value = ""
@@ -171,7 +171,7 @@ Partial Public Class BA01Form
                     '科目
                     Dim karikatakmk As T002_knjkmk = _knjkmkTbl _
                         .Where(Function(obj) obj.Kmk_cd = selectedKmkList(0).Kmk_cd And
-                                                (obj.Hj_kmk_cd Is Nothing OrElse obj.Hj_kmk_cd.Equals("   "))).ToList()(0)
+                                                (obj.Hj_kmk_cd Is Nothing OrElse obj.Hj_kmk_cd.Equals(HJ_KMK_CD_NASHI))).ToList()(0)
 
                     '３－4.補助科目コードの設定値 ≠ "   "の場合、科目名称、補助科目名称を設定する
                     TblFrkeDnpyNyryList.CurrentRow.Cells("LbcKarikatakamokuName").Value = karikatakmk.Kmk_mei
@@ -188,7 +188,7 @@ Partial Public Class BA01Form
                 TblFrkeDnpyNyryList.CurrentRow.Cells("CmcKashikataCode").Value = selectedKmkList(0).Kmk_cd
                 '３－4.補助科目コード
                 TblFrkeDnpyNyryList.CurrentRow.Cells("TbcKashikatahojokamokuCode").Value = selectedKmkList(0).Hj_kmk_cd
-                If "   ".Equals(selectedKmkList(0).Hj_kmk_cd) Then
+                If HJ_KMK_CD_NASHI.Equals(selectedKmkList(0).Hj_kmk_cd) Then
                     '３－4.補助科目コードの設定値 = "   "の場合、科目名称、補助科目名称を設定する
                     TblFrkeDnpyNyryList.CurrentRow.Cells("LbcKashikataName").Value = selectedKmkList(0).Kmk_mei
                     TblFrkeDnpyNyryList.CurrentRow.Cells("LbcKashikatahojokamokuName").Value = ""
@@ -197,7 +197,7 @@ Partial Public Class BA01Form
                     ' too.
                     Dim kashikatakmk As T002_knjkmk = _knjkmkTbl _
                         .Where(Function(obj) obj.Kmk_cd = selectedKmkList(0).Kmk_cd And
-                                                (obj.Hj_kmk_cd Is Nothing OrElse obj.Hj_kmk_cd.Equals("   "))).ToList()(0)
+                                                (obj.Hj_kmk_cd Is Nothing OrElse obj.Hj_kmk_cd.Equals(HJ_KMK_CD_NASHI))).ToList()(0)
                     '３－4.補助科目コードの設定値 ≠ "   "の場合、科目名称、補助科目名称を設定する
                     TblFrkeDnpyNyryList.CurrentRow.Cells("LbcKashikataName").Value = kashikatakmk.Kmk_mei
                     'Mod Start 2018/08/07 BRID-903

@@ -349,7 +349,7 @@ Partial Public Class BA01Form
 
                     _rowEditEnabledList(0) = True
 
-                    If TblFrkeDnpyNyryList.Rows.Count() = 40 Then
+                    If TblFrkeDnpyNyryList.Rows.Count() = FUKUGO_ROW_COUNT Then
                         _rowEditEnabledList(4) = False
                     End If
 
@@ -453,7 +453,7 @@ Partial Public Class BA01Form
                     _rowEditEnabledList(3) = True
                 End If
 
-                If TblFrkeDnpyNyryList.Rows.Count() = 40 Then
+                If TblFrkeDnpyNyryList.Rows.Count() = FUKUGO_ROW_COUNT Then
                     _rowEditEnabledList(4) = False
                 Else
                     _rowEditEnabledList(4) = True
@@ -490,7 +490,7 @@ Partial Public Class BA01Form
 
             ' At the 40-row cap only index 4 is turned off. Below it, indexes 0, 1, 3 and 4 are
             ' turned on, and index 2 keeps its clipboard-based value.
-            If TblFrkeDnpyNyryList.Rows.Count() = 40 Then
+            If TblFrkeDnpyNyryList.Rows.Count() = FUKUGO_ROW_COUNT Then
                 _rowEditEnabledList(4) = False
             Else
                 _rowEditEnabledList(0) = True
