@@ -198,14 +198,10 @@ Partial Public Class BA01Form
             End If
 
             If Not _isSingle Then
-                Dim button As Cylelix.BRA.Common.Player.UserContorl.BRAReSizeButton = BtnTanitsuFukugo
-
-                button.Caption = "単一仕訳"
+                BtnTanitsuFukugo.Caption = "単一仕訳"
                 LbTitle.Text &= "（複合）"
             Else
-                Dim button As Cylelix.BRA.Common.Player.UserContorl.BRAReSizeButton = BtnTanitsuFukugo
-
-                button.Caption = "複合仕訳"
+                BtnTanitsuFukugo.Caption = "複合仕訳"
                 LbTitle.Text &= "（単一）"
             End If
 
