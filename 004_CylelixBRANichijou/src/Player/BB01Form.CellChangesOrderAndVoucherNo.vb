@@ -26,7 +26,7 @@ Partial Public Class BB01Form
             If _isLoad Then Return
 
             If e.CellName = "TbcDenpdateYear" Then 'ADD 2015/01/15 #8453
-                Dim strValue As String = NXStringUtil.Trim(ConverNullToEmpty(CType(TblSwkList.Rows.Item(e.RowIndex), GrapeCity.Win.MultiRow.Section).Cells("TbcDenpdateYear").EditedFormattedValue))
+                Dim strValue As String = NXStringUtil.Trim(ConverNullToEmpty(TblSwkList.Rows.Item(e.RowIndex).Cells("TbcDenpdateYear").EditedFormattedValue))
                 ' The year gets no range check, unlike month and day. Empty or non-numeric input
                 ' is cleared.
                 If "".Equals(strValue) OrElse Not IsNumeric(strValue) Then
@@ -37,7 +37,7 @@ Partial Public Class BB01Form
                     TblSwkList.BeginEdit(False)
                 End If
             ElseIf e.CellName = "TbcDenpdateMonth" Then
-                Dim strValue As String = NXStringUtil.Trim(ConverNullToEmpty(CType(TblSwkList.Rows.Item(e.RowIndex), GrapeCity.Win.MultiRow.Section).Cells("TbcDenpdateMonth").EditedFormattedValue))
+                Dim strValue As String = NXStringUtil.Trim(ConverNullToEmpty(TblSwkList.Rows.Item(e.RowIndex).Cells("TbcDenpdateMonth").EditedFormattedValue))
                 If Not "".Equals(strValue) Then
                     If IsNumeric(strValue) Then
                         ' Accepted months are rewritten without leading zeros, so "07" becomes
@@ -56,7 +56,7 @@ Partial Public Class BB01Form
                 TblSwkList.SetValue(e.RowIndex, "TbcDenpdateMonth", "")
                 TblSwkList.BeginEdit(False)
             ElseIf e.CellName = "TbcDenpdateDay" Then
-                Dim strValue As String = NXStringUtil.Trim(ConverNullToEmpty(CType(TblSwkList.Rows.Item(e.RowIndex), GrapeCity.Win.MultiRow.Section).Cells("TbcDenpdateDay").EditedFormattedValue))
+                Dim strValue As String = NXStringUtil.Trim(ConverNullToEmpty(TblSwkList.Rows.Item(e.RowIndex).Cells("TbcDenpdateDay").EditedFormattedValue))
                 If Not "".Equals(strValue) Then
                     If IsNumeric(strValue) Then
                         ' Only the range 1 to 31 is checked here. Whether the day exists in the
@@ -75,7 +75,7 @@ Partial Public Class BB01Form
 
             ElseIf e.CellName = "CmcKrktKmkCd" Then
                 ' Reads the first selected row rather than e.RowIndex, so a row must be selected.
-                Dim strValue As String = NXStringUtil.Trim(ConverNullToEmpty(CType(TblSwkList.SelectedRows.Item(0), GrapeCity.Win.MultiRow.Section).Cells("CmcKrktKmkCd").FormattedValue))
+                Dim strValue As String = NXStringUtil.Trim(ConverNullToEmpty(TblSwkList.SelectedRows.Item(0).Cells("CmcKrktKmkCd").FormattedValue))
                 ' The dialog opens for input starting with a half-width katakana character, or for
                 ' ASCII letters and digits that are not numeric. "abc" and "a1" open it, "123"
                 ' does not.
@@ -91,23 +91,23 @@ Partial Public Class BB01Form
                         ' Set before the cells are written. The next
                         ' CellEditedFormattedValueChanged clears it again.
                         _keyWordSeted = True
-                        CType(TblSwkList.SelectedRows.Item(0), GrapeCity.Win.MultiRow.Section).Cells("CmcKrktKmkCd").Value = dialog.SelectedKnjKmkInfo.KnjKmkCd
-                        CType(TblSwkList.SelectedRows.Item(0), GrapeCity.Win.MultiRow.Section).Cells("LbcKrktKmkMei").Value = dialog.SelectedKnjKmkInfo.KnjKmkMei
-                        CType(TblSwkList.SelectedRows.Item(0), GrapeCity.Win.MultiRow.Section).Cells("TbcKrktHjKmkCd").Value = dialog.SelectedKnjKmkInfo.HjkmkCd
-                        CType(TblSwkList.SelectedRows.Item(0), GrapeCity.Win.MultiRow.Section).Cells("LbcKrktHjKmkMei").Value = dialog.SelectedKnjKmkInfo.HjkmkMei
+                        TblSwkList.SelectedRows.Item(0).Cells("CmcKrktKmkCd").Value = dialog.SelectedKnjKmkInfo.KnjKmkCd
+                        TblSwkList.SelectedRows.Item(0).Cells("LbcKrktKmkMei").Value = dialog.SelectedKnjKmkInfo.KnjKmkMei
+                        TblSwkList.SelectedRows.Item(0).Cells("TbcKrktHjKmkCd").Value = dialog.SelectedKnjKmkInfo.HjkmkCd
+                        TblSwkList.SelectedRows.Item(0).Cells("LbcKrktHjKmkMei").Value = dialog.SelectedKnjKmkInfo.HjkmkMei
                         ' Run after all four cells hold the dialog's values, for the selected
                         ' row's index.
-                        CmcKrktCd_CellEditedFormattedValueChanged(CType(TblSwkList.SelectedRows.Item(0), GrapeCity.Win.MultiRow.Section).Index)
+                        CmcKrktCd_CellEditedFormattedValueChanged(TblSwkList.SelectedRows.Item(0).Index)
                         TblSwkList.BeginEdit(False)
                     Else
                         ' A cancelled dialog clears the typed keyword and sets _keyWordKmkFlg.
                         TblSwkList.EndEdit()
-                        CType(TblSwkList.SelectedRows.Item(0), GrapeCity.Win.MultiRow.Section).Cells("CmcKrktKmkCd").Value = ""
+                        TblSwkList.SelectedRows.Item(0).Cells("CmcKrktKmkCd").Value = ""
                         _keyWordKmkFlg = True
                     End If
                 End If
             ElseIf e.CellName = "CmcKsktKmkCd" Then
-                Dim strValue As String = NXStringUtil.Trim(ConverNullToEmpty(CType(TblSwkList.SelectedRows.Item(0), GrapeCity.Win.MultiRow.Section).Cells("CmcKsktKmkCd").Value))
+                Dim strValue As String = NXStringUtil.Trim(ConverNullToEmpty(TblSwkList.SelectedRows.Item(0).Cells("CmcKsktKmkCd").Value))
                 If regexHankaku.IsMatch(strValue) OrElse (regexZenkaku.IsMatch(strValue) AndAlso Not IsNumeric(strValue)) Then
                     Dim dialog As KeyWordKmkDialogForm
 
@@ -118,15 +118,15 @@ Partial Public Class BB01Form
                     If dialog.SelectedKnjKmkInfo IsNot Nothing Then
                         TblSwkList.EndEdit()
                         _keyWordSeted = True
-                        CType(TblSwkList.SelectedRows.Item(0), GrapeCity.Win.MultiRow.Section).Cells("CmcKsktKmkCd").Value = dialog.SelectedKnjKmkInfo.KnjKmkCd
-                        CType(TblSwkList.SelectedRows.Item(0), GrapeCity.Win.MultiRow.Section).Cells("LbcKsktKmkMei").Value = dialog.SelectedKnjKmkInfo.KnjKmkMei
-                        CType(TblSwkList.SelectedRows.Item(0), GrapeCity.Win.MultiRow.Section).Cells("TbcKsktHjKmkCd").Value = dialog.SelectedKnjKmkInfo.HjkmkCd
-                        CType(TblSwkList.SelectedRows.Item(0), GrapeCity.Win.MultiRow.Section).Cells("LbcKsktHjKmkMei").Value = dialog.SelectedKnjKmkInfo.HjkmkMei
-                        CmcKsktCd_CellEditedFormattedValueChanged(CType(TblSwkList.SelectedRows.Item(0), GrapeCity.Win.MultiRow.Section).Index)
+                        TblSwkList.SelectedRows.Item(0).Cells("CmcKsktKmkCd").Value = dialog.SelectedKnjKmkInfo.KnjKmkCd
+                        TblSwkList.SelectedRows.Item(0).Cells("LbcKsktKmkMei").Value = dialog.SelectedKnjKmkInfo.KnjKmkMei
+                        TblSwkList.SelectedRows.Item(0).Cells("TbcKsktHjKmkCd").Value = dialog.SelectedKnjKmkInfo.HjkmkCd
+                        TblSwkList.SelectedRows.Item(0).Cells("LbcKsktHjKmkMei").Value = dialog.SelectedKnjKmkInfo.HjkmkMei
+                        CmcKsktCd_CellEditedFormattedValueChanged(TblSwkList.SelectedRows.Item(0).Index)
                         TblSwkList.BeginEdit(False)
                     Else
                         TblSwkList.EndEdit()
-                        CType(TblSwkList.SelectedRows.Item(0), GrapeCity.Win.MultiRow.Section).Cells("CmcKsktKmkCd").Value = ""
+                        TblSwkList.SelectedRows.Item(0).Cells("CmcKsktKmkCd").Value = ""
                         _keyWordKmkFlg = True
                     End If
                 End If
@@ -192,7 +192,7 @@ Partial Public Class BB01Form
                 TbcKrkthjkmkCd_CellEditedFormattedValueChanged(e.RowIndex)
                 '2015/08/05 ADD END
             ElseIf e.CellName = "TbcTkyMei" Then
-                Dim tmp As String = NXStringUtil.Trim(ConverNullToEmpty(CType(TblSwkList.Rows.Item(e.RowIndex), GrapeCity.Win.MultiRow.Section).Cells("TbcTkyMei").EditedFormattedValue))
+                Dim tmp As String = NXStringUtil.Trim(ConverNullToEmpty(TblSwkList.Rows.Item(e.RowIndex).Cells("TbcTkyMei").EditedFormattedValue))
                 If "".Equals(tmp) Then
                     ' F8 is enabled only while TbcTkyMei holds non-blank text.
                     Me.BtnF8.Enabled = False
@@ -217,12 +217,12 @@ Partial Public Class BB01Form
                 ' The result is False when the money cell just edited is blank, or when both money
                 ' cells are blank. Otherwise at least one amount is present and the row cannot be
                 ' empty. For example, editing TbcTkyMei with TbcKrktMoney "1000" gives True.
-                If (((beforeName = "TbcKrktMoney")) AndAlso ("".Equals(NXStringUtil.Trim(ConverNullToEmpty(CType(TblSwkList.SelectedRows.Item(0), GrapeCity.Win.MultiRow.Section).Cells("TbcKrktMoney").EditedFormattedValue))))) Then
+                If (((beforeName = "TbcKrktMoney")) AndAlso ("".Equals(NXStringUtil.Trim(ConverNullToEmpty(TblSwkList.SelectedRows.Item(0).Cells("TbcKrktMoney").EditedFormattedValue))))) Then
                     tmpIsNowNothing = False
-                ElseIf (((beforeName = "TbcKsktMoney")) AndAlso ("".Equals(NXStringUtil.Trim(ConverNullToEmpty(CType(TblSwkList.SelectedRows.Item(0), GrapeCity.Win.MultiRow.Section).Cells("TbcKsktMoney").EditedFormattedValue))))) Then
+                ElseIf (((beforeName = "TbcKsktMoney")) AndAlso ("".Equals(NXStringUtil.Trim(ConverNullToEmpty(TblSwkList.SelectedRows.Item(0).Cells("TbcKsktMoney").EditedFormattedValue))))) Then
                     tmpIsNowNothing = False
-                ElseIf (("".Equals(NXStringUtil.Trim(ConverNullToEmpty(CType(TblSwkList.SelectedRows.Item(0), GrapeCity.Win.MultiRow.Section).Cells("TbcKrktMoney").EditedFormattedValue))) _
-                            AndAlso "".Equals(NXStringUtil.Trim(ConverNullToEmpty(CType(TblSwkList.SelectedRows.Item(0), GrapeCity.Win.MultiRow.Section).Cells("TbcKsktMoney").EditedFormattedValue))))) Then
+                ElseIf (("".Equals(NXStringUtil.Trim(ConverNullToEmpty(TblSwkList.SelectedRows.Item(0).Cells("TbcKrktMoney").EditedFormattedValue))) _
+                            AndAlso "".Equals(NXStringUtil.Trim(ConverNullToEmpty(TblSwkList.SelectedRows.Item(0).Cells("TbcKsktMoney").EditedFormattedValue))))) Then
                     tmpIsNowNothing = False
                 Else
                     tmpIsNowNothing = True
@@ -234,25 +234,25 @@ Partial Public Class BB01Form
                     CType(TblSwkList.SelectedRows.Item(0).Tag, MultiRowTagInfoSwk).IsRowNothing = False
                 Else
                     '未入力チェック(金額以外)
-                    For i As Integer = 0 To CType(TblSwkList.SelectedRows.Item(0), GrapeCity.Win.MultiRow.Section).Cells.Count - 1
+                    For i As Integer = 0 To TblSwkList.SelectedRows.Item(0).Cells.Count - 1
                         ' Reset on every pass. Only a non-empty cell sets it False and ends the
                         ' loop, so the row counts as empty only when every checked cell is blank.
                         ' A row with no cells keeps the initial False.
                         tmpIsRowNothing = True
                         'AKB0221(No.ZA051)追加対応 START
                         'デフォルト値が設定されている場合は、未入力チェックをスキップ
-                        If (CType(TblSwkList.SelectedRows.Item(0), GrapeCity.Win.MultiRow.Section).Cells(i).Name = "TbcDenpNo") Then
+                        If (TblSwkList.SelectedRows.Item(0).Cells(i).Name = "TbcDenpNo") Then
                             Continue For
-                        ElseIf (CType(TblSwkList.SelectedRows.Item(0), GrapeCity.Win.MultiRow.Section).Cells(i).Name = "TbcDenpdateYear") Then
+                        ElseIf (TblSwkList.SelectedRows.Item(0).Cells(i).Name = "TbcDenpdateYear") Then
                             Continue For
-                        ElseIf (CType(TblSwkList.SelectedRows.Item(0), GrapeCity.Win.MultiRow.Section).Cells(i).Name = "TbcDenpdateMonth") Then
+                        ElseIf (TblSwkList.SelectedRows.Item(0).Cells(i).Name = "TbcDenpdateMonth") Then
                             Continue For
-                        ElseIf (CType(TblSwkList.SelectedRows.Item(0), GrapeCity.Win.MultiRow.Section).Cells(i).Name = "TbcDenpdateDay") Then
+                        ElseIf (TblSwkList.SelectedRows.Item(0).Cells(i).Name = "TbcDenpdateDay") Then
                             Continue For
 
                         'AKB0221(No.ZA051)追加対応 END
-                        ElseIf ((CType(TblSwkList.SelectedRows.Item(0), GrapeCity.Win.MultiRow.Section).Cells(i).Name <> "TbcKrktMoney" AndAlso CType(TblSwkList.SelectedRows.Item(0), GrapeCity.Win.MultiRow.Section).Cells(i).Name <> "TbcKsktMoney")) Then
-                            If Not "".Equals(NXStringUtil.Trim(ConverNullToEmpty(CType(TblSwkList.SelectedRows.Item(0), GrapeCity.Win.MultiRow.Section).Cells(i).EditedFormattedValue))) Then
+                        ElseIf ((TblSwkList.SelectedRows.Item(0).Cells(i).Name <> "TbcKrktMoney" AndAlso TblSwkList.SelectedRows.Item(0).Cells(i).Name <> "TbcKsktMoney")) Then
+                            If Not "".Equals(NXStringUtil.Trim(ConverNullToEmpty(TblSwkList.SelectedRows.Item(0).Cells(i).EditedFormattedValue))) Then
                                 tmpIsRowNothing = False
                                 Exit For
                             End If
@@ -339,7 +339,7 @@ Partial Public Class BB01Form
                      AndAlso _khnjhTbl.Ksnswkhasezm_flg = True Then
 
                     ' Needs a current row, since CurrentRow is cast to Section.
-                    Me.TblSwkList.CurrentCellPosition = New CellPosition(CType(Me.TblSwkList.CurrentRow, Section).Index, "TbcKrktMoney")
+                    Me.TblSwkList.CurrentCellPosition = New CellPosition(Me.TblSwkList.CurrentRow.Index, "TbcKrktMoney")
 
                 ElseIf _gmhjMode = 0 Then
 
@@ -348,12 +348,12 @@ Partial Public Class BB01Form
 
                 Else
 
-                    Me.TblSwkList.CurrentCellPosition = New CellPosition(CType(Me.TblSwkList.CurrentRow, Section).Index, "TbcDenpdateDay")
+                    Me.TblSwkList.CurrentCellPosition = New CellPosition(Me.TblSwkList.CurrentRow.Index, "TbcDenpdateDay")
 
                 End If
 
                 ' Scrolls so the current cell is the first one displayed.
-                Me.TblSwkList.FirstDisplayedCellPosition = New CellPosition(CType(Me.TblSwkList.CurrentRow, Section).Index, Me.TblSwkList.CurrentCell.CellIndex)
+                Me.TblSwkList.FirstDisplayedCellPosition = New CellPosition(Me.TblSwkList.CurrentRow.Index, Me.TblSwkList.CurrentCell.CellIndex)
             End If
 
             'ADD 2018/11/14 START #12778 v8.5 登録/更新ボタンタブ順修正
@@ -395,17 +395,17 @@ Partial Public Class BB01Form
 
             Dim nichiCommonFLayer As NichijouCommonFLayer = New NichijouCommonFLayer()
 
-            Dim dnpy_yy As String = NXStringUtil.Trim(ConverNullToEmpty(CType(TblSwkList.SelectedRows.Item(0), GrapeCity.Win.MultiRow.Section).Cells("TbcDenpdateYear").EditedFormattedValue))
+            Dim dnpy_yy As String = NXStringUtil.Trim(ConverNullToEmpty(TblSwkList.SelectedRows.Item(0).Cells("TbcDenpdateYear").EditedFormattedValue))
             If "".Equals(dnpy_yy) Then
                 Return
             End If
 
-            Dim dnpy_mm As String = NXStringUtil.Trim(ConverNullToEmpty(CType(TblSwkList.SelectedRows.Item(0), GrapeCity.Win.MultiRow.Section).Cells("TbcDenpdateMonth").EditedFormattedValue))
+            Dim dnpy_mm As String = NXStringUtil.Trim(ConverNullToEmpty(TblSwkList.SelectedRows.Item(0).Cells("TbcDenpdateMonth").EditedFormattedValue))
             If "".Equals(dnpy_mm) Then
                 Return
             End If
 
-            Dim tmp As String = NXStringUtil.Trim(ConverNullToEmpty(CType(TblSwkList.SelectedRows.Item(0), GrapeCity.Win.MultiRow.Section).Cells("TbcDenpdateDay").EditedFormattedValue))
+            Dim tmp As String = NXStringUtil.Trim(ConverNullToEmpty(TblSwkList.SelectedRows.Item(0).Cells("TbcDenpdateDay").EditedFormattedValue))
             If "".Equals(tmp) Then
                 Return
             End If

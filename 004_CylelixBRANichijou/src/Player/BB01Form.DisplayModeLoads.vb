@@ -264,11 +264,9 @@ Partial Public Class BB01Form
                 ElseIf DirectCast(rw.Tag, Cylelix.BRA.Nichijou.Common.MultiRowTagInfoSwk).Swk.Fti_jh_kbn = 3 Then
 
                     rw.ReadOnly = False
-                    ' Row derives from Section, so the cast exposes Cells and lets single cells be
-                    ' locked.
-                    CType(rw, GrapeCity.Win.MultiRow.Section).Cells("TbcDenpdateYear").ReadOnly = True
-                    CType(rw, GrapeCity.Win.MultiRow.Section).Cells("TbcDenpdateMonth").ReadOnly = True
-                    CType(rw, GrapeCity.Win.MultiRow.Section).Cells("TbcDenpdateDay").ReadOnly = True
+                    rw.Cells("TbcDenpdateYear").ReadOnly = True
+                    rw.Cells("TbcDenpdateMonth").ReadOnly = True
+                    rw.Cells("TbcDenpdateDay").ReadOnly = True
                 Else
                     rw.ReadOnly = False
                 End If

@@ -329,7 +329,7 @@ Partial Public Class BB01Form
                 ' In mode 2 the voucher is taken from the last selected row, in other modes from
                 ' the first.
                 If CmbModeHenshu.SelectedIndex = 2 Then
-                    sWk = CType(CType(TblSwkList.SelectedRows(TblSwkList.SelectedRows.Count - 1), Section).Tag, MultiRowTagInfoSwk).Swk
+                    sWk = CType(TblSwkList.SelectedRows(TblSwkList.SelectedRows.Count - 1).Tag, MultiRowTagInfoSwk).Swk
                 Else
                     sWk = CType(TblSwkList.SelectedRows(0).Tag, MultiRowTagInfoSwk).Swk
                 End If

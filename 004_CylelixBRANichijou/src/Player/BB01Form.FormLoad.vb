@@ -273,13 +273,13 @@ Namespace Player
                                 If preSelectGyoList.Count = 0 Then
                                     TblSwkList.CurrentCellPosition = New CellPosition(TblSwkList.Rows.Count - 1, "TbcKrktMoney")
                                 Else
-                                    TblSwkList.CurrentCellPosition = New CellPosition(CType(preSelectGyoList(0), Section).Index, "TbcKrktMoney")
+                                    TblSwkList.CurrentCellPosition = New CellPosition(preSelectGyoList(0).Index, "TbcKrktMoney")
                                 End If
                             Else
                                 If preSelectGyoList.Count = 0 Then
                                     TblSwkList.CurrentCellPosition = New CellPosition(TblSwkList.Rows.Count - 1, "TbcDenpdateMonth")
                                 Else
-                                    TblSwkList.CurrentCellPosition = New CellPosition(CType(preSelectGyoList(0), Section).Index, "TbcDenpdateMonth")
+                                    TblSwkList.CurrentCellPosition = New CellPosition(preSelectGyoList(0).Index, "TbcDenpdateMonth")
                                 End If
                             End If
                             ' Clearing it here makes the restore apply to one load only in this
@@ -301,7 +301,7 @@ Namespace Player
                             If preSelectGyoList.Count = 0 Then
                                 TblSwkList.CurrentCellPosition = New CellPosition(TblSwkList.Rows.Count - 1, "TbcDenpdateMonth")
                             Else
-                                TblSwkList.CurrentCellPosition = New CellPosition(CType(preSelectGyoList(0), Section).Index, "TbcDenpdateMonth")
+                                TblSwkList.CurrentCellPosition = New CellPosition(preSelectGyoList(0).Index, "TbcDenpdateMonth")
                             End If
                         End If
                     End If
@@ -310,7 +310,7 @@ Namespace Player
                 ' This brings the current row to the top. It is skipped on an empty grid, where
                 ' there is no current row.
                 If TblSwkList.RowCount > 0 Then
-                    TblSwkList.FirstDisplayedCellPosition = New CellPosition(CType(TblSwkList.CurrentRow, Section).Index,
+                    TblSwkList.FirstDisplayedCellPosition = New CellPosition(TblSwkList.CurrentRow.Index,
                                                                              TblSwkList.CurrentCell.CellIndex)
                 End If
 

@@ -273,7 +273,7 @@ Partial Public Class BB01Form
 
 #Region "伝票№"
     Private Sub CellUpdateDenpyoNo()
-        CellUpdateDenpyoNo(CType(TblSwkList.CurrentRow, Section).Index, Nothing)
+        CellUpdateDenpyoNo(TblSwkList.CurrentRow.Index, Nothing)
     End Sub
 
     ''' <summary>
@@ -349,7 +349,7 @@ Partial Public Class BB01Form
                 TblSwkList.CurrentCell.Value = comboEditingControl.SelectedItem.ToString
             ElseIf "CmcKrktZeiKbn".Equals(TblSwkList.CurrentCell.Name) OrElse "CmcKsktZeiKbn".Equals(TblSwkList.CurrentCell.Name) Then
                 '選んだ税区分と相手側のセルの税区分で判定する
-                Dim rowIndex As Integer = CType(TblSwkList.CurrentRow, Section).Index
+                Dim rowIndex As Integer = TblSwkList.CurrentRow.Index
                 Dim selected As String = comboEditingControl.SelectedItem.ToString
                 If "CmcKrktZeiKbn".Equals(TblSwkList.CurrentCell.Name) Then
                     CellUpdateDenpyoNo(rowIndex, Nothing, selected, String.Format("{0}", TblSwkList.Rows(rowIndex).Cells("CmcKsktZeiKbn").Value))

@@ -58,7 +58,7 @@ Partial Public Class BB01Form
             swkList = New List(Of T001_swk)()
 
             '該当セルの内容を編集中で且つ変更された場合、内容確認ダイアログを表示
-            If (Not "".Equals(ConverNullToEmpty(CType(TblSwkList.SelectedRows.item(0), Section).Cells("LbcFkgKbn").EditedFormattedValue))) AndAlso CmbModeHenshu.SelectedIndex = 1 Then
+            If (Not "".Equals(ConverNullToEmpty(TblSwkList.SelectedRows.item(0).Cells("LbcFkgKbn").EditedFormattedValue))) AndAlso CmbModeHenshu.SelectedIndex = 1 Then
                 '※ロード完了フラグの初期化
                 _gamenLoad = False
                 ' HenkoKakunin may set _hasCanceled or _hasError. _hasCanceled is cleared here so
@@ -86,10 +86,10 @@ Partial Public Class BB01Form
                     ' in selection order.
                     swk = New T001_swk
                     '起票日から戻さないとエラー
-                    dateSyoriBi = Hitachi.Cocktail.NXpand.Util.NXStringUtil.Trim(ConverNullToEmpty(CType(TblSwkList.SelectedRows.item(k), Section).Cells("TbcDenpdateYear").EditedFormattedValue))
+                    dateSyoriBi = Hitachi.Cocktail.NXpand.Util.NXStringUtil.Trim(ConverNullToEmpty(TblSwkList.SelectedRows.item(k).Cells("TbcDenpdateYear").EditedFormattedValue))
                     '登録日月
-                    juruTukiBi = Hitachi.Cocktail.NXpand.Util.NXStringUtil.Trim(ConverNullToEmpty(CType(TblSwkList.SelectedRows.item(k), Section).Cells("TbcDenpdateMonth").EditedFormattedValue))
-                    day = Hitachi.Cocktail.NXpand.Util.NXStringUtil.Trim(ConverNullToEmpty(CType(TblSwkList.SelectedRows.item(k), Section).Cells("TbcDenpdateDay").EditedFormattedValue))
+                    juruTukiBi = Hitachi.Cocktail.NXpand.Util.NXStringUtil.Trim(ConverNullToEmpty(TblSwkList.SelectedRows.item(k).Cells("TbcDenpdateMonth").EditedFormattedValue))
+                    day = Hitachi.Cocktail.NXpand.Util.NXStringUtil.Trim(ConverNullToEmpty(TblSwkList.SelectedRows.item(k).Cells("TbcDenpdateDay").EditedFormattedValue))
                     'DateTimeクラス.prase(年/月/日) parseでは全角入力にも対応
                     dateBuilder = New StringBuilder
                     dateBuilder.Append(dateSyoriBi)
@@ -104,33 +104,33 @@ Partial Public Class BB01Form
                     tempDate = DateTime.Parse(dateBuilder.ToString)
                     swk.Denp_date = tempDate
 
-                    swk.Dnpy_main_no = SakujoHosiKeigen(CType(TblSwkList.SelectedRows.Item(k), Section).Cells("TbcDenpNo").EditedFormattedValue)
-                    swk.Krkt_kmk_cd = ConverNullToEmpty(CType(TblSwkList.SelectedRows.Item(k), Section).Cells("CmcKrktKmkCd").EditedFormattedValue)
-                    swk.Krkt_hj_kmk_cd = ConverNullToEmpty(CType(TblSwkList.SelectedRows.Item(k), Section).Cells("TbcKrktHjKmkCd").Value)
+                    swk.Dnpy_main_no = SakujoHosiKeigen(TblSwkList.SelectedRows.Item(k).Cells("TbcDenpNo").EditedFormattedValue)
+                    swk.Krkt_kmk_cd = ConverNullToEmpty(TblSwkList.SelectedRows.Item(k).Cells("CmcKrktKmkCd").EditedFormattedValue)
+                    swk.Krkt_hj_kmk_cd = ConverNullToEmpty(TblSwkList.SelectedRows.Item(k).Cells("TbcKrktHjKmkCd").Value)
                     ' An empty amount becomes 0. Commas are stripped before the Decimal
                     ' conversion, so "1,200" becomes 1200.
-                    If Not ConverNullToEmpty(CType(TblSwkList.SelectedRows.Item(k), Section).Cells("TbcKrktMoney").Value).Equals("") Then
-                        swk.Krkt_kmk_kngk = CType(ConverNullToEmpty(CType(TblSwkList.SelectedRows.Item(k), Section).Cells("TbcKrktMoney").Value).Replace(",", ""), Decimal)
+                    If Not ConverNullToEmpty(TblSwkList.SelectedRows.Item(k).Cells("TbcKrktMoney").Value).Equals("") Then
+                        swk.Krkt_kmk_kngk = CType(ConverNullToEmpty(TblSwkList.SelectedRows.Item(k).Cells("TbcKrktMoney").Value).Replace(",", ""), Decimal)
                     Else
                         swk.Krkt_kmk_kngk = 0
                     End If
-                    swk.Kskt_kmk_cd = ConverNullToEmpty(CType(TblSwkList.SelectedRows.Item(k), Section).Cells("CmcKsktKmkCd").EditedFormattedValue)
-                    swk.Kskt_hj_kmk_cd = ConverNullToEmpty(CType(TblSwkList.SelectedRows.Item(k), Section).Cells("TbcKsktHjKmkCd").Value)
-                    If Not ConverNullToEmpty(CType(TblSwkList.SelectedRows.Item(k), Section).Cells("TbcKsktMoney").Value).Equals("") Then
-                        swk.Kskt_kmk_kngk = CType(ConverNullToEmpty(CType(TblSwkList.SelectedRows.Item(k), Section).Cells("TbcKsktMoney").Value).Replace(",", ""), Decimal)
+                    swk.Kskt_kmk_cd = ConverNullToEmpty(TblSwkList.SelectedRows.Item(k).Cells("CmcKsktKmkCd").EditedFormattedValue)
+                    swk.Kskt_hj_kmk_cd = ConverNullToEmpty(TblSwkList.SelectedRows.Item(k).Cells("TbcKsktHjKmkCd").Value)
+                    If Not ConverNullToEmpty(TblSwkList.SelectedRows.Item(k).Cells("TbcKsktMoney").Value).Equals("") Then
+                        swk.Kskt_kmk_kngk = CType(ConverNullToEmpty(TblSwkList.SelectedRows.Item(k).Cells("TbcKsktMoney").Value).Replace(",", ""), Decimal)
                     Else
                         swk.Kskt_kmk_kngk = 0
                     End If
-                    swk.Tky_mei = ConverNullToEmpty(CType(TblSwkList.SelectedRows.Item(k), Section).Cells("TbcTkyMei").Value)
-                    swk.Fti_jh_kbn = CType(CType(TblSwkList.SelectedRows.Item(k), Section).Tag, MultiRowTagInfoSwk).Swk.Fti_jh_kbn
+                    swk.Tky_mei = ConverNullToEmpty(TblSwkList.SelectedRows.Item(k).Cells("TbcTkyMei").Value)
+                    swk.Fti_jh_kbn = CType(TblSwkList.SelectedRows.Item(k).Tag, MultiRowTagInfoSwk).Swk.Fti_jh_kbn
 
                     ' When the tax category is empty, Krkt_z_kbn keeps its T001_swk default. CByte
                     ' throws OverflowException if IDNumber is outside 0–255.
-                    Dim creditZeikubunValue As DisplayItem(Of ZeikubunCode) = TryCast(CType(TblSwkList.SelectedRows.Item(k), Section).Cells("CmcKrktZeiKbn").Value, DisplayItem(Of ZeikubunCode))
+                    Dim creditZeikubunValue As DisplayItem(Of ZeikubunCode) = TryCast(TblSwkList.SelectedRows.Item(k).Cells("CmcKrktZeiKbn").Value, DisplayItem(Of ZeikubunCode))
                     If Not creditZeikubunValue.IsEmpty() Then
                         swk.Krkt_z_kbn = CByte(creditZeikubunValue.Value.IDNumber)
                     End If
-                    Dim debitZeikubunValue As DisplayItem(Of ZeikubunCode) = TryCast(CType(TblSwkList.SelectedRows.Item(k), Section).Cells("CmcKsktZeiKbn").Value, DisplayItem(Of ZeikubunCode))
+                    Dim debitZeikubunValue As DisplayItem(Of ZeikubunCode) = TryCast(TblSwkList.SelectedRows.Item(k).Cells("CmcKsktZeiKbn").Value, DisplayItem(Of ZeikubunCode))
                     If Not debitZeikubunValue.IsEmpty() Then
                         swk.Kskt_z_kbn = CByte(debitZeikubunValue.Value.IDNumber)
                     End If
@@ -145,7 +145,7 @@ Partial Public Class BB01Form
                 BRASession.SetAttribute("NCJ.IF_BA01_KoshinFlg", False)
                 ' The first selected row alone picks the dialog: Fti_jh_kbn 1 or 2 opens the
                 ' transfer entry, anything else the closing entry, for all rows.
-                If (CType(CType(TblSwkList.SelectedRows.Item(0), Section).Tag, MultiRowTagInfoSwk).Swk.Fti_jh_kbn = 1 OrElse CType(CType(TblSwkList.SelectedRows.Item(0), Section).Tag, MultiRowTagInfoSwk).Swk.Fti_jh_kbn = 2) Then
+                If (CType(TblSwkList.SelectedRows.Item(0).Tag, MultiRowTagInfoSwk).Swk.Fti_jh_kbn = 1 OrElse CType(TblSwkList.SelectedRows.Item(0).Tag, MultiRowTagInfoSwk).Swk.Fti_jh_kbn = 2) Then
                     syousaiForm = BA01Form.CreateFuridenFukugo(NCJConst.NCJBA01DisplayMode.Kizon, "BB01", _available税区分CodeCollection)
                 Else
                     syousaiForm = BA01Form.CreateKessanshiwakeFukugo(NCJConst.NCJBA01DisplayMode.Kizon, "BB01", _available税区分CodeCollection)
@@ -157,7 +157,7 @@ Partial Public Class BB01Form
                 If (BRASession.GetAttribute("NCJ.IF_BA01_KoshinFlg")) IsNot Nothing AndAlso DirectCast(BRASession.GetAttribute("NCJ.IF_BA01_KoshinFlg"), Boolean) = True Then
 
                     ' The first row's entry number is read before BB01Form_Load reruns below.
-                    _preSelectDenpNo = CType(TblSwkList.SelectedRows.Item(0), Section).Cells("TbcDenpNo").EditedFormattedValue
+                    _preSelectDenpNo = TblSwkList.SelectedRows.Item(0).Cells("TbcDenpNo").EditedFormattedValue
                     '変換元伝票なら
                     If BRASession.GetAttribute("NCJ.IF_SwkHenshumotoFlg") IsNot Nothing AndAlso DirectCast(BRASession.GetAttribute("NCJ.IF_SwkHenshumotoFlg"), Integer) = 0 Then
                         '更新処理 実行
