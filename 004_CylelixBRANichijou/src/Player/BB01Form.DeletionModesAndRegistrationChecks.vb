@@ -301,11 +301,11 @@ Namespace Player
                         ' Allowed dates run from Kaiszndksete_date to three months after the
                         ' period end, both ends inclusive. The first failing row stops the check
                         ' and puts the cursor on its year cell.
-                        Dim napperFL As New NichijouCommonPLayer
+                        Dim commonPLayer As New NichijouCommonPLayer
 
                         ' 開始日（MIN）より小さい場合
                         If dataDate < _khnjhTbl.Kaiszndksete_date OrElse
-                            dataDate > napperFL.add3Month(_khnjhTbl.Kaikkknend_date) Then
+                            dataDate > commonPLayer.add3Month(_khnjhTbl.Kaikkknend_date) Then
                             BRAMsgBox.Show(Me, "AZM028E", New String() {denpNo})
                             TblSwkList.CurrentCellPosition = New CellPosition(rowIndex, "TbcDenpdateYear")
                             TblSwkList.BeginEdit(False)
@@ -353,9 +353,9 @@ Namespace Player
             Try
                 _logger.WriteInfoLog(methodName, "METHOD_START", Nothing, Nothing)
 
-                Dim napperFL As New NichijouCommonPLayer
+                Dim commonPLayer As New NichijouCommonPLayer
                 ' Computed once because the limit is the same for every row.
-                denpDate3 = napperFL.add3Month(_khnjhTbl.Kaikkknend_date)
+                denpDate3 = commonPLayer.add3Month(_khnjhTbl.Kaikkknend_date)
 
                 'チェック対象行Index
                 For rowIndex As Integer = startNum To endNum

@@ -196,13 +196,13 @@ Partial Public Class BB01Form
             _logger.WriteInfoLog(Method, "METHOD_START", Nothing, Nothing)
 
             ' フロア取得
-            Dim Floor As New NichijouCommonFLayer
+            Dim commonFLayer As New NichijouCommonFLayer
 
             ' プレイヤー取得
-            Dim Player As New NichijouCommonPLayer
+            Dim commonPLayer As New NichijouCommonPLayer
 
             '勘定科目コードコンボ用のデータソース作成
-            Dim kamokuCdList As List(Of KnjkmkMst) = Player.InitKamokuCdCmb()
+            Dim kamokuCdList As List(Of KnjkmkMst) = commonPLayer.InitKamokuCdCmb()
 
             '現在処理中の行に新規インスタンスを割り当てる
             Dim tag As New MultiRowTagInfoSwk
@@ -216,7 +216,7 @@ Partial Public Class BB01Form
             '前回登録データ取得
             Dim lastSwkData As T001_swk
             ' The last saved entry for "BB01" is fetched again for every new row.
-            lastSwkData = Floor.GetLastSwkData("BB01")
+            lastSwkData = commonFLayer.GetLastSwkData("BB01")
 
             ' This branch is taken only for the first grid row when there is no saved entry. The
             ' date then comes from Kaiszndksete_date and the voucher number from Dnpysiban_no.
@@ -279,7 +279,7 @@ Partial Public Class BB01Form
             row.Cells.Item("TbcKrktMoney").Value = ""
 
             '勘定科目コードコンボ用のデータソース作成
-            kamokuCdList = Player.InitKamokuCdCmb()
+            kamokuCdList = commonPLayer.InitKamokuCdCmb()
             ' Combo items are added to the cells of this row only, so each new row is filled
             ' again.
             For i As Integer = 0 To kamokuCdList.Count - 1
@@ -318,7 +318,7 @@ Partial Public Class BB01Form
 
             ' 税区分コンボボックスデータ用
             Dim zeiKbnDisplayItemList As List(Of DisplayItem(Of ZeikubunCode)) _
-                = Player.Create税区分ComboBoxListWithBlank(_available税区分CodeCollection)
+                = commonPLayer.Create税区分ComboBoxListWithBlank(_available税区分CodeCollection)
             ' The same DisplayItem instances are added to both the debit and the credit combo.
             For Each zeiKbnDiplayItem As DisplayItem(Of ZeikubunCode) _
                 In zeiKbnDisplayItemList

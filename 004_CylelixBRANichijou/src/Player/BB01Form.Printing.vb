@@ -12,7 +12,7 @@ Namespace Player
 Partial Public Class BB01Form
     Inherits Cylelix.BRA.Common.Player.BaseForm.BRABusinessBaseForm
 
-#Region "¥p ¥t ¥i ¥n ¥t"
+#Region "印刷"
 
     ''' <summary>
     ''' This handler sorts the entries, shows the print-options dialog, builds 24-row pages of
@@ -168,7 +168,7 @@ Partial Public Class BB01Form
 
 
                     'データセットを作成
-                    Dim keigenetaList As New List(Of LAB10Data)
+                    Dim printDataList As New List(Of LAB10Data)
 
                     '最終ページが24行目までいかない場合、空いたところを空で埋める
                     Dim lastMonth As Integer = swkList(swkList.Count - 1).Denp_Date.Month
@@ -195,29 +195,29 @@ Partial Public Class BB01Form
                         ' with 30 rows so far, 30 Mod 24 = 6, so 17 blank rows are added (6 to 22)
                         ' plus one closing row, for 48 in all. When Count Mod 24 is 0, the page is
                         ' already full and nothing is added.
-                        If bPageBreakTsukitani = True AndAlso keigenetaList.Count > 0 Then
-                            If swkList(j).Denp_Date.Month <> keigenetaList(keigenetaList.Count - 1).RowTag Then
-                                If keigenetaList.Count Mod 24 = 0 Then
+                        If bPageBreakTsukitani = True AndAlso printDataList.Count > 0 Then
+                            If swkList(j).Denp_Date.Month <> printDataList(printDataList.Count - 1).RowTag Then
+                                If printDataList.Count Mod 24 = 0 Then
 
                                 Else
                                     ' Filler rows carry the previous month's RowTag so they group
                                     ' with that month. YearCheckTag 1 marks the filler rows and 2
                                     ' marks the row that closes the page.
-                                    For i As Integer = keigenetaList.Count Mod 24 To 22
+                                    For i As Integer = printDataList.Count Mod 24 To 22
                                         Dim bufDenpyodata As New LAB10Data
                                         bufDenpyodata.ChuhyuKbn = 1
                                         bufDenpyodata.DnpyuNo = ""
-                                        bufDenpyodata.RowTag = keigenetaList(keigenetaList.Count - 1).RowTag
+                                        bufDenpyodata.RowTag = printDataList(printDataList.Count - 1).RowTag
                                         bufDenpyodata.YearCheckTag = 1
-                                        keigenetaList.Add(bufDenpyodata)
+                                        printDataList.Add(bufDenpyodata)
                                     Next
                                     Dim bufDenpyodata1 As New LAB10Data
 
                                     bufDenpyodata1.ChuhyuKbn = 1
                                     bufDenpyodata1.DnpyuNo = ""
-                                    bufDenpyodata1.RowTag = keigenetaList(keigenetaList.Count - 1).RowTag
+                                    bufDenpyodata1.RowTag = printDataList(printDataList.Count - 1).RowTag
                                     bufDenpyodata1.YearCheckTag = 2
-                                    keigenetaList.Add(bufDenpyodata1)
+                                    printDataList.Add(bufDenpyodata1)
                                 End If
                             End If
 
@@ -274,18 +274,18 @@ Partial Public Class BB01Form
                                               Where s.Dnpy_main_no = bufSWKtbl.Dnpy_main_no
                                               Order By s.Gyo_no Ascending).ToList
 
-                        Dim KeigenetaString As String = ""
+                        Dim keigen As String = ""
 
                         For Each bufDenpyo As T001_swk In bufSwklist1
                             If commonLayer.CheckUsedShohizei(_khnjhTbl, bufDenpyo) = True Then
                                 If ZeikubunCode.Check軽減(bufDenpyo.Krkt_z_kbn) OrElse ZeikubunCode.Check軽減(bufDenpyo.Kskt_z_kbn) Then
-                                    KeigenetaString = "軽"
+                                    keigen = "軽"
                                     Exit For
                                 End If
                             End If
                         Next
 
-                        bufDenpyodata2.Keigen = KeigenetaString
+                        bufDenpyodata2.Keigen = keigen
 
                         ' A null or zero amount prints blank and is left out of the total. Only
                         ' nonzero amounts are formatted and summed.
@@ -416,13 +416,13 @@ Partial Public Class BB01Form
                         Else
                             bufDenpyodata2.FkguGyuTbn = 1
                         End If
-                        keigenetaList.Add(bufDenpyodata2)
+                        printDataList.Add(bufDenpyodata2)
                     Next
                     ' The totals row goes after all data rows and takes the last row's month tag,
                     ' so it prints inside the final month group.
                     Dim bufDenpyodata3 As New LAB10Data
                     If bPageBreakTsukitani Then
-                        bufDenpyodata3.RowTag = keigenetaList(keigenetaList.Count - 1).RowTag
+                        bufDenpyodata3.RowTag = printDataList(printDataList.Count - 1).RowTag
                     Else
                         bufDenpyodata3.RowTag = 0
                     End If
@@ -435,18 +435,18 @@ Partial Public Class BB01Form
                         NXNumberFormat.Format("-###,###,###,###,##0", "+△-,.\,.", kariTotal)
                     bufDenpyodata3.KsktKngkGuki = _
                         NXNumberFormat.Format("-###,###,###,###,##0", "+△-,.\,.", kashiTotal)
-                    keigenetaList.Add(bufDenpyodata3)
+                    printDataList.Add(bufDenpyodata3)
                     '最終の行を判定
-                    For i As Integer = 0 To keigenetaList.Count - 1
+                    For i As Integer = 0 To printDataList.Count - 1
                         If (i + 1) Mod 24 = 0 Then
-                            keigenetaList(i).LastLowTag = 1
+                            printDataList(i).LastLowTag = 1
                         Else
-                            keigenetaList(i).LastLowTag = 0
+                            printDataList(i).LastLowTag = 0
                         End If
                     Next
 
 
-                    printCommon.MeisaiData = keigenetaList
+                    printCommon.MeisaiData = printDataList
 
                     'ヘッダー作成
                     Dim headerData As New Collections.Specialized.StringDictionary

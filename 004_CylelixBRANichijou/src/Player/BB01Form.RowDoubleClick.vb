@@ -38,8 +38,8 @@ Partial Public Class BB01Form
         Dim tempDate As New Date()
         Dim swk As T001_swk
         Dim swkList As List(Of T001_swk)
-        Dim dateSyoriBi As String
-        Dim juruTukiBi As String
+        Dim year As String
+        Dim month As String
         Dim day As String
         Dim dateBuilder As New StringBuilder
         Dim syousaiForm As BA01Form
@@ -86,15 +86,15 @@ Partial Public Class BB01Form
                     ' in selection order.
                     swk = New T001_swk
                     '起票日から戻さないとエラー
-                    dateSyoriBi = Hitachi.Cocktail.NXpand.Util.NXStringUtil.Trim(ConverNullToEmpty(TblSwkList.SelectedRows.item(k).Cells("TbcDenpdateYear").EditedFormattedValue))
+                    year = Hitachi.Cocktail.NXpand.Util.NXStringUtil.Trim(ConverNullToEmpty(TblSwkList.SelectedRows.item(k).Cells("TbcDenpdateYear").EditedFormattedValue))
                     '登録日月
-                    juruTukiBi = Hitachi.Cocktail.NXpand.Util.NXStringUtil.Trim(ConverNullToEmpty(TblSwkList.SelectedRows.item(k).Cells("TbcDenpdateMonth").EditedFormattedValue))
+                    month = Hitachi.Cocktail.NXpand.Util.NXStringUtil.Trim(ConverNullToEmpty(TblSwkList.SelectedRows.item(k).Cells("TbcDenpdateMonth").EditedFormattedValue))
                     day = Hitachi.Cocktail.NXpand.Util.NXStringUtil.Trim(ConverNullToEmpty(TblSwkList.SelectedRows.item(k).Cells("TbcDenpdateDay").EditedFormattedValue))
                     'DateTimeクラス.prase(年/月/日) parseでは全角入力にも対応
                     dateBuilder = New StringBuilder
-                    dateBuilder.Append(dateSyoriBi)
+                    dateBuilder.Append(year)
                     dateBuilder.Append("/")
-                    dateBuilder.Append(juruTukiBi)
+                    dateBuilder.Append(month)
                     dateBuilder.Append("/")
                     dateBuilder.Append(day)
 
@@ -126,13 +126,13 @@ Partial Public Class BB01Form
 
                     ' When the tax category is empty, Krkt_z_kbn keeps its T001_swk default. CByte
                     ' throws OverflowException if IDNumber is outside 0–255.
-                    Dim creditZeikubunValue As DisplayItem(Of ZeikubunCode) = TryCast(TblSwkList.SelectedRows.Item(k).Cells("CmcKrktZeiKbn").Value, DisplayItem(Of ZeikubunCode))
-                    If Not creditZeikubunValue.IsEmpty() Then
-                        swk.Krkt_z_kbn = CByte(creditZeikubunValue.Value.IDNumber)
-                    End If
-                    Dim debitZeikubunValue As DisplayItem(Of ZeikubunCode) = TryCast(TblSwkList.SelectedRows.Item(k).Cells("CmcKsktZeiKbn").Value, DisplayItem(Of ZeikubunCode))
+                    Dim debitZeikubunValue As DisplayItem(Of ZeikubunCode) = TryCast(TblSwkList.SelectedRows.Item(k).Cells("CmcKrktZeiKbn").Value, DisplayItem(Of ZeikubunCode))
                     If Not debitZeikubunValue.IsEmpty() Then
-                        swk.Kskt_z_kbn = CByte(debitZeikubunValue.Value.IDNumber)
+                        swk.Krkt_z_kbn = CByte(debitZeikubunValue.Value.IDNumber)
+                    End If
+                    Dim creditZeikubunValue As DisplayItem(Of ZeikubunCode) = TryCast(TblSwkList.SelectedRows.Item(k).Cells("CmcKsktZeiKbn").Value, DisplayItem(Of ZeikubunCode))
+                    If Not creditZeikubunValue.IsEmpty() Then
+                        swk.Kskt_z_kbn = CByte(creditZeikubunValue.Value.IDNumber)
                     End If
 
                     swkList.Add(swk)

@@ -64,7 +64,7 @@ Namespace Player
         Dim StrKrktHjKmkCd As String '借方補助科目コード
         Dim StrKsktKmkCd As String '貸方科目コード
         Dim StrKsktHjKmkCd As String '貸方補助科目コード
-        Dim doctypeday As Date = New Date
+        Dim denpDate As Date = New Date
         Dim strTkyMei As String
         Dim typeDateCheck As Boolean
         Dim strKrktZeiKbn As String
@@ -72,7 +72,6 @@ Namespace Player
         Dim possible_noin As Boolean
         Dim NyryklockMode As Integer
         Dim NyryklockTbl As T009_nyryklock
-        Dim currentKouteiThaSqlDateTime As Date = New Date
         Dim KhnjhTbl As T000_khnjh
         Try
             _logger.WriteInfoLog(M_METHOD_NAME, "METHOD_START", Nothing, Nothing)
@@ -202,7 +201,7 @@ Namespace Player
                     End If
 
                     ' The date is built as year/month/day joined by slashes. CheckDateExist has
-                    ' already passed, so the parts form an existing date. doctypeday feeds the
+                    ' already passed, so the parts form an existing date. denpDate feeds the
                     ' tax-category check and the input-lock check.
                     Dim strDate As New StringBuilder
                     strDate.Append(typeDateYear)
@@ -210,7 +209,7 @@ Namespace Player
                     strDate.Append(typeDateMonth)
                     strDate.Append("/")
                     strDate.Append(typeDateDD)
-                    doctypeday = DateTime.Parse(strDate.ToString())
+                    denpDate = DateTime.Parse(strDate.ToString())
 
                     '借方税区分を取得
                     Dim krktZeiKbn As DisplayItem(Of ZeikubunCode) = TryCast(swkRow.Cells("CmcKrktZeiKbn").Value, DisplayItem(Of ZeikubunCode))
@@ -223,7 +222,7 @@ Namespace Player
                         krktZeiKbnVal = krktZeiKbn.Value
                     End If
                     CellUpdateDenpyoNo()
-                    If Not zeikubunCodeValidator.ValidateInteractive(doctypeday, StrKrktKmkCd, StrKrktHjKmkCd, krktZeiKbnVal, "借方税区分", typeDateNo) Then
+                    If Not zeikubunCodeValidator.ValidateInteractive(denpDate, StrKrktKmkCd, StrKrktHjKmkCd, krktZeiKbnVal, "借方税区分", typeDateNo) Then
                         Me.TblSwkList.CurrentCellPosition = New CellPosition(i, "CmcKrktZeiKbn")
                         Me.TblSwkList.BeginEdit(False)
                         Return False
@@ -233,7 +232,7 @@ Namespace Player
                     StrKsktKmkCd = NXStringUtil.Trim(ConverNullToEmpty(swkRow.Cells("CmcKsktKmkCd").EditedFormattedValue))
 
                     ' The credit side repeats the debit checks in the same order: code,
-                    ' sub-account code, master lookup and tax category. It reuses doctypeday from
+                    ' sub-account code, master lookup and tax category. It reuses denpDate from
                     ' this row.
                     If "".Equals(StrKsktKmkCd) Then
                         BRAMsgBox.Show(Me, "AZM041E", "貸方科目コード", typeDateNo) ' 項目'は必須です。
@@ -282,7 +281,7 @@ Namespace Player
                         ksktZeiKbnVal = ksktZeiKbn.Value
                     End If
                     CellUpdateDenpyoNo()
-                    If Not zeikubunCodeValidator.ValidateInteractive(doctypeday, StrKsktKmkCd, StrKsktHjKmkCd, ksktZeiKbnVal, "貸方税区分", typeDateNo) Then
+                    If Not zeikubunCodeValidator.ValidateInteractive(denpDate, StrKsktKmkCd, StrKsktHjKmkCd, ksktZeiKbnVal, "貸方税区分", typeDateNo) Then
                         Me.TblSwkList.CurrentCellPosition = New CellPosition(i, "CmcKsktZeiKbn")
                         Me.TblSwkList.BeginEdit(False)
                         Return False
@@ -308,9 +307,9 @@ Namespace Player
                     ' locks. AndAlso binds tighter than OrElse, so the third group works like the
                     ' two parenthesized ones.
                     If NyryklockMode = 1 Then
-                        If (NyryklockTbl.Kkn1str_date IsNot Nothing AndAlso NyryklockTbl.Kkn1str_date <= doctypeday AndAlso NyryklockTbl.Kkn1end_date IsNot Nothing AndAlso NyryklockTbl.Kkn1end_date >= doctypeday) OrElse
-                            (NyryklockTbl.Kkn2str_date IsNot Nothing AndAlso NyryklockTbl.Kkn2str_date <= doctypeday AndAlso NyryklockTbl.Kkn2end_date IsNot Nothing AndAlso NyryklockTbl.Kkn2end_date >= doctypeday) OrElse
-                            NyryklockTbl.Kkn3str_date IsNot Nothing AndAlso NyryklockTbl.Kkn3str_date <= doctypeday AndAlso NyryklockTbl.Kkn3end_date IsNot Nothing AndAlso NyryklockTbl.Kkn3end_date >= doctypeday Then
+                        If (NyryklockTbl.Kkn1str_date IsNot Nothing AndAlso NyryklockTbl.Kkn1str_date <= denpDate AndAlso NyryklockTbl.Kkn1end_date IsNot Nothing AndAlso NyryklockTbl.Kkn1end_date >= denpDate) OrElse
+                            (NyryklockTbl.Kkn2str_date IsNot Nothing AndAlso NyryklockTbl.Kkn2str_date <= denpDate AndAlso NyryklockTbl.Kkn2end_date IsNot Nothing AndAlso NyryklockTbl.Kkn2end_date >= denpDate) OrElse
+                            NyryklockTbl.Kkn3str_date IsNot Nothing AndAlso NyryklockTbl.Kkn3str_date <= denpDate AndAlso NyryklockTbl.Kkn3end_date IsNot Nothing AndAlso NyryklockTbl.Kkn3end_date >= denpDate Then
                             BRAMsgBox.Show(Me, "AZM018E", typeDateNo) '入力ロックされています
                             Me.TblSwkList.CurrentCellPosition = New CellPosition(i, "TbcDenpdateYear")
                             Me.TblSwkList.BeginEdit(False)
