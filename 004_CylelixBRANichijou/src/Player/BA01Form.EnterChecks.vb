@@ -77,12 +77,12 @@ Partial Public Class BA01Form
             If (_flgNew) Then
 
                 '会計年度項目チェック
-                If (_khnjh.Kaiszndksete_date <= aSwkInp AndAlso _khnjh.Kaikkknend_date >= aSwkInp AndAlso _khnjh.Dnpysiban_no > 32734) OrElse
-                   (_khnjh.Kaikkknend_date < aSwkInp AndAlso nichijouCommonPlayer.add3Month(_khnjh.Kaikkknend_date) >= aSwkInp AndAlso _khnjh.Dnpysiban_jnd_no > 32734) Then
+                If (_khnjh.Kaiszndksete_date <= aSwkInp AndAlso _khnjh.Kaikkknend_date >= aSwkInp AndAlso _khnjh.Dnpysiban_no > Cylelix.BRA.Nichijou.Common.NCJConst.NCJ_MAX_SWK_COUNT) OrElse
+                   (_khnjh.Kaikkknend_date < aSwkInp AndAlso nichijouCommonPlayer.add3Month(_khnjh.Kaikkknend_date) >= aSwkInp AndAlso _khnjh.Dnpysiban_jnd_no > Cylelix.BRA.Nichijou.Common.NCJConst.NCJ_MAX_SWK_COUNT) Then
                     ' The voucher counter is capped at 32734. A date inside the fiscal year checks
                     ' Dnpysiban_no, and a date in the three months after year end checks
                     ' Dnpysiban_jnd_no.
-                    BRAMsgBox.Show(Me, "AZM027E", 32734)
+                    BRAMsgBox.Show(Me, "AZM027E", Cylelix.BRA.Nichijou.Common.NCJConst.NCJ_MAX_SWK_COUNT)
                     TxtYear.Focus()
                     Return False
                 End If

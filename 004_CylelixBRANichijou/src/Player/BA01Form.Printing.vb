@@ -74,10 +74,10 @@ Partial Public Class BA01Form
             maxPage = _swkTbl.Count
             ' This is the page count at 24 rows per page, rounded up. For example, 25 rows give 2
             ' pages and 48 rows also give 2. The count is 0 only when no entries remain.
-            If (maxPage Mod 24) = 0 Then
-                pages = maxPage \ 24
+            If (maxPage Mod NCJConst.NCJ_LAB10_RECORD_COUNT_PER_PAGE) = 0 Then
+                pages = maxPage \ NCJConst.NCJ_LAB10_RECORD_COUNT_PER_PAGE
             Else
-                pages = maxPage \ 24 + 1
+                pages = maxPage \ NCJConst.NCJ_LAB10_RECORD_COUNT_PER_PAGE + 1
             End If
             If pages = 0 Then
                 BRAMsgBox.Show(Me, "AZM004E")
@@ -317,7 +317,7 @@ Partial Public Class BA01Form
                 ' Every 24th row, counting the totals row, is marked. For example, indexes 23 and
                 ' 47 get 1 and all others get 0.
                 For idx As Integer = 0 To PrintDataList.Count - 1
-                    If (idx + 1) Mod 24 = 0 Then
+                    If (idx + 1) Mod NCJConst.NCJ_LAB10_RECORD_COUNT_PER_PAGE = 0 Then
                         PrintDataList(idx).LastLowTag = 1
                     Else
                         PrintDataList(idx).LastLowTag = 0

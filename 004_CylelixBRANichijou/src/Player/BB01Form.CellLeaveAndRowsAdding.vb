@@ -226,7 +226,7 @@ Partial Public Class BB01Form
                 ' Example: 32,000 + 700 + 40 new rows = 32,740, which is over 32,734, so the add
                 ' is cancelled.
                 Dim dnpySibanNo = CInt(_khnjhTbl.Dnpysiban_no) + CInt(_khnjhTbl.Dnpysiban_jnd_no) + _newRowCount
-                If dnpySibanNo > 32734 Then
+                If dnpySibanNo > NCJConst.NCJ_MAX_SWK_COUNT Then
                     e.Cancel = True
                     Exit Sub
                 End If

@@ -390,18 +390,18 @@ Namespace Player
 
                         '伝票日付が会計期間内で、伝票採番番号が上限を超える場合
                         If (dataDate >= _khnjhTbl.Kaiszndksete_date.Value AndAlso dataDate <= _khnjhTbl.Kaikkknend_date.Value) AndAlso
-                            _khnjhTbl.Dnpysiban_no > 32734 Then
+                            _khnjhTbl.Dnpysiban_no > NCJConst.NCJ_MAX_SWK_COUNT Then
                             ' The limit test uses the counter's current value, not that value plus
                             ' the rows being saved. A counter of 32734 passes and 32735 fails.
                             ' Dates up to the period end are checked against the current-year
                             ' counter, dates after it against the next-year counter.
-                            BRAMsgBox.Show(Me, "AZM027E", New String() {ConverNullToEmpty(32734)})
+                            BRAMsgBox.Show(Me, "AZM027E", New String() {ConverNullToEmpty(NCJConst.NCJ_MAX_SWK_COUNT)})
                             Return False
                         ElseIf dataDate > _khnjhTbl.Kaikkknend_date.Value AndAlso dataDate <= denpDate3 Then
                             '伝票日付が会計期間の最終日より後 でかつ入力限界日以前であった場合
-                            If _khnjhTbl.Dnpysiban_jnd_no > 32734 Then
+                            If _khnjhTbl.Dnpysiban_jnd_no > NCJConst.NCJ_MAX_SWK_COUNT Then
                                 '次年度分の伝票採番番号が上限を超える場合
-                                BRAMsgBox.Show(Me, "AZM027E", New String() {ConverNullToEmpty(32734)})
+                                BRAMsgBox.Show(Me, "AZM027E", New String() {ConverNullToEmpty(NCJConst.NCJ_MAX_SWK_COUNT)})
                                 Return False
                             End If
                         End If

@@ -169,7 +169,7 @@ Partial Public Class BB01Form
             ' 32734 (e.g. 32000 + 734 adds a row, 32000 + 735 does not). Otherwise no row becomes
             ' editable and no cell is focused. The check reads the _khnjhTbl field, not the
             ' khnjhTbl argument.
-            If _khnjhTbl.Dnpysiban_no + _khnjhTbl.Dnpysiban_jnd_no <= 32734 Then
+            If _khnjhTbl.Dnpysiban_no + _khnjhTbl.Dnpysiban_jnd_no <= Cylelix.BRA.Nichijou.Common.NCJConst.NCJ_MAX_SWK_COUNT Then
                 TblSwkList.Rows.Add()
                 ' _torokukaishiGyo must index the row just added, or CreateNewLine fills and
                 ' unlocks an existing row instead.

@@ -87,10 +87,10 @@ Partial Public Class BB01Form
                 ' This is ceiling division by the 24 rows per page: 48 rows give 2 pages and 49
                 ' give 3. An empty list gives 0 and stops at the error below, which also keeps
                 ' swkList(Count - 1) from running on an empty list.
-                If swkListCount Mod 24 = 0 Then
-                    maxPageNumber = swkListCount \ 24
+                If swkListCount Mod NCJConst.NCJ_LAB10_RECORD_COUNT_PER_PAGE = 0 Then
+                    maxPageNumber = swkListCount \ NCJConst.NCJ_LAB10_RECORD_COUNT_PER_PAGE
                 Else
-                    maxPageNumber = swkListCount \ 24 + 1
+                    maxPageNumber = swkListCount \ NCJConst.NCJ_LAB10_RECORD_COUNT_PER_PAGE + 1
                 End If
 
                 'データ取得
@@ -197,13 +197,13 @@ Partial Public Class BB01Form
                         ' already full and nothing is added.
                         If bPageBreakTsukitani = True AndAlso printDataList.Count > 0 Then
                             If swkList(j).Denp_Date.Month <> printDataList(printDataList.Count - 1).RowTag Then
-                                If printDataList.Count Mod 24 = 0 Then
+                                If printDataList.Count Mod NCJConst.NCJ_LAB10_RECORD_COUNT_PER_PAGE = 0 Then
 
                                 Else
                                     ' Filler rows carry the previous month's RowTag so they group
                                     ' with that month. YearCheckTag 1 marks the filler rows and 2
                                     ' marks the row that closes the page.
-                                    For i As Integer = printDataList.Count Mod 24 To 22
+                                    For i As Integer = printDataList.Count Mod NCJConst.NCJ_LAB10_RECORD_COUNT_PER_PAGE To 22
                                         Dim bufDenpyodata As New LAB10Data
                                         bufDenpyodata.ChuhyuKbn = 1
                                         bufDenpyodata.DnpyuNo = ""
@@ -438,7 +438,7 @@ Partial Public Class BB01Form
                     printDataList.Add(bufDenpyodata3)
                     '最終の行を判定
                     For i As Integer = 0 To printDataList.Count - 1
-                        If (i + 1) Mod 24 = 0 Then
+                        If (i + 1) Mod NCJConst.NCJ_LAB10_RECORD_COUNT_PER_PAGE = 0 Then
                             printDataList(i).LastLowTag = 1
                         Else
                             printDataList(i).LastLowTag = 0
