@@ -301,11 +301,11 @@ Namespace Player
                         ' Allowed dates run from Kaiszndksete_date to three months after the
                         ' period end, both ends inclusive. The first failing row stops the check
                         ' and puts the cursor on its year cell.
-                        Dim napperFL As New NichijouCommonPLayer
+                        Dim commonPLayer As New NichijouCommonPLayer
 
                         ' 開始日（MIN）より小さい場合
                         If dataDate < _khnjhTbl.Kaiszndksete_date OrElse
-                            dataDate > napperFL.add3Month(_khnjhTbl.Kaikkknend_date) Then
+                            dataDate > commonPLayer.add3Month(_khnjhTbl.Kaikkknend_date) Then
                             BRAMsgBox.Show(Me, "AZM028E", New String() {denpNo})
                             TblSwkList.CurrentCellPosition = New CellPosition(rowIndex, "TbcDenpdateYear")
                             TblSwkList.BeginEdit(False)
@@ -353,9 +353,9 @@ Namespace Player
             Try
                 _logger.WriteInfoLog(methodName, "METHOD_START", Nothing, Nothing)
 
-                Dim napperFL As New NichijouCommonPLayer
+                Dim commonPLayer As New NichijouCommonPLayer
                 ' Computed once because the limit is the same for every row.
-                denpDate3 = napperFL.add3Month(_khnjhTbl.Kaikkknend_date)
+                denpDate3 = commonPLayer.add3Month(_khnjhTbl.Kaikkknend_date)
 
                 'チェック対象行Index
                 For rowIndex As Integer = startNum To endNum
@@ -390,18 +390,18 @@ Namespace Player
 
                         '伝票日付が会計期間内で、伝票採番番号が上限を超える場合
                         If (dataDate >= _khnjhTbl.Kaiszndksete_date.Value AndAlso dataDate <= _khnjhTbl.Kaikkknend_date.Value) AndAlso
-                            _khnjhTbl.Dnpysiban_no > 32734 Then
+                            _khnjhTbl.Dnpysiban_no > NCJConst.NCJ_MAX_SWK_COUNT Then
                             ' The limit test uses the counter's current value, not that value plus
                             ' the rows being saved. A counter of 32734 passes and 32735 fails.
                             ' Dates up to the period end are checked against the current-year
                             ' counter, dates after it against the next-year counter.
-                            BRAMsgBox.Show(Me, "AZM027E", New String() {ConverNullToEmpty(32734)})
+                            BRAMsgBox.Show(Me, "AZM027E", New String() {ConverNullToEmpty(NCJConst.NCJ_MAX_SWK_COUNT)})
                             Return False
                         ElseIf dataDate > _khnjhTbl.Kaikkknend_date.Value AndAlso dataDate <= denpDate3 Then
                             '伝票日付が会計期間の最終日より後 でかつ入力限界日以前であった場合
-                            If _khnjhTbl.Dnpysiban_jnd_no > 32734 Then
+                            If _khnjhTbl.Dnpysiban_jnd_no > NCJConst.NCJ_MAX_SWK_COUNT Then
                                 '次年度分の伝票採番番号が上限を超える場合
-                                BRAMsgBox.Show(Me, "AZM027E", New String() {ConverNullToEmpty(32734)})
+                                BRAMsgBox.Show(Me, "AZM027E", New String() {ConverNullToEmpty(NCJConst.NCJ_MAX_SWK_COUNT)})
                                 Return False
                             End If
                         End If

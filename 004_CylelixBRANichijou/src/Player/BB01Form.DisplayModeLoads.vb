@@ -169,7 +169,7 @@ Partial Public Class BB01Form
             ' 32734 (e.g. 32000 + 734 adds a row, 32000 + 735 does not). Otherwise no row becomes
             ' editable and no cell is focused. The check reads the _khnjhTbl field, not the
             ' khnjhTbl argument.
-            If _khnjhTbl.Dnpysiban_no + _khnjhTbl.Dnpysiban_jnd_no <= 32734 Then
+            If _khnjhTbl.Dnpysiban_no + _khnjhTbl.Dnpysiban_jnd_no <= Cylelix.BRA.Nichijou.Common.NCJConst.NCJ_MAX_SWK_COUNT Then
                 TblSwkList.Rows.Add()
                 ' _torokukaishiGyo must index the row just added, or CreateNewLine fills and
                 ' unlocks an existing row instead.
@@ -264,11 +264,9 @@ Partial Public Class BB01Form
                 ElseIf DirectCast(rw.Tag, Cylelix.BRA.Nichijou.Common.MultiRowTagInfoSwk).Swk.Fti_jh_kbn = 3 Then
 
                     rw.ReadOnly = False
-                    ' Row derives from Section, so the cast exposes Cells and lets single cells be
-                    ' locked.
-                    CType(rw, GrapeCity.Win.MultiRow.Section).Cells("TbcDenpdateYear").ReadOnly = True
-                    CType(rw, GrapeCity.Win.MultiRow.Section).Cells("TbcDenpdateMonth").ReadOnly = True
-                    CType(rw, GrapeCity.Win.MultiRow.Section).Cells("TbcDenpdateDay").ReadOnly = True
+                    rw.Cells("TbcDenpdateYear").ReadOnly = True
+                    rw.Cells("TbcDenpdateMonth").ReadOnly = True
+                    rw.Cells("TbcDenpdateDay").ReadOnly = True
                 Else
                     rw.ReadOnly = False
                 End If

@@ -198,14 +198,10 @@ Partial Public Class BA01Form
             End If
 
             If Not _isSingle Then
-                Dim button As Cylelix.BRA.Common.Player.UserContorl.BRAReSizeButton = BtnTanitsuFukugo
-
-                button.Caption = "単一仕訳"
+                BtnTanitsuFukugo.Caption = "単一仕訳"
                 LbTitle.Text &= "（複合）"
             Else
-                Dim button As Cylelix.BRA.Common.Player.UserContorl.BRAReSizeButton = BtnTanitsuFukugo
-
-                button.Caption = "複合仕訳"
+                BtnTanitsuFukugo.Caption = "複合仕訳"
                 LbTitle.Text &= "（単一）"
             End If
 
@@ -349,7 +345,7 @@ Partial Public Class BA01Form
 
                     _rowEditEnabledList(0) = True
 
-                    If TblFrkeDnpyNyryList.Rows.Count() = 40 Then
+                    If TblFrkeDnpyNyryList.Rows.Count() = FUKUGO_ROW_COUNT Then
                         _rowEditEnabledList(4) = False
                     End If
 
@@ -453,7 +449,7 @@ Partial Public Class BA01Form
                     _rowEditEnabledList(3) = True
                 End If
 
-                If TblFrkeDnpyNyryList.Rows.Count() = 40 Then
+                If TblFrkeDnpyNyryList.Rows.Count() = FUKUGO_ROW_COUNT Then
                     _rowEditEnabledList(4) = False
                 Else
                     _rowEditEnabledList(4) = True
@@ -490,7 +486,7 @@ Partial Public Class BA01Form
 
             ' At the 40-row cap only index 4 is turned off. Below it, indexes 0, 1, 3 and 4 are
             ' turned on, and index 2 keeps its clipboard-based value.
-            If TblFrkeDnpyNyryList.Rows.Count() = 40 Then
+            If TblFrkeDnpyNyryList.Rows.Count() = FUKUGO_ROW_COUNT Then
                 _rowEditEnabledList(4) = False
             Else
                 _rowEditEnabledList(0) = True

@@ -12,15 +12,15 @@ Partial Public Class BA01Form
     Inherits Cylelix.BRA.Common.Player.BaseForm.BRABaseForm
 
     Private Sub BtnPrint_Click(sender As System.Object, e As System.EventArgs) Handles BtnPrint.Click
-        Dim KinouMouseGakukei As Decimal
-        Dim KinouMouseGakukei2 As Decimal
+        Dim kariTotal As Decimal
+        Dim kashiTotal As Decimal
         Dim _swk As T001_swk
         Dim _knjkmkLst As List(Of T002_knjkmk)
         Dim _knjkmkLst_2 As List(Of T002_knjkmk)
-        Dim autoName As String = Reflection.MethodBase.GetCurrentMethod().Name
+        Dim methodName As String = Reflection.MethodBase.GetCurrentMethod().Name
 
         Try
-            _logger.WriteInfoLog(autoName, "METHOD_START", Nothing, Nothing)
+            _logger.WriteInfoLog(methodName, "METHOD_START", Nothing, Nothing)
 
             'フォーカス制御
             RemoveHandler TblFrkeDnpyNyryList.GotFocus, AddressOf TblFrkeDnpyNyryList_GotFocus
@@ -74,10 +74,10 @@ Partial Public Class BA01Form
             maxPage = _swkTbl.Count
             ' This is the page count at 24 rows per page, rounded up. For example, 25 rows give 2
             ' pages and 48 rows also give 2. The count is 0 only when no entries remain.
-            If (maxPage Mod 24) = 0 Then
-                pages = maxPage \ 24
+            If (maxPage Mod NCJConst.NCJ_LAB10_RECORD_COUNT_PER_PAGE) = 0 Then
+                pages = maxPage \ NCJConst.NCJ_LAB10_RECORD_COUNT_PER_PAGE
             Else
-                pages = maxPage \ 24 + 1
+                pages = maxPage \ NCJConst.NCJ_LAB10_RECORD_COUNT_PER_PAGE + 1
             End If
             If pages = 0 Then
                 BRAMsgBox.Show(Me, "AZM004E")
@@ -175,7 +175,7 @@ Partial Public Class BA01Form
                         HDataEntity.KrktKmkKngk = ""
                     Else
                         HDataEntity.KrktKmkKngk = NXNumberFormat.Format("-###,###,###,###,##0", "+△-,.\,.", _swk.Krkt_kmk_kngk)
-                        KinouMouseGakukei += _swk.Krkt_kmk_kngk
+                        kariTotal += _swk.Krkt_kmk_kngk
                     End If
 
                     HDataEntity.KrktZikbnMi = ""
@@ -253,7 +253,7 @@ Partial Public Class BA01Form
                         HDataEntity.KsktKmkKngk = ""
                     Else
                         HDataEntity.KsktKmkKngk = NXNumberFormat.Format("-###,###,###,###,##0", "+△-,.\,.", _swk.Kskt_kmk_kngk)
-                        KinouMouseGakukei2 += _swk.Kskt_kmk_kngk
+                        kashiTotal += _swk.Kskt_kmk_kngk
                     End If
 
                     HDataEntity.KsktZikbnMi = ""
@@ -310,14 +310,14 @@ Partial Public Class BA01Form
                 TotalDataEntity.DnpyuMisu = CStr(DnpyuMisu)
                 TotalDataEntity.ChuhyuKbn = 2
 
-                TotalDataEntity.KrktKngkGuki = NXNumberFormat.Format("-###,###,###,###,##0", "+△-,.\,.", KinouMouseGakukei)
-                TotalDataEntity.KsktKngkGuki = NXNumberFormat.Format("-###,###,###,###,##0", "+△-,.\,.", KinouMouseGakukei2)
+                TotalDataEntity.KrktKngkGuki = NXNumberFormat.Format("-###,###,###,###,##0", "+△-,.\,.", kariTotal)
+                TotalDataEntity.KsktKngkGuki = NXNumberFormat.Format("-###,###,###,###,##0", "+△-,.\,.", kashiTotal)
                 PrintDataList.Add(TotalDataEntity)
 
                 ' Every 24th row, counting the totals row, is marked. For example, indexes 23 and
                 ' 47 get 1 and all others get 0.
                 For idx As Integer = 0 To PrintDataList.Count - 1
-                    If (idx + 1) Mod 24 = 0 Then
+                    If (idx + 1) Mod NCJConst.NCJ_LAB10_RECORD_COUNT_PER_PAGE = 0 Then
                         PrintDataList(idx).LastLowTag = 1
                     Else
                         PrintDataList(idx).LastLowTag = 0
@@ -387,7 +387,7 @@ Partial Public Class BA01Form
             BRASession.RemoveAttribute("NCJ.IF_PrintKmkCdFlg")
             BRASession.RemoveAttribute("NCJ.IF_PageBreakTsukitaniFlg")
         Catch ex As Exception
-            _logger.WriteErrorLog(autoName, ex, "ZZM499E", Nothing)
+            _logger.WriteErrorLog(methodName, ex, "ZZM499E", Nothing)
             BRAExceptionHandler.Execute(Me, ex)
         Finally
             TblFrkeDnpyNyryList.BeginEdit(True)
@@ -396,7 +396,7 @@ Partial Public Class BA01Form
             RemoveHandler TblFrkeDnpyNyryList.GotFocus, AddressOf TblFrkeDnpyNyryList_GotFocus
             AddHandler TblFrkeDnpyNyryList.GotFocus, AddressOf TblFrkeDnpyNyryList_GotFocus
 
-            _logger.WriteInfoLog(autoName, "METHOD_END", Nothing, Nothing)
+            _logger.WriteInfoLog(methodName, "METHOD_END", Nothing, Nothing)
         End Try
     End Sub
 End Class

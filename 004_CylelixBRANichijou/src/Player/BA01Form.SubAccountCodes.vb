@@ -28,11 +28,11 @@ Partial Public Class BA01Form
 
             ' The account master list is cached in the session under "NCJ.IF_KnjkmkTbl", and both
             ' lookups below run against it.
-            Dim kntl = DirectCast(BRASession.GetAttribute("NCJ.IF_KnjkmkTbl"), List(Of T002_knjkmk))
+            Dim knjkmkList = DirectCast(BRASession.GetAttribute("NCJ.IF_KnjkmkTbl"), List(Of T002_knjkmk))
 
             ' EditedFormattedValue holds the text still being typed, before the cell commits. Null
             ' becomes empty, so an empty cell fails the length check.
-            Dim inputValue = NXStringUtil.Trim(ConverNullToEmpty(DirectCast(TblFrkeDnpyNyryList.Rows(rowIndex), GrapeCity.Win.MultiRow.Section).Cells("CmcKashikataCode").EditedFormattedValue))
+            Dim inputValue = NXStringUtil.Trim(ConverNullToEmpty(TblFrkeDnpyNyryList.Rows(rowIndex).Cells("CmcKashikataCode").EditedFormattedValue))
 
             Dim kashikataHojoCode As String
 
@@ -43,40 +43,40 @@ Partial Public Class BA01Form
                 ' Editing is ended before Value is written and begun again afterwards, so the
                 ' writes land outside an active cell edit.
                 TblFrkeDnpyNyryList.EndEdit()
-                DirectCast(TblFrkeDnpyNyryList.Rows(rowIndex), GrapeCity.Win.MultiRow.Section).Cells("TbcKashikatahojokamokuCode").Value = ""
-                DirectCast(TblFrkeDnpyNyryList.Rows(rowIndex), GrapeCity.Win.MultiRow.Section).Cells("LbcKashikatahojokamokuName").Value = ""
+                TblFrkeDnpyNyryList.Rows(rowIndex).Cells("TbcKashikatahojokamokuCode").Value = ""
+                TblFrkeDnpyNyryList.Rows(rowIndex).Cells("LbcKashikatahojokamokuName").Value = ""
                 TblFrkeDnpyNyryList.BeginEdit(False)
                 Exit Sub
             End If
 
 
-            kashikataHojoCode = NXStringUtil.Trim(ConverNullToEmpty(DirectCast(TblFrkeDnpyNyryList.Rows(rowIndex), GrapeCity.Win.MultiRow.Section).Cells("TbcKashikatahojokamokuCode").EditedFormattedValue))
+            kashikataHojoCode = NXStringUtil.Trim(ConverNullToEmpty(TblFrkeDnpyNyryList.Rows(rowIndex).Cells("TbcKashikatahojokamokuCode").EditedFormattedValue))
 
             '勘定科目
-            Dim knjmsbt As List(Of T002_knjkmk) = (From nm As T002_knjkmk In kntl Where nm.Kmk_cd = inputValue).ToList()
+            Dim kmkList As List(Of T002_knjkmk) = (From nm As T002_knjkmk In knjkmkList Where nm.Kmk_cd = inputValue).ToList()
 
             '補助科目
-            Dim hjkmkkmkcd As List(Of T002_knjkmk) = (From ho As T002_knjkmk In kntl Where ho.Hjokmk_cd = kashikataHojoCode).ToList()
+            Dim hjkmkList As List(Of T002_knjkmk) = (From ho As T002_knjkmk In knjkmkList Where ho.Hjokmk_cd = kashikataHojoCode).ToList()
 
             ' Both cells are cleared only when neither the account code nor the sub-account code
             ' occurs anywhere in the table. The sub-account match is not tied to the same account
             ' row.
-            If knjmsbt.Count = 0 AndAlso hjkmkkmkcd.Count = 0 Then
+            If kmkList.Count = 0 AndAlso hjkmkList.Count = 0 Then
                 TblFrkeDnpyNyryList.EndEdit()
-                DirectCast(TblFrkeDnpyNyryList.Rows(rowIndex), GrapeCity.Win.MultiRow.Section).Cells("TbcKashikatahojokamokuCode").Value = ""
-                DirectCast(TblFrkeDnpyNyryList.Rows(rowIndex), GrapeCity.Win.MultiRow.Section).Cells("LbcKashikatahojokamokuName").Value = ""
+                TblFrkeDnpyNyryList.Rows(rowIndex).Cells("TbcKashikatahojokamokuCode").Value = ""
+                TblFrkeDnpyNyryList.Rows(rowIndex).Cells("LbcKashikatahojokamokuName").Value = ""
                 TblFrkeDnpyNyryList.BeginEdit(False)
             ElseIf kashikataHojoCode.Length = 3 Then
                 TblFrkeDnpyNyryList.EndEdit()
-                DirectCast(TblFrkeDnpyNyryList.Rows(rowIndex), GrapeCity.Win.MultiRow.Section).Cells("TbcKashikatahojokamokuCode").Value = kashikataHojoCode
-                DirectCast(TblFrkeDnpyNyryList.Rows(rowIndex), GrapeCity.Win.MultiRow.Section).Cells("LbcKashikatahojokamokuName").Value = knjmsbt.Where(Function(k) NXStringUtil.Trim(ConverNullToEmpty(k.Hj_kmk_cd)) = kashikataHojoCode).Select(Function(k) k.Kmk_mei).FirstOrDefault()
+                TblFrkeDnpyNyryList.Rows(rowIndex).Cells("TbcKashikatahojokamokuCode").Value = kashikataHojoCode
+                TblFrkeDnpyNyryList.Rows(rowIndex).Cells("LbcKashikatahojokamokuName").Value = kmkList.Where(Function(k) NXStringUtil.Trim(ConverNullToEmpty(k.Hj_kmk_cd)) = kashikataHojoCode).Select(Function(k) k.Kmk_mei).FirstOrDefault()
                 _needClear = False
                 TblFrkeDnpyNyryList.BeginEdit(False)
             Else
                 ' In this branch _needClear still holds True from the start of the method, so the
                 ' name cell is cleared.
                 If _needClear Then
-                    DirectCast(TblFrkeDnpyNyryList.Rows(rowIndex), GrapeCity.Win.MultiRow.Section).Cells("LbcKashikatahojokamokuName").Value = ""
+                    TblFrkeDnpyNyryList.Rows(rowIndex).Cells("LbcKashikatahojokamokuName").Value = ""
                     TblFrkeDnpyNyryList.BeginEdit(False)
                 End If
                 TblFrkeDnpyNyryList.BeginEdit(False)
@@ -98,43 +98,43 @@ Partial Public Class BA01Form
 
             _needClear = True
 
-            Dim kntl = DirectCast(BRASession.GetAttribute("NCJ.IF_KnjkmkTbl"), List(Of T002_knjkmk))
+            Dim knjkmkList = DirectCast(BRASession.GetAttribute("NCJ.IF_KnjkmkTbl"), List(Of T002_knjkmk))
 
-            Dim inputValue = NXStringUtil.Trim(ConverNullToEmpty(DirectCast(TblFrkeDnpyNyryList.Rows(rowIndex), GrapeCity.Win.MultiRow.Section).Cells("CmcKarikataCode").EditedFormattedValue))
+            Dim inputValue = NXStringUtil.Trim(ConverNullToEmpty(TblFrkeDnpyNyryList.Rows(rowIndex).Cells("CmcKarikataCode").EditedFormattedValue))
 
             Dim karikataHojoCode As String
 
 
             If inputValue.Length <> 3 Then
                 TblFrkeDnpyNyryList.EndEdit()
-                DirectCast(TblFrkeDnpyNyryList.Rows(rowIndex), GrapeCity.Win.MultiRow.Section).Cells("TbcKarikatahojokamokuCode").Value = ""
-                DirectCast(TblFrkeDnpyNyryList.Rows(rowIndex), GrapeCity.Win.MultiRow.Section).Cells("LbcKarikatahojokamokuName").Value = ""
+                TblFrkeDnpyNyryList.Rows(rowIndex).Cells("TbcKarikatahojokamokuCode").Value = ""
+                TblFrkeDnpyNyryList.Rows(rowIndex).Cells("LbcKarikatahojokamokuName").Value = ""
                 TblFrkeDnpyNyryList.BeginEdit(False)
                 Exit Sub
             End If
 
-            karikataHojoCode = NXStringUtil.Trim(ConverNullToEmpty(DirectCast(TblFrkeDnpyNyryList.Rows(rowIndex), GrapeCity.Win.MultiRow.Section).Cells("TbcKarikatahojokamokuCode").EditedFormattedValue))
+            karikataHojoCode = NXStringUtil.Trim(ConverNullToEmpty(TblFrkeDnpyNyryList.Rows(rowIndex).Cells("TbcKarikatahojokamokuCode").EditedFormattedValue))
 
             '勘定科目
-            Dim knjmsbt As List(Of T002_knjkmk) = (From nm As T002_knjkmk In kntl Where nm.Kmk_cd = inputValue).ToList()
+            Dim kmkList As List(Of T002_knjkmk) = (From nm As T002_knjkmk In knjkmkList Where nm.Kmk_cd = inputValue).ToList()
 
             '補助科目
-            Dim hjkmkkmkcd As List(Of T002_knjkmk) = (From ho As T002_knjkmk In kntl Where ho.Hjokmk_cd = karikataHojoCode).ToList()
+            Dim hjkmkList As List(Of T002_knjkmk) = (From ho As T002_knjkmk In knjkmkList Where ho.Hjokmk_cd = karikataHojoCode).ToList()
 
-            If knjmsbt.Count = 0 AndAlso hjkmkkmkcd.Count = 0 Then
+            If kmkList.Count = 0 AndAlso hjkmkList.Count = 0 Then
                 TblFrkeDnpyNyryList.EndEdit()
-                DirectCast(TblFrkeDnpyNyryList.Rows(rowIndex), GrapeCity.Win.MultiRow.Section).Cells("TbcKarikatahojokamokuCode").Value = ""
-                DirectCast(TblFrkeDnpyNyryList.Rows(rowIndex), GrapeCity.Win.MultiRow.Section).Cells("LbcKarikatahojokamokuName").Value = ""
+                TblFrkeDnpyNyryList.Rows(rowIndex).Cells("TbcKarikatahojokamokuCode").Value = ""
+                TblFrkeDnpyNyryList.Rows(rowIndex).Cells("LbcKarikatahojokamokuName").Value = ""
                 TblFrkeDnpyNyryList.BeginEdit(False)
             ElseIf karikataHojoCode.Length = 3 Then
                 TblFrkeDnpyNyryList.EndEdit()
-                DirectCast(TblFrkeDnpyNyryList.Rows(rowIndex), GrapeCity.Win.MultiRow.Section).Cells("TbcKarikatahojokamokuCode").Value = karikataHojoCode
-                DirectCast(TblFrkeDnpyNyryList.Rows(rowIndex), GrapeCity.Win.MultiRow.Section).Cells("LbcKarikatahojokamokuName").Value = knjmsbt.Where(Function(k) NXStringUtil.Trim(ConverNullToEmpty(k.Hj_kmk_cd)) = karikataHojoCode).Select(Function(k) k.Kmk_mei).FirstOrDefault()
+                TblFrkeDnpyNyryList.Rows(rowIndex).Cells("TbcKarikatahojokamokuCode").Value = karikataHojoCode
+                TblFrkeDnpyNyryList.Rows(rowIndex).Cells("LbcKarikatahojokamokuName").Value = kmkList.Where(Function(k) NXStringUtil.Trim(ConverNullToEmpty(k.Hj_kmk_cd)) = karikataHojoCode).Select(Function(k) k.Kmk_mei).FirstOrDefault()
                 _needClear = False
                 TblFrkeDnpyNyryList.BeginEdit(False)
             Else
                 If _needClear Then
-                    DirectCast(TblFrkeDnpyNyryList.Rows(rowIndex), GrapeCity.Win.MultiRow.Section).Cells("LbcKarikatahojokamokuName").Value = ""
+                    TblFrkeDnpyNyryList.Rows(rowIndex).Cells("LbcKarikatahojokamokuName").Value = ""
                     TblFrkeDnpyNyryList.BeginEdit(False)
                 End If
                 TblFrkeDnpyNyryList.BeginEdit(False)
