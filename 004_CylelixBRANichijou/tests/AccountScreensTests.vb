@@ -10,7 +10,7 @@ Imports Cylelix.BRA.Nichijou.Flayer
 Imports Cylelix.BRA.Nichijou.Player
 
 ''' <summary>
-''' 事業情報・勘定科目・開始残高（issue 14）：AA01～AA04、AB01～AB04、AC01 の仕事を、画面を作ってボタンを押して確かめる。
+''' 事業情報・勘定科目・開始残高：AA01～AA04、AB01～AB04、AC01 の仕事を、画面を作ってボタンを押して確かめる。
 ''' </summary>
 <Collection("004 screens")>
 Public Class AccountScreensTests

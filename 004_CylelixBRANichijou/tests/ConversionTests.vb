@@ -8,7 +8,7 @@ Imports Cylelix.BRA.Nichijou.Flayer
 Imports Cylelix.BRA.Nichijou.Player
 
 ''' <summary>
-''' データファイルの変換（issue 21）：古い形式のデータを IB01A で開くと SdfVersionUp が変換にかかり、
+''' データファイルの変換：古い形式のデータを IB01A で開くと SdfVersionUp が変換にかかり、
 ''' プログラムより新しいデータは開かない。
 ''' </summary>
 <Collection("004 screens")>

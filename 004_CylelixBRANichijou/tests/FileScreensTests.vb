@@ -10,7 +10,7 @@ Imports Cylelix.BRA.Nichijou.Flayer
 Imports Cylelix.BRA.Nichijou.Player
 
 ''' <summary>
-''' バックアップ・繰り越し・ファイル検索・インデックス保守・ネットワーク・申告書設定（issue 19）：
+''' バックアップ・繰り越し・ファイル検索・インデックス保守・ネットワーク・申告書設定：
 ''' DA01、DB01、DD01、EA01/EA02、EC01～EC05、EF01、EH01 の仕事を、画面を作ってボタンを押して確かめる。
 ''' </summary>
 <Collection("004 screens")>

@@ -11,7 +11,7 @@ Imports Cylelix.BRA.Nichijou.Player
 Imports GrapeCity.Win.MultiRow
 
 ''' <summary>
-''' 共通部品（issue 8–12）：テンプレートとインデックスのデータファイル、F層を通した仕訳の読み書き、
+''' 共通部品：テンプレートとインデックスのデータファイル、F層を通した仕訳の読み書き、
 ''' メッセージ、エディション、入力規則、データファイルの検査、キーバー、メニュー。
 ''' </summary>
 <Collection("004 screens")>

@@ -11,7 +11,7 @@ Imports Cylelix.BRA.Nichijou.Flayer
 Imports Cylelix.BRA.Nichijou.Player
 
 ''' <summary>
-''' 元帳（issue 16）：総勘定元帳 BG01、出納帳 BC01、検索条件 FB01、期間 FK01 の仕事を、メニューと同じく画面を開いて確かめる。
+''' 元帳：総勘定元帳 BG01、出納帳 BC01、検索条件 FB01、期間 FK01 の仕事を、メニューと同じく画面を開いて確かめる。
 ''' データファイルは AA01 で作り、伝票はプログラムの仕訳登録（NichijouCommonFLayer.InsertSwk）で入れる。
 ''' </summary>
 Public Class LedgerScreensTests

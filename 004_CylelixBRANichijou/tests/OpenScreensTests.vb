@@ -9,7 +9,7 @@ Imports Cylelix.BRA.Nichijou.Flayer
 Imports Cylelix.BRA.Nichijou.Player
 
 ''' <summary>
-''' データを開く・取込み・一括処理・終了・設定・バージョン・体験版キー（issue 20）：
+''' データを開く・取込み・一括処理・終了・設定・バージョン・体験版キー：
 ''' IB01A～IB01I、IB03、IB04、IE01、IG01、IH01、II01、IJ01/IJ02、IS01、GB01 の仕事を、画面を作ってボタンを押して確かめる。
 ''' </summary>
 <Collection("004 screens")>

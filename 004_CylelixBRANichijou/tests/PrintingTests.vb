@@ -9,7 +9,7 @@ Imports Cylelix.BRA.Nichijou.Common
 Imports Cylelix.BRA.Nichijou.Player
 
 ''' <summary>
-''' 印刷（issue 13）：AB01 の科目一覧を、印刷設定 FF01 から印刷・プレビュー・取消する。
+''' 印刷：AB01 の科目一覧を、印刷設定 FF01 から印刷・プレビュー・取消する。
 ''' 印刷はレポートの代替（stubs/CrystalDecisions）が BRA_REPORT_DIR に書くテキストファイルで確かめる。
 ''' 画面はプリンタの有効性を確かめるため、プリンタのキューが一つ要る（.ci/run が CUPS に作る）。
 ''' </summary>

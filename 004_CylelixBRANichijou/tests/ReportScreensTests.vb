@@ -13,7 +13,7 @@ Imports Cylelix.BRA.Nichijou.Flayer
 Imports Cylelix.BRA.Nichijou.Player
 
 ''' <summary>
-''' 帳票（issue 18）：CA01～CG01 の各帳票を、開始残高と 1～3 月の伝票 12 枚のあるデータで開き、
+''' 帳票：CA01～CG01 の各帳票を、開始残高と 1～3 月の伝票 12 枚のあるデータで開き、
 ''' 手で計算した額と画面・印刷ファイル・CSV を突き合わせる。
 ''' </summary>
 ''' <remarks>
