@@ -168,8 +168,8 @@ Public Class EC03Form
                 ' セッション情報より、対象データがある場合
                 cmbSskCdFrom.SelectedIndex = 0
                 For i As Integer = 0 To cmbSskCdFrom.Items.Count - 1
-                    Dim aaa As String = cmbSskCdFrom.Items(i).ToString
-                    Dim sskCdArr As String() = aaa.Split(CChar(":"))
+                    Dim sskCdItem As String = cmbSskCdFrom.Items(i).ToString
+                    Dim sskCdArr As String() = sskCdItem.Split(CChar(":"))
 
                     ' The stored code is compared with the trimmed text before the colon, the same
                     ' form the search stores.
@@ -193,8 +193,8 @@ Public Class EC03Form
                 ' セッション情報より、対象データがある場合
                 cmbSskCdTo.SelectedIndex = 0
                 For i As Integer = 0 To cmbSskCdTo.Items.Count - 1
-                    Dim aaa As String = cmbSskCdTo.Items(i).ToString
-                    Dim sskCdArr As String() = aaa.Split(CChar(":"))
+                    Dim sskCdItem As String = cmbSskCdTo.Items(i).ToString
+                    Dim sskCdArr As String() = sskCdItem.Split(CChar(":"))
 
                     If _gamenInfoList.SskCdEnd.Equals(NXStringUtil.Trim(sskCdArr(0))) Then
                         cmbSskCdTo.SelectedIndex = i
@@ -405,18 +405,18 @@ Public Class EC03Form
                 '******************************
                 '事機（開始）
                 '******************************
-                Dim aaa As String = cmbSskCdFrom.SelectedItem.ToString
+                Dim sskCdItem As String = cmbSskCdFrom.SelectedItem.ToString
                 ' Items have the form code:name, and the trimmed text before the first colon is
                 ' the code, e.g. 12:xyz gives 12. An item without a colon yields its whole text.
-                Dim sskCdArr As String() = aaa.Split(CChar(":"))
+                Dim sskCdArr As String() = sskCdItem.Split(CChar(":"))
 
                 _gamenInfoList.SskCdStart = NXStringUtil.Trim(NXStringUtil.Trim(sskCdArr(0)))
 
                 '******************************
                 '事機（終了）
                 '******************************
-                Dim bbb As String = cmbSskCdTo.SelectedItem.ToString
-                Dim sskCdArr2 As String() = bbb.Split(CChar(":"))
+                Dim sskCdItem2 As String = cmbSskCdTo.SelectedItem.ToString
+                Dim sskCdArr2 As String() = sskCdItem2.Split(CChar(":"))
 
                 _gamenInfoList.SskCdEnd = NXStringUtil.Trim(NXStringUtil.Trim(sskCdArr2(0)))
 
@@ -565,11 +565,11 @@ Public Class EC03Form
             For idxCnt = 0 To TaiSyuDataList.RowCount - 1
                 ' The value is read after EndEdit, so a tick still in edit mode is counted. It
                 ' passes through its string form before Convert.ToBoolean.
-                Dim bbb As String = (CType(TaiSyuDataList.Rows(idxCnt).Cells("CkcSelect").EditedFormattedValue, Object)).ToString
-                Dim aaa As Boolean = Convert.ToBoolean(bbb)
+                Dim ckcSelectValue As String = (CType(TaiSyuDataList.Rows(idxCnt).Cells("CkcSelect").EditedFormattedValue, Object)).ToString
+                Dim isSelected As Boolean = Convert.ToBoolean(ckcSelectValue)
 
                 ' チェック状態であれば、削除処理実施
-                If aaa Then
+                If isSelected Then
                     ' Tag holds the record's index in _taisyoDataList, set by DisplayIndexTblData.
                     ' Ticked and unticked rows are mapped back to their records through it.
                     rowIdxinf.Add(_taisyoDataList(CInt(TaiSyuDataList.Rows(idxCnt).Tag)))
