@@ -184,7 +184,7 @@ Partial Public Class DB01Form
             SelectedFolder = DirectCast(BRASession.GetAttribute("NCJ.IF_New_Folder_Path"), String)
             ' Nothing in the session means the folder dialog was cancelled.
             If SelectedFolder IsNot Nothing Then
-                FolderPath = DirectCast(SelectedFolder, String)
+                FolderPath = SelectedFolder
             Else
                 'キャンセルだったら何もしない
                 Return

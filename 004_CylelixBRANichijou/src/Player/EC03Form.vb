@@ -565,7 +565,7 @@ Public Class EC03Form
             For idxCnt = 0 To TaiSyuDataList.RowCount - 1
                 ' The value is read after EndEdit, so a tick still in edit mode is counted. It
                 ' passes through its string form before Convert.ToBoolean.
-                Dim ckcSelectValue As String = (CType(TaiSyuDataList.Rows(idxCnt).Cells("CkcSelect").EditedFormattedValue, Object)).ToString
+                Dim ckcSelectValue As String = TaiSyuDataList.Rows(idxCnt).Cells("CkcSelect").EditedFormattedValue.ToString
                 Dim isSelected As Boolean = Convert.ToBoolean(ckcSelectValue)
 
                 ' チェック状態であれば、削除処理実施

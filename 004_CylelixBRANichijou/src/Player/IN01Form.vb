@@ -1073,9 +1073,9 @@ Partial Public Class IN01Form
                 TblKjAnbnHrList.CurrentRow.Cells("TbcHjKmkCd").ReadOnly = _copyRow.Cells("TbcHjKmkCd").ReadOnly
                 ' After pasting, the cursor goes to the denominator for a fraction, or to the
                 ' percentage cell.
-                If CBool(TblKjAnbnHrList.CurrentRow.Cells("TbcKjbnBsSu").Visible) Then
+                If TblKjAnbnHrList.CurrentRow.Cells("TbcKjbnBsSu").Visible Then
                     TblKjAnbnHrList.CurrentCellPosition = New GrapeCity.Win.MultiRow.CellPosition(TblKjAnbnHrList.CurrentRow.Index, "TbcKjbnBbSu")
-                ElseIf CBool(TblKjAnbnHrList.CurrentRow.Cells("TbcKjbnPsSu").Visible) Then
+                ElseIf TblKjAnbnHrList.CurrentRow.Cells("TbcKjbnPsSu").Visible Then
                     TblKjAnbnHrList.CurrentCellPosition = New GrapeCity.Win.MultiRow.CellPosition(TblKjAnbnHrList.CurrentRow.Index, "TbcKjbnPsSu")
                 End If
             End If
@@ -1152,7 +1152,7 @@ Partial Public Class IN01Form
             End If
 
             ''コンボの項目と一致していたら選択
-            Dim cmb As GrapeCity.Win.MultiRow.ComboBoxCell = TryCast((TryCast(TblKjAnbnHrList.Rows(e.RowIndex).Cells("CmcKmkCd"), GrapeCity.Win.MultiRow.ComboBoxCell)), ComboBoxCell)
+            Dim cmb As GrapeCity.Win.MultiRow.ComboBoxCell = TryCast(TblKjAnbnHrList.Rows(e.RowIndex).Cells("CmcKmkCd"), GrapeCity.Win.MultiRow.ComboBoxCell)
             selectedIndex = cmb.Items.IndexOf(cmb.EditedFormattedValue)
             If selectedIndex <> -1 Then
 
@@ -1500,7 +1500,7 @@ Partial Public Class IN01Form
 
             If e.CellName = "CmcKmkCd" Then
                 'コンボボックスの値で科目コードを設定する
-                Dim currentCell As GrapeCity.Win.MultiRow.ComboBoxCell = TryCast((TryCast(TblKjAnbnHrList.SelectedRows(0).Cells("CmcKmkCd"), GrapeCity.Win.MultiRow.ComboBoxCell)), ComboBoxCell)
+                Dim currentCell As GrapeCity.Win.MultiRow.ComboBoxCell = TryCast(TblKjAnbnHrList.SelectedRows(0).Cells("CmcKmkCd"), GrapeCity.Win.MultiRow.ComboBoxCell)
                 ' This turns the chosen display text back into the bare account code, using the
                 ' same index mapping as CmcKmkCd_CellEditedFormattedValueChanged.
                 If currentCell.EditedFormattedValue IsNot Nothing Then

@@ -680,7 +680,7 @@ Namespace Player
 
                 '選択状態判定
                 isAny = TblJD02SwkList.Rows.Any(Function(targetRow)
-                    Return DirectCast(targetRow, Row).Selected
+                    Return targetRow.Selected
                 End Function)
                 ' Enter is usable only while at least one row is selected.
                 If isAny Then
@@ -694,7 +694,7 @@ Namespace Player
                 ' The loop above leaves only one group selected, so this is true only when every
                 ' row belongs to that group.
                 isAll = TblJD02SwkList.Rows.All(Function(targetRow)
-                    Return DirectCast(targetRow, Row).Selected
+                    Return targetRow.Selected
                 End Function)
                 If isAll Then
                     BtnF9.Caption = "全解除"

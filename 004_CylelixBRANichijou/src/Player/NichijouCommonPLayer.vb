@@ -914,8 +914,8 @@ Namespace Player
                 '軽減税率の仕訳がある場合、「軽」を表示する。
                 condition = ""
 
-                Dim Tmp As List(Of T001_swk) = CType((From swk As T001_swk In swkTbl
-                                                            Where currentSwk.Dnpy_main_no = swk.Dnpy_main_no).ToList(), List(Of T001_swk))
+                Dim Tmp As List(Of T001_swk) = (From swk As T001_swk In swkTbl
+                                                            Where currentSwk.Dnpy_main_no = swk.Dnpy_main_no).ToList()
                 For Each swk As T001_swk In Tmp
                     If flayer.CheckUsedShohizei(khnjhTbl, swk) = True Then
                         If Common.ZeikubunCode.Check軽減(swk.Krkt_z_kbn) OrElse Common.ZeikubunCode.Check軽減(swk.Kskt_z_kbn) Then
