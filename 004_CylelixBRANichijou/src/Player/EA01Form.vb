@@ -982,7 +982,7 @@ C05:
                 ' すべて解除ボタンオフ
                 Me.BtnSelectedNone.Enabled = False
                 Return False
-            ElseIf _fileKhInfoList.Count > 10000 Then
+            ElseIf _fileKhInfoList.Count > NCJConst.NCJ_MAX_REF_FILE_COUNT Then
                 ' データ総件数が1万件を超える場合
                 ' 要求されたデータ数が１万件を超えました。
                 BRAMsgBox.Show(Me, "EAM003I")

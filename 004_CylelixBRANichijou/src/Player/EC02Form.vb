@@ -1693,7 +1693,7 @@ Partial Public Class EC02Form
             End If
 
             ' The limit is "more than 10000", so exactly 10000 records pass.
-            If dataCount > 10000 Then
+            If dataCount > NCJConst.NCJ_MAX_REF_FILE_COUNT Then
                 '検索結果に該当する件数が1万件を超えます。検索条件を指定して、再度、検索してください。
                 BRAMsgBox.Show(Me, "ECM009E")
                 Me.txtKaiknen.Focus()

@@ -1259,7 +1259,7 @@ Public Class EC03Form
             ' More than 10000 records is refused; exactly 10000 passes. The count is taken before
             ' records with an existing file are dropped, so it limits the raw search result, not
             ' what the grid shows.
-            If idxCnt > 10000 Then
+            If idxCnt > NCJConst.NCJ_MAX_REF_FILE_COUNT Then
                 ' 警告メッセージを表示する
                 ' ECM009E 検索条件に該当するデータが多すぎます。検索条件を再設定してください。
                 BRAMsgBox.Show(Me, "ECM009E")

@@ -76,7 +76,7 @@ Public Class EC04Form
 
             ' Above 10000 entries, only the first 5000 are shown, with a notice; up to 10000, all
             ' are shown. Example: 12000 entries give 5000 rows, and 9000 entries give 9000 rows.
-            If idxTblList.Count > 10000 Then
+            If idxTblList.Count > NCJConst.NCJ_MAX_REF_FILE_COUNT Then
                 '件数チェック
                 csrRowCount = 5000
                 BRAMsgBox.Show(Me, "ECM010I")

@@ -1144,7 +1144,7 @@ Namespace Player
 
                 ' The limit is strict: 10000 items pass and 10001 show ECM009E. Zero items show
                 ' ECM008E. Either way focus returns to the year box and the caller shows no list.
-                If iLngCheckvalue > 10000 Then
+                If iLngCheckvalue > NCJConst.NCJ_MAX_REF_FILE_COUNT Then
                     BRAMsgBox.Show(Me, "ECM009E")
                     Me.txtKaiknen.Focus()
                     Return False

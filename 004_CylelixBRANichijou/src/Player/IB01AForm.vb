@@ -731,7 +731,7 @@ Public Class IB01AForm
                 max += 1
                 ' The list is capped at 10000 rows. The 10001st item shows IBM000I once and stops
                 ' the loop.
-                If max > 10000 Then
+                If max > NCJConst.NCJ_MAX_REF_FILE_COUNT Then
                     Cylelix.BRA.Common.Common.BRAMsgBox.Show(Me, "IBM000I")
                     Exit For
                 End If

@@ -145,7 +145,7 @@ Public Class IB01BForm
                 autoCountFile = autoCountFile + 1
                 ' The grid holds at most 10000 rows. On the 10001st iteration the message is shown
                 ' once and the loop stops, leaving rows 1 to 10000.
-                If autoCountFile > 10000 Then
+                If autoCountFile > NCJConst.NCJ_MAX_REF_FILE_COUNT Then
                     'メッセージボックスを開く
                     Dim strMessage As String() = New String() {}
                     BRAMsgBox.Show(Me, "IBM000I", strMessage)

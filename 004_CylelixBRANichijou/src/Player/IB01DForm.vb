@@ -841,7 +841,7 @@ Public Class IB01DForm
                                 ' 10000 entries. Files hidden by the year filter are taken back
                                 ' off, but a file skipped because it is in use still counts.
                                 i += 1
-                                If i > 10000 Then
+                                If i > NCJConst.NCJ_MAX_REF_FILE_COUNT Then
                                     BRAMsgBox.Show(Me, "IBM000I")
                                     Exit For
                                 End If

@@ -116,7 +116,7 @@ Public Class IB01EForm
                 ' At most 10000 rows are shown. At i = 10000 (the 10001st record) IBM000I is shown
                 ' once and the remaining records are dropped. Grid row i always matches
                 ' tblIB01E(i) because the grid was cleared and one row is added per record.
-                If i + 1 > 10000 Then
+                If i + 1 > NCJConst.NCJ_MAX_REF_FILE_COUNT Then
                     BRAMsgBox.Show(Me, "IBM000I")
                     Exit For
                 Else

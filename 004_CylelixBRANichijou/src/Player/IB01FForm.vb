@@ -106,7 +106,7 @@ Namespace Player
                 For rCount As Integer = 0 To updReturnSearchResult.Count - 1
                     ' Only the first 10000 rows are added: when rCount reaches 10000 (the 10001st
                     ' row), the message is shown once and the rest of the result is dropped.
-                    If rCount + 1 > 10000 Then
+                    If rCount + 1 > NCJConst.NCJ_MAX_REF_FILE_COUNT Then
                         'データが10000件を超えていた場合
                         Call BRAMsgBox.Show(Me, "IBM000I")
                         Exit For
