@@ -622,10 +622,10 @@ Public Class AB01Form
             ' The page count is the row count divided by 48, rounded up: 96 rows give 2 pages, 97
             ' give 3, and an empty list gives 0. It counts the whole subject list from the
             ' session, not the rows setHjKmk keeps below.
-            If T002_knjkmkList.Count Mod 48 = 0 Then
-                ReportPages = T002_knjkmkList.Count \ 48
+            If T002_knjkmkList.Count Mod NCJConst.NCJ_LAB01_RECORD_COUNT_PER_PAGE = 0 Then
+                ReportPages = T002_knjkmkList.Count \ NCJConst.NCJ_LAB01_RECORD_COUNT_PER_PAGE
             Else
-                ReportPages = T002_knjkmkList.Count \ 48 + 1
+                ReportPages = T002_knjkmkList.Count \ NCJConst.NCJ_LAB01_RECORD_COUNT_PER_PAGE + 1
             End If
 
             '印刷ページが999を超える場合

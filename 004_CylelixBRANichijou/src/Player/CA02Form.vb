@@ -157,10 +157,10 @@ Public Class CA02Form
             ' page and rounded up. For example, 95 rows give 96 lines and 2 pages, and 96 rows
             ' give 97 lines and 3 pages.
             Dim fskn As Integer
-            If fsiz Mod 48 = 0 Then
-                fskn = fsiz \ 48
+            If fsiz Mod NCJConst.NCJ_PAB02_RECORD_COUNT_PER_PAGE = 0 Then
+                fskn = fsiz \ NCJConst.NCJ_PAB02_RECORD_COUNT_PER_PAGE
             Else
-                fskn = fsiz \ 48 + 1
+                fskn = fsiz \ NCJConst.NCJ_PAB02_RECORD_COUNT_PER_PAGE + 1
             End If
 
             'ページ数のチェック

@@ -163,10 +163,10 @@ Partial Public Class CC02Form
             ' Page count at 48 lines per page, rounded up. The +1 is the total line printed after
             ' the grid rows. For example, 95 rows + 1 = 96 gives 2 pages, and 96 rows + 1 = 97
             ' gives 3 pages.
-            If (TblGtbtZndkList.Rows.Count + 1) Mod 48 = 0 Then
-                gridPages = (TblGtbtZndkList.Rows.Count + 1) \ 48
+            If (TblGtbtZndkList.Rows.Count + 1) Mod NCJConst.NCJ_PAB04_RECORD_COUNT_PER_PAGE = 0 Then
+                gridPages = (TblGtbtZndkList.Rows.Count + 1) \ NCJConst.NCJ_PAB04_RECORD_COUNT_PER_PAGE
             Else
-                gridPages = (TblGtbtZndkList.Rows.Count + 1) \ 48 + 1
+                gridPages = (TblGtbtZndkList.Rows.Count + 1) \ NCJConst.NCJ_PAB04_RECORD_COUNT_PER_PAGE + 1
             End If
 
             If gridPages = 0 Then

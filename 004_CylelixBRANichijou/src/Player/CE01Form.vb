@@ -279,10 +279,10 @@ Namespace Player
 
                 ' Ceiling division at 48 rows per page, counting one extra row. Example: 95 rows
                 ' gives 96, which is 2 pages; 96 rows gives 97, which is 3 pages.
-                If CountAll Mod 48 = 0 Then
-                    totalPage = CountAll \ 48
+                If CountAll Mod NCJConst.NCJ_PAB06_RECORD_COUNT_PER_PAGE = 0 Then
+                    totalPage = CountAll \ NCJConst.NCJ_PAB06_RECORD_COUNT_PER_PAGE
                 Else
-                    totalPage = (CountAll \ 48) + 1
+                    totalPage = (CountAll \ NCJConst.NCJ_PAB06_RECORD_COUNT_PER_PAGE) + 1
                 End If
 
                 '件数が1件もない場合は印刷対象なしで終了

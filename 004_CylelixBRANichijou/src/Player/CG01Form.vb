@@ -112,10 +112,10 @@ Partial Public Class CG01Form
             Dim pHani As Integer = TblNjGjThhList.Rows.Count
             ' The page count is rounded up at 48 rows per page. For example, 96 rows give 2 pages
             ' and 97 rows give 3. An empty grid gives 0 and stops here.
-            If pHani Mod 48 = 0 Then
-                maxPgHani = pHani \ 48
+            If pHani Mod NCJConst.NCJ_PAB08_RECORD_COUNT_PER_PAGE = 0 Then
+                maxPgHani = pHani \ NCJConst.NCJ_PAB08_RECORD_COUNT_PER_PAGE
             Else
-                maxPgHani = (pHani \ 48) + 1
+                maxPgHani = (pHani \ NCJConst.NCJ_PAB08_RECORD_COUNT_PER_PAGE) + 1
             End If
 
             If maxPgHani = 0 Then
