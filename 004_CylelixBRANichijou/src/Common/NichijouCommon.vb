@@ -243,7 +243,7 @@ Namespace Global.Cylelix.BRA.Nichijou.Common
                 End If
                 Dim verOut As T020sdfverDLayer_SelectT020sdfver01ListOut = New T020sdfverDlayer("", Nothing).SelectT020sdfver01List()
                 Dim ver As Integer
-                If verOut.T020_sdfverlist.Count > 0 AndAlso Integer.TryParse(CStr(verOut.T020_sdfverlist(0).Sdf_ver), ver) Then
+                If verOut.T020_sdfverlist.Count > 0 AndAlso Integer.TryParse(verOut.T020_sdfverlist(0).Sdf_ver, ver) Then
                     Return ver
                 End If
                 Return PackageEnv.PreviousPackageYearNumber
