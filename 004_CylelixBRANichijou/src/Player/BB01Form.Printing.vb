@@ -340,7 +340,7 @@ Partial Public Class BB01Form
                             Else
                                 Dim thisKariKnjkmkList As List(Of T002_knjkmk) = (From hKmk In _knjkmkList
                                                        Where hKmk.Knj_kmk_cd = bufSWKtbl.Krkt_kmk_cd
-                                                       Where hKmk.Hj_kmk_cd = "   "
+                                                       Where hKmk.Hj_kmk_cd = NCJConst.NCJ_EMPTY_KMK_CD
                                                        Select hKmk).ToList()
                                 bufDenpyodata2.KnjouKmkmiShu = NXStringUtil.Trim(ConverNullToEmpty(thisKariKnjkmkList(0).Kmk_mei))
                                 bufDenpyodata2.HjoKmkMiShu = NXStringUtil.Trim(ConverNullToEmpty(kariKmkCdList(0).Kmk_mei))
@@ -364,7 +364,7 @@ Partial Public Class BB01Form
                             Else
                                 Dim thisKashiKnjkmkList As List(Of T002_knjkmk) = (From hKmk In _knjkmkList
                                  Where hKmk.Knj_kmk_cd = bufSWKtbl.Kskt_kmk_cd
-                                 Where hKmk.Hj_kmk_cd = "   "
+                                 Where hKmk.Hj_kmk_cd = NCJConst.NCJ_EMPTY_KMK_CD
                                  Select hKmk).ToList()
                                 bufDenpyodata2.KsktKnjKmkmSh = NXStringUtil.Trim(ConverNullToEmpty(thisKashiKnjkmkList(0).Kmk_mei))
                                 bufDenpyodata2.KsktHjKmkmSh = NXStringUtil.Trim(ConverNullToEmpty(kashiKmkCdList(0).Kmk_mei))
