@@ -449,7 +449,7 @@ Namespace Common
                                     If whereToMove() = MOVE_PREVIOUS Then
                                         '前のコントロールへ
                                         currentCellPosition = _
-                                            New GrapeCity.Win.MultiRow.CellPosition(target.CurrentRow.Index, "TbcKsktHjKmkCd")
+                                            New GrapeCity.Win.MultiRow.CellPosition(target.CurrentRow.Index, If(target.CurrentRow.Cells("TbcKsktHjKmkCd").ReadOnly, "CmcKsktKmkCd", "TbcKsktHjKmkCd"))
                                         target.CurrentCellPosition = currentCellPosition
                                     Else
                                         '次のコントロールへ
@@ -471,7 +471,7 @@ Namespace Common
                                 '前のコントロールへ
                                 If whereToMove() = MOVE_PREVIOUS Then
                                     currentCellPosition = _
-                                            New GrapeCity.Win.MultiRow.CellPosition(target.CurrentRow.Index, "TbcKsktHjKmkCd")
+                                            New GrapeCity.Win.MultiRow.CellPosition(target.CurrentRow.Index, If(target.CurrentRow.Cells("TbcKsktHjKmkCd").ReadOnly, "CmcKsktKmkCd", "TbcKsktHjKmkCd"))
                                     target.CurrentCellPosition = currentCellPosition
                                 Else
                                     '次のコントロールへ
@@ -671,7 +671,11 @@ Namespace Common
                     End If
                 End If
                 '勘定科目テーブル情報取得
-                Dim tks As T002_knjkmk = (From key In tk Where key.Kmk_cd = kmkCd).ToList.Item(0)
+                Dim lstTks As List(Of T002_knjkmk) = (From key In tk Where key.Kmk_cd = kmkCd).ToList
+                If lstTks.Count = 0 Then
+                    Return False
+                End If
+                Dim tks As T002_knjkmk = lstTks.Item(0)
 
                 '消費税を使用する場合
                 If shhzFlg = True AndAlso shhzKbn = 1 Then
