@@ -268,6 +268,9 @@ Namespace Common
                 Dim sameCodeAllComp As List(Of T002_knjkmk)
                 sameCodeAllComp = (From tbl In knjkmkTbl
                               Where tbl.Kmk_cd = (kmkCd)).ToList()
+                If sameCodeAllComp.Count = 0 Then
+                    Return False
+                End If
 
 
                 Dim tndZutozoke As Boolean = khnjhTbl.Tndshhiz_flg   '簡単住所入力機能を利用する
