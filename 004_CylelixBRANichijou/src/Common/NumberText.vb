@@ -3,7 +3,8 @@ Imports Hitachi.Cocktail.NXpand.Util
 Namespace Common
 ''' <summary>
 ''' Text box that admits only digit keystrokes. It rejects a leading zero, and any keystroke that
-''' would take the value outside MinValue to MaxValue or past MaxLength.
+''' would take the value above MaxValue, below a MinValue that more digits can no longer reach,
+''' or past MaxLength.
 ''' </summary>
 Public Class NumberText
     Inherits TextBox
@@ -114,9 +115,13 @@ Public Class NumberText
                 Return
             End If
 
-            Dim decimalValue As Decimal = CDec(value)
+            Dim decimalValue As Decimal
+            If Not Decimal.TryParse(value, decimalValue) Then
+                e.Handled = True
+                Return
+            End If
             ' Leaving Handled False lets WndProc pass the key on to be inserted.
-            If decimalValue >= _minValue AndAlso decimalValue <= _maxValue Then
+            If decimalValue <= _maxValue AndAlso (decimalValue >= _minValue OrElse (value.Length < Me.MaxLength AndAlso decimalValue <= _maxValue / 10)) Then
                 Return
             End If
 
