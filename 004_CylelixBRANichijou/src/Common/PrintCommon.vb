@@ -134,6 +134,7 @@ Public Class PrintCommon
             ' ShowDialog blocks until the preview form closes, so the report stays open for the
             ' whole preview.
             previewForm.ShowDialog()
+            previewForm.Dispose()
             ' This closes and disposes ReportDoc, so a new ReportDoc has to be assigned before the
             ' next Print or Preview.
             Destroy()
@@ -188,6 +189,7 @@ Public Class PrintCommon
             ReportDoc.PrintOptions.ApplyPageMargins(Me.getPageMargin(Me.GamenId))
 
         Catch ex As Exception
+            Throw
         End Try
     End Sub
 
@@ -214,7 +216,7 @@ Public Class PrintCommon
             ReportDoc.Dispose()
         End If
         _headerData = Nothing
-        _headerData = Nothing
+        _reportDoc = Nothing
         _meisaiData = Nothing
         _printer = Nothing
         _startPage = 0
