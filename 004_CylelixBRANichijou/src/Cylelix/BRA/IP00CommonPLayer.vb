@@ -151,7 +151,7 @@ Public Class IP00CommonPLayer
                         ksktKmkKngk = getSWkList(i).Kskt_kmk_kngk
                         '変数を上書きする
                         tempList = (From s In l1T001_swk
-                                    Where s.Krkt_kmk_cd = krktKmkCd _
+                                    Where (s.Fti_jh_kbn = 1 OrElse s.Fti_jh_kbn = 3) AndAlso s.Krkt_kmk_cd = krktKmkCd _
                                         AndAlso s.Krkt_hj_kmk_cd = krktHjKmkCd _
                                         AndAlso s.Kskt_kmk_cd = ksktKmkCd _
                                         AndAlso s.Kskt_hj_kmk_cd = ksktHjKmkCd _
@@ -171,7 +171,7 @@ Public Class IP00CommonPLayer
                         denpDate = getSWkList(i).Denp_date
                         '変数を上書きする
                         tempList = (From s In l1T001_swk
-                                    Where s.Krkt_kmk_cd = krktKmkCd _
+                                    Where (s.Fti_jh_kbn = 1 OrElse s.Fti_jh_kbn = 3) AndAlso s.Krkt_kmk_cd = krktKmkCd _
                                         AndAlso s.Krkt_hj_kmk_cd = krktHjKmkCd _
                                         AndAlso s.Kskt_kmk_cd = ksktKmkCd _
                                         AndAlso s.Kskt_hj_kmk_cd = ksktHjKmkCd _
@@ -194,7 +194,7 @@ Public Class IP00CommonPLayer
                         If getSWkList(i).Krkt_z_kbn Is Nothing AndAlso getSWkList(i).Kskt_z_kbn Is Nothing Then
                             '変数を上書きする
                             tempList = (From s In l1T001_swk
-                                        Where s.Krkt_kmk_cd = krktKmkCd _
+                                        Where (s.Fti_jh_kbn = 1 OrElse s.Fti_jh_kbn = 3) AndAlso s.Krkt_kmk_cd = krktKmkCd _
                                             AndAlso s.Krkt_hj_kmk_cd = krktHjKmkCd _
                                             AndAlso s.Kskt_kmk_cd = ksktKmkCd _
                                             AndAlso s.Kskt_hj_kmk_cd = ksktHjKmkCd _
@@ -210,7 +210,7 @@ Public Class IP00CommonPLayer
                             krktZKbn = getSWkList(i).Krkt_z_kbn
                             '変数を上書きする
                             tempList = (From s In l1T001_swk
-                                        Where s.Krkt_kmk_cd = krktKmkCd _
+                                        Where (s.Fti_jh_kbn = 1 OrElse s.Fti_jh_kbn = 3) AndAlso s.Krkt_kmk_cd = krktKmkCd _
                                             AndAlso s.Krkt_hj_kmk_cd = krktHjKmkCd _
                                             AndAlso s.Kskt_kmk_cd = ksktKmkCd _
                                             AndAlso s.Kskt_hj_kmk_cd = ksktHjKmkCd _
@@ -226,7 +226,7 @@ Public Class IP00CommonPLayer
                             ksktZKbn = getSWkList(i).Kskt_z_kbn
                             '変数を上書きする
                             tempList = (From s In l1T001_swk
-                                        Where s.Krkt_kmk_cd = krktKmkCd _
+                                        Where (s.Fti_jh_kbn = 1 OrElse s.Fti_jh_kbn = 3) AndAlso s.Krkt_kmk_cd = krktKmkCd _
                                             AndAlso s.Krkt_hj_kmk_cd = krktHjKmkCd _
                                             AndAlso s.Kskt_kmk_cd = ksktKmkCd _
                                             AndAlso s.Kskt_hj_kmk_cd = ksktHjKmkCd _
@@ -242,7 +242,7 @@ Public Class IP00CommonPLayer
                             ksktZKbn = getSWkList(i).Kskt_z_kbn
                             '変数を上書きする
                             tempList = (From s In l1T001_swk
-                                        Where s.Krkt_kmk_cd = krktKmkCd _
+                                        Where (s.Fti_jh_kbn = 1 OrElse s.Fti_jh_kbn = 3) AndAlso s.Krkt_kmk_cd = krktKmkCd _
                                             AndAlso s.Krkt_hj_kmk_cd = krktHjKmkCd _
                                             AndAlso s.Kskt_kmk_cd = ksktKmkCd _
                                             AndAlso s.Kskt_hj_kmk_cd = ksktHjKmkCd _
@@ -266,7 +266,7 @@ Public Class IP00CommonPLayer
                         If getSWkList(i).Krkt_z_kbn Is Nothing AndAlso getSWkList(i).Kskt_z_kbn Is Nothing Then
                             '変数を上書きする
                             tempList = (From s In l1T001_swk
-                                        Where s.Krkt_kmk_cd = krktKmkCd _
+                                        Where (s.Fti_jh_kbn = 1 OrElse s.Fti_jh_kbn = 3) AndAlso s.Krkt_kmk_cd = krktKmkCd _
                                             AndAlso s.Krkt_hj_kmk_cd = krktHjKmkCd _
                                             AndAlso s.Kskt_kmk_cd = ksktKmkCd _
                                             AndAlso s.Kskt_hj_kmk_cd = ksktHjKmkCd _
@@ -282,7 +282,7 @@ Public Class IP00CommonPLayer
                             krktZKbn = getSWkList(i).Krkt_z_kbn
                             '変数を上書きする
                             tempList = (From s In l1T001_swk
-                                        Where s.Krkt_kmk_cd = krktKmkCd _
+                                        Where (s.Fti_jh_kbn = 1 OrElse s.Fti_jh_kbn = 3) AndAlso s.Krkt_kmk_cd = krktKmkCd _
                                             AndAlso s.Krkt_hj_kmk_cd = krktHjKmkCd _
                                             AndAlso s.Kskt_kmk_cd = ksktKmkCd _
                                             AndAlso s.Kskt_hj_kmk_cd = ksktHjKmkCd _
@@ -298,7 +298,7 @@ Public Class IP00CommonPLayer
                             ksktZKbn = getSWkList(i).Kskt_z_kbn
                             '変数を上書きする
                             tempList = (From s In l1T001_swk
-                                        Where s.Krkt_kmk_cd = krktKmkCd _
+                                        Where (s.Fti_jh_kbn = 1 OrElse s.Fti_jh_kbn = 3) AndAlso s.Krkt_kmk_cd = krktKmkCd _
                                             AndAlso s.Krkt_hj_kmk_cd = krktHjKmkCd _
                                             AndAlso s.Kskt_kmk_cd = ksktKmkCd _
                                             AndAlso s.Kskt_hj_kmk_cd = ksktHjKmkCd _
@@ -314,7 +314,7 @@ Public Class IP00CommonPLayer
                             ksktZKbn = getSWkList(i).Kskt_z_kbn
                             '変数を上書きする
                             tempList = (From s In l1T001_swk
-                                        Where s.Krkt_kmk_cd = krktKmkCd _
+                                        Where (s.Fti_jh_kbn = 1 OrElse s.Fti_jh_kbn = 3) AndAlso s.Krkt_kmk_cd = krktKmkCd _
                                             AndAlso s.Krkt_hj_kmk_cd = krktHjKmkCd _
                                             AndAlso s.Kskt_kmk_cd = ksktKmkCd _
                                             AndAlso s.Kskt_hj_kmk_cd = ksktHjKmkCd _
