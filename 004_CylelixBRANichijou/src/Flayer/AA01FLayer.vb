@@ -162,6 +162,11 @@ Namespace Flayer
                     tra.Rollback()
                 End If
                 Throw bsex
+            Catch ex As Exception
+                If tra IsNot Nothing Then
+                    tra.Rollback()
+                End If
+                Throw
             Finally
                 '［ログ出力］処理終了
                 _logger.WriteInfoLog(strMethodName, "METHOD_END", Nothing, Nothing)
@@ -224,6 +229,7 @@ Namespace Flayer
                     db.SubmitChanges()
 
                     tra.Commit()
+                    tra = Nothing
                 End Using
 
             Catch bsex As BRASystemException
@@ -232,6 +238,12 @@ Namespace Flayer
                     tra.Rollback()
                 End If
                 Throw bsex
+            Catch ex As Exception
+                If tra IsNot Nothing Then
+                    tra.Rollback()
+                    tra.Dispose()
+                End If
+                Throw
             Finally
                 '［ログ出力］処理終了
                 _logger.WriteInfoLog(strMethodName, "METHOD_END", Nothing, Nothing)
