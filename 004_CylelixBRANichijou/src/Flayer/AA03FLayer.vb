@@ -86,6 +86,12 @@ Namespace Flayer
                 End If
 
                 Throw ex
+            Catch ex As Exception
+                If _trans IsNot Nothing Then
+                    _trans.Rollback()
+                End If
+
+                Throw
             Finally
                 _logger.WriteInfoLog(MethodName, "METHOD_END", Nothing, Nothing)
             End Try
