@@ -92,8 +92,8 @@ Namespace Flayer
                                 ByVal destiKmk As T002_knjkmk)
 
             Dim logHead As String = System.Reflection.MethodBase.GetCurrentMethod.Name
-            ' This starts as Nothing so the Catch block can tell whether a transaction was ever
-            ' begun.
+            ' This starts as Nothing so the Catch block can tell whether there is an open
+            ' transaction to roll back.
             Dim dbTransaction As SqlCeTransaction = Nothing
             Try
                 _logger.WriteInfoLog(logHead, "METHOD_START", Nothing, Nothing)
@@ -284,10 +284,11 @@ Namespace Flayer
                 ' UpdateTitle runs only after the commit, so the account changes are already saved
                 ' when it runs.
                 dbTransaction.Commit()
+                dbTransaction = Nothing
                 Call UpdateTitle(updateKnjkmkInnerBean.T002_knjkmk, khnjhTbl)
             Catch ex As Exception
-                ' dbTransaction stays Nothing when BeginTransaction itself fails, and there is
-                ' then nothing to roll back.
+                ' dbTransaction is Nothing when BeginTransaction itself fails or after the commit,
+                ' and there is then nothing to roll back.
                 If (dbTransaction Is Nothing) Then
                 Else
                     dbTransaction.Rollback()
