@@ -166,12 +166,18 @@ Partial Public Class AC01Flayer
 
             'コミット
             tran.Commit()
+            tran.Dispose()
+            tran = Nothing
 
         Catch exSys As BRASystemException
             'BRA例外発生時
             Throw exSys
 
         Finally
+            If tran IsNot Nothing Then
+                tran.Rollback()
+                tran.Dispose()
+            End If
             ' Runs on both the success and the exception path, so every METHOD_START has a
             ' matching METHOD_END.
             _logger.WriteInfoLog(methodName, "METHOD_END", Nothing, Nothing)
