@@ -84,10 +84,12 @@ Partial Public Class ConvSdfMainF
                 Next
                 BRASession.RemoveAttribute("KSC.IF_CDTBL")
             Finally
-                ' Only a non-Nothing earlier value is restored. When none existed, the key is left
-                ' as the loop ended: removed on success.
+                ' Only a non-Nothing earlier value is restored. When none existed, the key is
+                ' removed, whether the loop succeeded or not.
                 If Not keepIfCdTbl Is Nothing Then
                     BRASession.SetAttribute("KSC.IF_CDTBL", keepIfCdTbl)
+                Else
+                    BRASession.RemoveAttribute("KSC.IF_CDTBL")
                 End If
             End Try
 
