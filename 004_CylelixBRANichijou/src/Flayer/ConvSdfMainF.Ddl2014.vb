@@ -173,7 +173,7 @@ Partial Public Class ConvSdfMainF
         Call dropColumn("T304_knisrhum", "d2jgy_3_mei", cn)
         Call dropColumn("T304_knisrhum", "d2jgy_3_A_kngk", cn)
         Call dropColumn("T304_knisrhum", "d2jgy_3_B_kngk", cn)
-        Call dropColumn("T304_knisrhum", "d2jgy_2_3_kngk", cn)
+        Call dropColumn("T304_knisrhum", "d2jgy_3_C_kngk", cn)
         Call dropColumn("T304_knisrhum", "d2jgy_A_gk_kngk", cn)
         Call dropColumn("T304_knisrhum", "d2jgy_B_gk_kngk", cn)
         Call dropColumn("T304_knisrhum", "d2jgy_C_gk_kngk", cn)
