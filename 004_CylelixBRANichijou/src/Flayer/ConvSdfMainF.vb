@@ -231,7 +231,8 @@ Namespace Flayer
                     Return True
                 End If
 
-            Catch
+            Catch ex As Exception
+                _logger.WriteErrorLog(System.Reflection.MethodBase.GetCurrentMethod().Name, ex, "ZZM499E")
             End Try
 
             Return False
