@@ -325,6 +325,9 @@ Namespace Flayer
             Dim sdfFileCommon As SdfFileCommonFLayer = New SdfFileCommonFLayer
 
             Dim tran As SqlCeTransaction = Nothing
+            Dim committed As Boolean = False
+            Dim sdfOpened As Boolean = False
+            Dim T000 As T000_khnjh = Nothing
 
             ' The user XML is captured before the SDF file is opened and written back in Finally,
             ' so it is restored on success and on failure alike.
@@ -344,6 +347,7 @@ Namespace Flayer
 
                 '対象SDFファイルを開く()
                 sdfFileCommon.OpenKkSdfFile(Nothing, seikyuMeisaiTbl, detailPath, indexTbl.File_mei, Nothing)
+                sdfOpened = True
 
                 'トランザクション開始
                 tran = DBConnection.BeginTransaction()
@@ -352,7 +356,7 @@ Namespace Flayer
                 Dim T000Data As List(Of T000_khnjh) = OutInfo.T000_khnjhlist
                 ' Only the first row is used. An empty result throws here, before anything is
                 ' deleted, and ends as ZZM499E.
-                Dim T000 As T000_khnjh = T000Data(0)
+                T000 = T000Data(0)
                 If T000 IsNot Nothing Then
                     T000.Hnnendz_kbn_mei = indexTbl.Ssk_cd
                     T000.Yknendz_kbn_mei = indexTbl.Bk_mei
@@ -373,9 +377,11 @@ Namespace Flayer
 
                 'コミット
                 tran.Commit()
+                committed = True
 
                 'SDFファイルクローズ
                 sdfFileCommon.CloseKkSdfFile(Nothing, indexTbl, T000, False)
+                sdfOpened = False
 
             Catch ex As BRASystemException
                 Throw
@@ -384,6 +390,15 @@ Namespace Flayer
                 Throw New BRASystemException("ZZM499E", Nothing)
 
             Finally
+                Try
+                    If tran IsNot Nothing Then
+                        If Not committed Then tran.Rollback()
+                        tran.Dispose()
+                    End If
+                    If sdfOpened Then sdfFileCommon.CloseKkSdfFile(Nothing, indexTbl, T000, False)
+                Catch ex2 As Exception
+                    _logger.WriteErrorLog(MethodName, ex2, "ZZM499E", Nothing)
+                End Try
                 Cylelix.BRA.Nichijou.Common.BRAUserXml.SetUserXml(UserData)
                 _logger.WriteInfoLog(MethodName, "METHOD_END", Nothing, Nothing)
 
