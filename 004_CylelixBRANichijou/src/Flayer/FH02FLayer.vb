@@ -121,9 +121,9 @@ Namespace Flayer
                         updateT003_swkjr.Swkjr_cnt = 1 + updateT003_swkjr.Swkjr_cnt
                         updateT003_swkjr.Sishksn_date = updDateTime
                         ' The user name comes from the input row at the same position as the
-                        ' selected row. The input list must therefore hold at least as many rows
-                        ' as the query returns.
-                        updateT003_swkjr.Sishksnusr_mei = TblSwkjrList(Countvar).Sishksnusr_mei
+                        ' selected row. When the query returns more rows than the input list
+                        ' holds, the last input row supplies it.
+                        updateT003_swkjr.Sishksnusr_mei = TblSwkjrList(Math.Min(Countvar, TblSwkjrList.Count - 1)).Sishksnusr_mei
 
                         'パラメータセット
                         t003swkjrDLayer_Update.T003_swkjr = updateT003_swkjr
