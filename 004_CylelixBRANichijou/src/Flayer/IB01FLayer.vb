@@ -155,14 +155,6 @@ Namespace Flayer
                 dlayer = New T006cdDLayer(_gamenId, Nothing)
                 dlayerOut = dlayer.SelectT006cd01List()
 
-                ' The connection is closed and the path cleared only when this method set them, so
-                ' the caller's state is left as found.
-                If connFlg Then
-                    DBConnection.CloseDB()
-                    '終了したら必ずクリア
-                    UserInfo.SdfFilePath = ""
-                End If
-
                 Return dlayerOut.T006_cdlist
 
             Catch ex As BRASystemException
@@ -171,6 +163,13 @@ Namespace Flayer
                 _logger.WriteErrorLog(methodName, ex, "ZZM499E")
                 Throw New BRASystemException("ZZM499E")
             Finally
+                ' The connection is closed and the path cleared only when this method set them, so
+                ' the caller's state is left as found.
+                If connFlg Then
+                    DBConnection.CloseDB()
+                    '終了したら必ずクリア
+                    UserInfo.SdfFilePath = ""
+                End If
                 '終了ログ出力
                 _logger.WriteInfoLog(methodName, "METHOD_END")
             End Try
@@ -360,10 +359,11 @@ Namespace Flayer
             Dim srcPath As String = _sdfComFLayer.JoinPath("\USER\TAIHI", fileNm)
             srcPath = _sdfComFLayer.JoinPath(UserInfo.UserDirPath, srcPath)
 
-            ' A failed copy is only logged. The session path still switches to the copy location.
+            ' A failed copy is logged and raised, so the session path does not switch to the copy location.
             If Not NichijouCommon.CopyFile(Nothing, _sdfComFLayer.JoinPath(absolutePath, fileNm), srcPath, True) Then
                 _logger.WriteErrorLog(MethodInfo.GetCurrentMethod().Name, Nothing, "AZM053E", _
                                       _sdfComFLayer.JoinPath(absolutePath, fileNm), srcPath)
+                Throw New BRASystemException("AZM053E", New String() {_sdfComFLayer.JoinPath(absolutePath, fileNm), srcPath})
             End If
             UserInfo.SdfFilePath = srcPath
 
