@@ -344,6 +344,8 @@ Public Class IN02FLayer
 
             If _kjbn.Kjbn_bb_su IsNot Nothing Then bb = CInt(_kjbn.Kjbn_bb_su)
 
+            If bb = 0 Then Return 0
+
             ' The amount is split by the ratio bs/bb. Example: 10000 × 1 / 3 = 3333.33 gives 3333.
             Return Math.Floor(kngk * bs / bb)
 
