@@ -101,11 +101,12 @@ Namespace Flayer
                     ' The index file is reached by swapping SdfFilePath; CloseIndexSdf puts the
                     ' ledger connection back as it was.
                     OpenIndexSdf()
-
-                    t500idxDLayer = New T500idxDLayer(gamenId, Nothing)
-                    ret = t500idxDLayer.SelectT500idx02List.T500_idxlist
-
-                    CloseIndexSdf()
+                    Try
+                        t500idxDLayer = New T500idxDLayer(gamenId, Nothing)
+                        ret = t500idxDLayer.SelectT500idx02List.T500_idxlist
+                    Finally
+                        CloseIndexSdf()
+                    End Try
 
                 End If
 
@@ -161,12 +162,14 @@ Namespace Flayer
 
                 Else
                     OpenIndexSdf()
-
-                    t500idxDLayerIn.File_mei = fileNm
-                    t500idxDLayerIn.Trkm_mei = relativePath
-                    t500idxDLayer = New T500idxDLayer(gamenId, Nothing)
-                    ret = t500idxDLayer.SelectT500idx(t500idxDLayerIn).T500_idx
-                    CloseIndexSdf()
+                    Try
+                        t500idxDLayerIn.File_mei = fileNm
+                        t500idxDLayerIn.Trkm_mei = relativePath
+                        t500idxDLayer = New T500idxDLayer(gamenId, Nothing)
+                        ret = t500idxDLayer.SelectT500idx(t500idxDLayerIn).T500_idx
+                    Finally
+                        CloseIndexSdf()
+                    End Try
                 End If
 
                 Return ret
@@ -201,6 +204,7 @@ Namespace Flayer
 
             t500idxSDLayerIn = New T500idxSDLayer_InsertT500idxIn
             t500idxDLayerIn = New T500idxDLayer_InsertT500idxIn
+            Dim idxOpened As Boolean = False
 
             Try
                 _logger.WriteInfoLog(mName, "METHOD_START", Nothing, Nothing)
@@ -223,6 +227,7 @@ Namespace Flayer
 
                 Else
                     OpenIndexSdf()
+                    idxOpened = True
 
                     t500idxDLayerIn.T500_idx = t500Idx
                     ' The local edition always stores Ht_flg False, while the server edition
@@ -236,6 +241,7 @@ Namespace Flayer
                     t500idxDLayer.InsertT500idx(t500idxDLayerIn)
 
                     tran.Commit()
+                    idxOpened = False
                     CloseIndexSdf()
 
                 End If
@@ -251,6 +257,11 @@ Namespace Flayer
                 If tran Is Nothing Then
                 Else
                     tran.Rollback()
+                End If
+
+                If idxOpened Then
+                    idxOpened = False
+                    CloseIndexSdf()
                 End If
 
                 ' A BRASystemException passes through unchanged; anything else is logged and
@@ -284,6 +295,7 @@ Namespace Flayer
 
             t500idxSDLayerIn = New T500idxSDLayer_UpdateT500idxIn
             t500idxDLayerIn = New T500idxDLayer_UpdateT500idxIn
+            Dim idxOpened As Boolean = False
 
             Try
                 _logger.WriteInfoLog(mName, "METHOD_START", Nothing, Nothing)
@@ -306,6 +318,7 @@ Namespace Flayer
 
                 Else
                     OpenIndexSdf()
+                    idxOpened = True
 
                     t500idxDLayerIn.T500_idx = t500Idx
                     ' As in InsertT500Idx, Ht_flg is forced False here. The True set by
@@ -318,6 +331,7 @@ Namespace Flayer
                     t500idxDLayer.UpdateT500idx(t500idxDLayerIn)
 
                     tran.Commit()
+                    idxOpened = False
                     CloseIndexSdf()
                 End If
 
@@ -331,6 +345,11 @@ Namespace Flayer
                 If tran Is Nothing Then
                 Else
                     tran.Rollback()
+                End If
+
+                If idxOpened Then
+                    idxOpened = False
+                    CloseIndexSdf()
                 End If
 
                 If TypeOf ex Is BRASystemException Then
@@ -363,6 +382,7 @@ Namespace Flayer
 
             t500idxSDLayerIn = New T500idxSDLayer_DeleteT500idxIn
             t500idxDLayerIn = New T500idxDLayer_DeleteT500idxIn
+            Dim idxOpened As Boolean = False
 
             Try
                 _logger.WriteInfoLog(mName, "METHOD_START", Nothing, Nothing)
@@ -383,6 +403,7 @@ Namespace Flayer
 
                 Else
                     OpenIndexSdf()
+                    idxOpened = True
 
                     t500idxDLayerIn.Trkm_mei = relativePath
                     t500idxDLayerIn.File_mei = fileNm
@@ -393,6 +414,7 @@ Namespace Flayer
                     t500idxDLayer.DeleteT500idx(t500idxDLayerIn)
 
                     tran.Commit()
+                    idxOpened = False
                     CloseIndexSdf()
                 End If
             Catch ex As Exception
@@ -404,6 +426,11 @@ Namespace Flayer
                 If tran Is Nothing Then
                 Else
                     tran.Rollback()
+                End If
+
+                If idxOpened Then
+                    idxOpened = False
+                    CloseIndexSdf()
                 End If
 
                 If TypeOf ex Is BRASystemException Then
