@@ -440,6 +440,7 @@ Namespace Player
                 ' including Exit Function and exceptions.
                 Throw
             Finally
+                AA02Form.Dispose()
                 _logger.WriteInfoLog(methodName, "METHOD_END", Nothing, Nothing)
             End Try
 
