@@ -87,13 +87,15 @@ Partial Public Class AA01Form
     Private Sub TxtJgynusiMei_YomiganaChanged(ByVal sender As Object, ByVal e As EventArgs) Handles TxtJgynusiMei.YomiganaChanged
 
         Dim methodName As String = System.Reflection.MethodBase.GetCurrentMethod().Name
+        Dim CancelFlagFilePath As String = Nothing
+        Dim isFlagCreated As Boolean = False
 
         Try
             'ログ
             _logger.WriteInfoLog(methodName, "METHOD_START", Nothing, Nothing)
 
             '--------既に事業主名に同期警告が表示されている間は再描画を抑止--------
-            Dim CancelFlagFilePath As String = UserInfo.UserDirPath & "\SYS\CONF\Yomigana.err"
+            CancelFlagFilePath = UserInfo.UserDirPath & "\SYS\CONF\Yomigana.err"
             ' The Yomigana.err file under the user's SYS\CONF folder acts as a busy marker across
             ' nested YomiganaChanged events. While it exists, every later event returns here
             ' without touching the kana field.
@@ -104,6 +106,7 @@ Partial Public Class AA01Form
 
             '同期警告表示時、連続でダイアログが表示されてしまうバグを回避。
             IO.File.Create(CancelFlagFilePath).Close()
+            isFlagCreated = True
 
             Dim newstr As String 'キャプチャ操作によって挿入された文字列
             Dim newKanastr As String 'キャプチャ操作によって挿入された文字列
@@ -139,9 +142,8 @@ Partial Public Class AA01Form
             ' offered again.
             _lastCaptured = TxtJgynusiMei.TextCaptured
 
-            ' The marker is removed only on this success path, not in Finally. An exception after
-            ' the Create leaves the file in place, and later reading changes then return at the
-            ' check above until it is deleted.
+            ' The marker is removed on this success path. An exception after the Create is
+            ' handled in Finally, which removes the file this call created.
             If IO.File.Exists(CancelFlagFilePath) Then
                 IO.File.Delete(CancelFlagFilePath)
             End If
@@ -156,6 +158,10 @@ Partial Public Class AA01Form
             BRAExceptionHandler.Execute(Me, ex)
 
         Finally
+
+            If isFlagCreated AndAlso IO.File.Exists(CancelFlagFilePath) Then
+                IO.File.Delete(CancelFlagFilePath)
+            End If
 
             'ログ
             _logger.WriteInfoLog(methodName, "METHOD_END", Nothing, Nothing)
