@@ -228,6 +228,7 @@ Public Class AA02Form
             _logger.WriteInfoLog(methodName, "METHOD_START", Nothing, Nothing)
             IB04 = New IB04Form
             IB04.ShowDialog()
+            IB04.Dispose()
             newfilepath = DirectCast(BRASession.GetAttribute("NCJ.IF_New_Folder_Path"), String)
             'キャンセル
             If newfilepath IsNot Nothing Then
