@@ -217,6 +217,7 @@ Partial Public Class AA03Form
             _logger.WriteErrorLog(sMethodName, ex, "ZZM499E", Nothing)
             BRAExceptionHandler.Execute(Me, ex)
         Finally
+            fmAA02.Dispose()
             _logger.WriteInfoLog(sMethodName, "METHOD_END", Nothing, Nothing)
         End Try
 
@@ -257,7 +258,9 @@ Partial Public Class AA03Form
             BRASession.RemoveAttribute("NCJ.IF_JgynusiMei")
             BRASession.RemoveAttribute("NCJ.IF_GyshMei")
             BRASession.RemoveAttribute("NCJ.IF_ButtonKbnFlag")
-            BRASession.SetAttribute("NCJ.IF_HA01_Kousin_Flg", True)
+            If Not BtnEnter.Enabled Then
+                BRASession.SetAttribute("NCJ.IF_HA01_Kousin_Flg", True)
+            End If
             Me.Close()                  '画面終了
         Catch ex As Exception
             _logger.WriteErrorLog(sMethodName, ex, "ZZM499E", Nothing)
@@ -737,6 +740,7 @@ Partial Public Class AA03Form
         Dim sMethodName As String = System.Reflection.MethodBase.GetCurrentMethod().Name
         Dim bRet As Boolean
         Dim kana As String
+        Dim isFlagCreated As Boolean = False
 
         'Yomigana.errの存在チェックメソッド実行
         Try
@@ -752,10 +756,10 @@ Partial Public Class AA03Form
                 Exit Sub
             End If
 
-            ' The marker file is created before the capture and deleted only after it succeeds. If
-            ' anything in between throws, the file stays behind, and the next Load switches to the
-            ' plain TextBox fallback.
+            ' The marker file is created before the capture; this call deletes it again, also
+            ' when something in between throws.
             System.IO.File.Create(yomiganaErr).Close()
+            isFlagCreated = True
 
             ' Only the part of TextCaptured added since the last event is taken, so each event
             ' appends just the new reading. For example, if _lastCaptured has 3 characters and
@@ -789,6 +793,9 @@ Partial Public Class AA03Form
             _logger.WriteErrorLog(sMethodName, ex, "ZZM499E", Nothing)
             BRAExceptionHandler.Execute(Me, ex)
         Finally
+            If isFlagCreated AndAlso System.IO.File.Exists(yomiganaErr) Then
+                System.IO.File.Delete(yomiganaErr)
+            End If
             _logger.WriteInfoLog(sMethodName, "METHOD_END", Nothing, Nothing)
         End Try
     End Sub
