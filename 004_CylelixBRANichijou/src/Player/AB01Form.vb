@@ -378,6 +378,7 @@ Public Class AB01Form
             ' The grid is refreshed only when NCJ.IF_CloseKbn holds "1" after the dialog closes.
             ' The three keys are removed whether or not anything was saved.
             AB02Form.ShowDialog()
+            AB02Form.Dispose()
 
             'クローズ区分
             Dim strCloseKbn As String = DirectCast(BRASession.GetAttribute("NCJ.IF_CloseKbn"), String)
@@ -444,6 +445,7 @@ Public Class AB01Form
             'AB03画面表示
             Dim AB03Form As AB03Form = New AB03Form(_available税区分CodeCollection)
             AB03Form.ShowDialog()
+            AB03Form.Dispose()
 
             'クローズ区分
             Dim strCloseKbn As String = DirectCast(BRASession.GetAttribute("NCJ.IF_CloseKbn"), String)
@@ -645,6 +647,7 @@ Public Class AB01Form
             ' NCJ.IF_FF01_CloseKbn and the NCJ.IF_Print* session keys. NCJ.IF_FF01_CloseKbn must
             ' be present, since ToString is called on it.
             FF01Form.ShowDialog()
+            FF01Form.Dispose()
 
             '印刷設定
 
@@ -890,6 +893,7 @@ Public Class AB01Form
                 ' A row whose sub-account code is three spaces is a subject row and opens AB02;
                 ' any other row opens AB03. Both run with NCJ.IF_ShoriKbn "2".
                 AB02Form.ShowDialog()
+                AB02Form.Dispose()
 
             Else
                 '補助科目コード<>"   "の場合、AB03画面を起動
@@ -897,6 +901,7 @@ Public Class AB01Form
                 'AB03画面表示
                 Dim AB03Form As AB03Form = New AB03Form(_available税区分CodeCollection)
                 AB03Form.ShowDialog()
+                AB03Form.Dispose()
 
             End If
 
@@ -1504,7 +1509,7 @@ Public Class AB01Form
             If TblKnjkmkList.SelectedRows(0).Displayed = False Then
                 '選択行を一覧の先頭まで移動 (-10行)
                 TblKnjkmkList.FirstDisplayedCellPosition = _
-                New CellPosition(TblKnjkmkList.SelectedRows(0).Cells(0).RowIndex - 10, 0)
+                New CellPosition(Math.Max(TblKnjkmkList.SelectedRows(0).Cells(0).RowIndex - 10, 0), 0)
             End If
 
             ' It is called directly so that the buttons and the combo follow the reselected row.
@@ -2048,6 +2053,7 @@ Public Class AB01Form
             'AB04画面表示
             Dim AB04Form As New AB04Form(_available税区分CodeCollection)
             AB04Form.ShowDialog()
+            AB04Form.Dispose()
 
             'クローズ区分
             Dim clsKbn As String = DirectCast(BRASession.GetAttribute("NCJ.IF_CloseKbn"), String)
