@@ -216,7 +216,11 @@ Public Class AB03Form
                 If (TxtKwdKanaMei.Text.Equals(mainKmk.Kwd_kana_mei) AndAlso TxtKwdRomanMei.Text.Equals(mainKmk.Kwd_roman_mei)) Then
                     ChkKwdInyo.Checked = True
                 Else
+                    Dim kwdRoman As String = TxtKwdRomanMei.Text
+                    Dim kwdKana As String = TxtKwdKanaMei.Text
                     ChkKwdInyo.Checked = False
+                    TxtKwdRomanMei.Text = kwdRoman
+                    TxtKwdKanaMei.Text = kwdKana
                 End If
                 Me.Text = "補助科目の変更"
                 BtnToroku.Enabled = False
@@ -302,6 +306,7 @@ Public Class AB03Form
                 sbrYomiganaText.Size = orgYomiganaText.Size
                 sbrYomiganaText.TabIndex = orgYomiganaText.TabIndex
                 sbrYomiganaText.Enabled = orgYomiganaText.Enabled
+                AddHandler orgYomiganaText.EnabledChanged, AddressOf orgYomiganaText_EnabledChanged
             Else
                 orgYomiganaText.Visible = True
             End If
@@ -510,6 +515,7 @@ Public Class AB03Form
             Else
                 BRASession.SetAttribute("NCJ.IF_CloseKbn", "1")
                 BRASession.SetAttribute("NCJ.IF_FocusedKmk", hj_kmk)
+                _hasChanged = False
                 Me.Close()
             End If
 
@@ -548,6 +554,10 @@ Public Class AB03Form
                 If ans = Windows.Forms.DialogResult.Yes Then
                     ' On Yes, NCJ.IF_CloseKbn is left to whatever the save sets.
                     BtnToroku_Click(Nothing, Nothing)
+                    ' The save did not complete, so the dialog stays open with the input.
+                    If _hasChanged Then
+                        Exit Sub
+                    End If
                 Else
                     BRASession.SetAttribute("NCJ.IF_CloseKbn", closeKbn)
                 End If
@@ -1013,6 +1023,10 @@ Public Class AB03Form
         If e.Exception.StackTrace.IndexOf("Yomigana") <> -1 Then
             File.Create(yomiganaErr).Close()
         End If
+    End Sub
+
+    Private Sub orgYomiganaText_EnabledChanged(ByVal sender As Object, ByVal e As EventArgs)
+        sbrYomiganaText.Enabled = orgYomiganaText.Enabled
     End Sub
 
     Private Sub orgYomiganaText_TextChanged(ByVal sender As Object, ByVal e As EventArgs)
