@@ -321,10 +321,10 @@ Public Class AB04Form
 
                 If Convert.ToBoolean(Section.Cells(CHC_SETTEI).Value) Then
                     ' Both sides go through Convert.ToByte, which turns Nothing into 0. So a blank
-                    ' choice and a stored category 0 count as equal: with sZeikubun = Nothing and
-                    ' Shhz_kbn = 0 the row is skipped, and with sZeikubun = 0 and Shhz_kbn =
-                    ' Nothing it is skipped too.
-                    If Convert.ToByte(sZeikubun) <> Convert.ToByte(Tag.CurrentKmk.Shhz_kbn) Then
+                    ' choice and a stored category 0 are told apart by checking for Nothing first:
+                    ' the row is written when only one side is Nothing or the values differ.
+                    If IsNothing(sZeikubun) <> IsNothing(Tag.CurrentKmk.Shhz_kbn) OrElse
+                       Convert.ToByte(sZeikubun) <> Convert.ToByte(Tag.CurrentKmk.Shhz_kbn) Then
                         Try
                             ' The in-memory subject is changed before the update call. If the call
                             ' throws, this object already holds the new category, and the updates
