@@ -215,7 +215,7 @@ Namespace Player
                         TblKshznList.Rows(rowIndex).Selected = True
                         TblKshznList.FirstDisplayedCellPosition = New GrapeCity.Win.MultiRow.CellPosition(rowIndex, 0)
                         '科目選択
-                        If rowIndex + 1 < TblKshznList.Rows.Count - 1 And
+                        If rowIndex + 1 < TblKshznList.Rows.Count AndAlso
                                        Not TblKshznList.Rows(rowIndex + 1).Cells("TbcZanko").Value Is "" Then
                             ' The search is not limited to the chosen category, so if no visible,
                             ' selectable balance cell follows within it, the cursor lands in a
@@ -262,6 +262,7 @@ Namespace Player
                 If CheckOnBtnKmkStClick() Then
                     Dim nextScreen As New AB01Form()
                     nextScreen.ShowDialog()
+                    nextScreen.Dispose()
                 Else
                     ' パラメータ設定
                     Dim result As DialogResult = BRAMsgBox.Show(Nothing, "AZM035I", New String() {})
@@ -270,8 +271,10 @@ Namespace Player
                     If result = DialogResult.Yes Then
                         If CheckonBtnTrkClick() Then
                             BtnTrk_Click(Nothing, Nothing)
+                            If Me.IsDisposed Then Exit Sub
                             Dim nextScreen As New AB01Form()
                             nextScreen.ShowDialog()
+                            nextScreen.Dispose()
                         Else
                             Exit Sub
                         End If
@@ -280,6 +283,7 @@ Namespace Player
                     Else
                         Dim nextScreen As New AB01Form()
                         nextScreen.ShowDialog()
+                        nextScreen.Dispose()
                     End If
                 End If
                 ' This is reached only after AB01Form closes, and the reload picks up changes made
