@@ -196,6 +196,7 @@ Partial Public Class AC01Form
                 _logger.WriteErrorLog(methodName, ex, "ZZM499E", Nothing)
                 BRAExceptionHandler.Execute(Me, ex)
                 Me.Close()
+                Exit Sub
             Finally
                 Me.Cursor = Cursors.Default
                 _logger.WriteInfoLog(methodName, "METHOD_END", Nothing, Nothing)
