@@ -110,6 +110,7 @@ Partial Public Class AC01Form
                 ' An empty menu replaces the text box's default edit menu, so right-click paste
                 ' cannot insert text that the key checks never saw.
                 Dim contextMenu As New ContextMenuStrip()
+                If textBoxEditingControl.ContextMenuStrip IsNot Nothing Then textBoxEditingControl.ContextMenuStrip.Dispose()
                 textBoxEditingControl.ContextMenuStrip = contextMenu
             End If
 
@@ -467,15 +468,15 @@ Partial Public Class AC01Form
             CheckFlg = True
             Return CheckFlg
         End If
-        ' With all three codes blank, the lock depends on whether any entry in the list shares
-        ' this row's main code.
+        ' With all three codes blank, the lock depends on whether any other entry in the list
+        ' shares this row's main code.
         If String.Equals(var(index).Kmk_cd, "   ") And String.Equals(var(index).Hj_kmk_cd, "   ") _
             And String.Equals(var(index).Kmk_sub_cd, "   ") Then
             Dim var_lvkk02 = var(index).Kmk_main_cd
             If var.Count > 0 Then
                 Dim lstkk02 As List(Of T002_knjkmk)
                 lstkk02 = (From koteikmk In var
-                      Where koteikmk.Kmk_main_cd = var_lvkk02
+                      Where koteikmk.Kmk_main_cd = var_lvkk02 AndAlso koteikmk IsNot var(index)
                         Select koteikmk).ToList()
                 If lstkk02.Count < 1 Then
                     CheckFlg = True
@@ -483,8 +484,8 @@ Partial Public Class AC01Form
                 End If
             End If
         End If
-        ' With a sub code present, the lock depends on whether any entry shares both the main and
-        ' the sub code. var(index) must be a valid index, or these lookups throw.
+        ' With a sub code present, the lock depends on whether any other entry shares both the
+        ' main and the sub code. var(index) must be a valid index, or these lookups throw.
         If String.Equals(var(index).Kmk_cd, "   ") And String.Equals(var(index).Hj_kmk_cd, "   ") _
           And Not String.Equals(var(index).Kmk_sub_cd, "   ") Then
             Dim var_lvkk01 = var(index).Kmk_main_cd
@@ -493,7 +494,7 @@ Partial Public Class AC01Form
             If var.Count > 0 Then
                 Dim lstkk01 As List(Of T002_knjkmk)
                 lstkk01 = (From koteikmk In var
-                       Where koteikmk.Kmk_main_cd = var_lvkk01 And koteikmk.Kmk_sub_cd = var_lvkk02
+                       Where koteikmk.Kmk_main_cd = var_lvkk01 And koteikmk.Kmk_sub_cd = var_lvkk02 AndAlso koteikmk IsNot var(index)
                         Select koteikmk).ToList()
                 If lstkk01.Count < 1 Then
                     CheckFlg = True
