@@ -15,6 +15,8 @@ Namespace Player
 
 #Region "メンバー"
 
+        Private _resetPLkmk_ok_flag As Boolean
+
 #End Region
 
 #Region "判断"
@@ -42,6 +44,7 @@ Namespace Player
                         ' P/L balances are recalculated and saved before the list is redrawn, so
                         ' the redraw comes after the save.
                         resetPLkmk()
+                        If _resetPLkmk_ok_flag Then
                         '次月繰越額を月次開始繰越額に再表示する
                         Me.UpdateTblKshznList()
 
@@ -69,6 +72,7 @@ Namespace Player
                             Me.TblKshznList.Focus()
 
                         Next
+                        End If
 
                     End If
 
@@ -132,6 +136,7 @@ Namespace Player
 
             Dim methodName As String = System.Reflection.MethodBase.GetCurrentMethod().Name
 
+            _resetPLkmk_ok_flag = False
             Try
                 '自動計算処理は行カーソルを移動させないと動作しないため
                 Me.BtnTrk.Focus()
@@ -166,7 +171,7 @@ Namespace Player
                     Kaik_kmk_nyuryoku = New T002_knjkmk
 
                     If (IF_T002_Knjkmk(i).Fsk_kbn = FSK_KBN_KARI) Then
-                        If Equals(Me.TblKshznList.Rows(i).Cells("TbcZanko").Value, "") Then
+                        If Me.TblKshznList.Rows(i).Cells("TbcZanko").Value Is Nothing OrElse Equals(Me.TblKshznList.Rows(i).Cells("TbcZanko").Value, "") Then
                             Kaik_kmk_nyuryoku.Krkt_kaiszndk_kngk = 0
                         Else
                             ' Cells may hold text with thousands separators, so commas are
@@ -175,7 +180,7 @@ Namespace Player
                             Kaik_kmk_nyuryoku.Krkt_kaiszndk_kngk = CDec(CStr(Me.TblKshznList.Rows(i).Cells("TbcZanko").Value).Replace(",", ""))
                         End If
                     ElseIf (IF_T002_Knjkmk(i).Fsk_kbn = FSK_KBN_KASI) Then
-                        If Equals(Me.TblKshznList.Rows(i).Cells("TbcZanko").Value, "") Then
+                        If Me.TblKshznList.Rows(i).Cells("TbcZanko").Value Is Nothing OrElse Equals(Me.TblKshznList.Rows(i).Cells("TbcZanko").Value, "") Then
                             Kaik_kmk_nyuryoku.Kskt_kaiszndk_kngk = 0
                         Else
                             Kaik_kmk_nyuryoku.Kskt_kaiszndk_kngk = CDec(CStr(Me.TblKshznList.Rows(i).Cells("TbcZanko").Value).Replace(",", ""))
@@ -333,9 +338,10 @@ Namespace Player
                 Catch ex As BRAApplicationException
                     _logger.WriteErrorLog(methodName, ex, "ZZM499E", Nothing)
                     BRAExceptionHandler.Execute(Me, ex)
-                    ' After the form is closed, execution still continues past this Try. The
-                    ' account list is then re-read and stored in the session anyway.
+                    ' After the form is closed, the method returns without re-reading the
+                    ' account list.
                     Me.Close()
+                    Return
                 Finally
                     _logger.WriteInfoLog(methodName, "METHOD_END", Nothing, Nothing)
                 End Try
@@ -350,6 +356,7 @@ Namespace Player
                 ' This overwrites the session account list with the rows read under the "AC01"
                 ' filter. Later screens reading "NCJ.IF_KnjkmkTbl" will see the saved balances.
                 Common.BRASession.SetAttribute("NCJ.IF_KnjkmkTbl", kamokuListT002)
+                _resetPLkmk_ok_flag = True
             Catch ex As Exception
                 'エラー
                 _logger.WriteErrorLog(methodName, ex, "ZZM499E", Nothing)
