@@ -193,7 +193,7 @@ Partial Public Class AC01Form
             ' least three rows.
             For i = 0 To TblKshznList.Rows.Count - 1
                 tag_info = CType(TblKshznList.Rows(i).Tag, MultiRowTagInfo)
-                If i + 1 < TblKshznList.Rows.Count - 1 And _
+                If i + 1 < TblKshznList.Rows.Count - 1 AndAlso _
                    Not TblKshznList.Rows(i + 1).Cells("TbcZanko").Value Is "" Then
                     Dim j As Integer
                     For j = i + 1 To TblKshznList.Rows.Count - 1
