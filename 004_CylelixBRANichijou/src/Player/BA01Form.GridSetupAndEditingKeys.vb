@@ -9,6 +9,8 @@ Namespace Player
 Partial Public Class BA01Form
     Inherits BRABaseForm
 
+    Private ReadOnly _emptyContextMenuStrip As New ContextMenuStrip
+
     ''' <summary>
     ''' Objectの値をStringに変換する、ヌルの場合は空文字を返す
     ''' </summary>
@@ -137,7 +139,7 @@ Partial Public Class BA01Form
                         ' cell gets an empty strip, which shows no menu.
                         txtBox.ContextMenuStrip = Nothing
                     Case Else
-                        txtBox.ContextMenuStrip = New ContextMenuStrip
+                        txtBox.ContextMenuStrip = _emptyContextMenuStrip
                 End Select
             End If
 
@@ -146,7 +148,7 @@ Partial Public Class BA01Form
                     Case "CmcKarikataCode", "CmcKashikataCode"
                         comboBoxCtrl.ContextMenuStrip = Nothing
                     Case Else
-                        comboBoxCtrl.ContextMenuStrip = New ContextMenuStrip
+                        comboBoxCtrl.ContextMenuStrip = _emptyContextMenuStrip
                 End Select
             End If
 
