@@ -365,8 +365,8 @@ Partial Public Class BA01Form : Inherits BRABaseForm
                 '選択された値で直接コンボボックスの項目を更新する場合はこちら
                 If Me.TblFrkeDnpyNyryList.CurrentCell IsNot Nothing AndAlso comboBox.SelectedItem IsNot Nothing Then
                     'フォーカスが借方科目コード or 貸方科目コードか調べる
-                    If "CmcKrktKmkCd".Equals(Me.TblFrkeDnpyNyryList.CurrentCell.Name) _
-                         OrElse "CmcKsktKmkCd".Equals(Me.TblFrkeDnpyNyryList.CurrentCell.Name) Then
+                    If "CmcKarikataCode".Equals(Me.TblFrkeDnpyNyryList.CurrentCell.Name) _
+                         OrElse "CmcKashikataCode".Equals(Me.TblFrkeDnpyNyryList.CurrentCell.Name) Then
                         ' This marks that the account code was set by choosing from the list.
                         _comboMouseSelected = True
 
@@ -466,8 +466,8 @@ Partial Public Class BA01Form : Inherits BRABaseForm
                         End If
                     Else
                         '入力済みのケース
-                        If ZeikubunCode.Check軽減(Me.TblFrkeDnpyNyryList.Rows(iGyoCnt).Cells("CmcKarikatazeikubun").Value.ToString()) _
-                             OrElse ZeikubunCode.Check軽減(Me.TblFrkeDnpyNyryList.Rows(iGyoCnt).Cells("CmcKashikatazeikubun").Value.ToString()) Then
+                        If ZeikubunCode.Check軽減(String.Format("{0}", Me.TblFrkeDnpyNyryList.Rows(iGyoCnt).Cells("CmcKarikatazeikubun").Value)) _
+                             OrElse ZeikubunCode.Check軽減(String.Format("{0}", Me.TblFrkeDnpyNyryList.Rows(iGyoCnt).Cells("CmcKashikatazeikubun").Value)) Then
                             keigen = "軽"
                         End If
                     End If
