@@ -46,6 +46,7 @@ Partial Public Class BA01Form
             '2-4.科目設定画面を起動する。
             Dim kamokuSetteiForm As New AB01Form
             kamokuSetteiForm.ShowDialog()
+            kamokuSetteiForm.Dispose()
 
 
             ' Reloaded after the dialog closes so that accounts added or changed there appear in
@@ -138,6 +139,7 @@ Partial Public Class BA01Form
             '３－4.科目検索画面を開く
             Dim kamokuKensakuForm As New FG02Form
             kamokuKensakuForm.ShowDialog()
+            kamokuKensakuForm.Dispose()
             Dim selectedKmkList As List(Of T002_knjkmk)
             '３－4.科目情報を取得する(I/F-013)
             selectedKmkList = CType(BRASession.GetAttribute("NCJ.IF_FG02SelectedKmkList"), List(Of T002_knjkmk))
@@ -258,9 +260,7 @@ Partial Public Class BA01Form
             End If
 
             '2-7.未入力チェック処理
-            Dim ret As Boolean = CheckOnBtnTekiyouSetteiClick(TblFrkeDnpyNyryList.CurrentRow.Index)
-            ' The input check runs on CurrentRow, while the values below are read from the first
-            ' selected row.
+            Dim ret As Boolean = CheckOnBtnTekiyouSetteiClick(TblFrkeDnpyNyryList.SelectedRows()(0).Index)
             If Not ret Then
                 Exit Sub
             End If
@@ -352,6 +352,7 @@ Partial Public Class BA01Form
             '2-7.[摘要参照]画面を立ち上げる
             Dim tekiyoSanshoForm As New FG01Form
             tekiyoSanshoForm.ShowDialog()
+            tekiyoSanshoForm.Dispose()
             '2-7.動き再開
             TblFrkeDnpyNyryList.EndEdit()
 
