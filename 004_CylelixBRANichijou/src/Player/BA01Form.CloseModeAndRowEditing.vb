@@ -401,11 +401,11 @@ Partial Public Class BA01Form
                 BRACommonConst.RowEditOptions.CLEAR}, _rowEditEnabledList, True)
             RowEdit.RowEditEnabledList = _rowEditEnabledList
             TblFrkeDnpyNyryList.EndEdit()
-            _isLoad = False
         Catch ex As Exception
             _logger.WriteErrorLog(METHOD_NAME, ex, "ZZM499E", Nothing)
             BRAExceptionHandler.Execute(Me, ex)
         Finally
+            _isLoad = False
             _logger.WriteInfoLog(METHOD_NAME, "METHOD_END", Nothing, Nothing)
         End Try
     End Sub
