@@ -249,6 +249,7 @@ Namespace Player
                             TblFrkeDnpyNyryList.SelectedRows(0).Cells("CmcKarikataCode").Value = ""
                             _keyWordKmkFlg = True
                         End If
+                        dialog.Dispose()
                     End If
                 ElseIf e.CellName = "CmcKashikataCode" Then
                     inputValue = NXStringUtil.Trim(ConverNullToEmpty(TblFrkeDnpyNyryList.SelectedRows(0).Cells("CmcKashikataCode").EditedFormattedValue))
@@ -271,6 +272,7 @@ Namespace Player
                             TblFrkeDnpyNyryList.SelectedRows(0).Cells("CmcKashikataCode").Value = ""
                             _keyWordKmkFlg = True
                         End If
+                        dialog.Dispose()
                     End If
                 End If
             Catch ex As Exception
