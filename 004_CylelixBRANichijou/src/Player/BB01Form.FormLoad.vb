@@ -39,7 +39,10 @@ Namespace Player
                     '大きな文字を利用する
                     tuneFontSize = 11.25 + 3
                 End If
-                Dim readDpiX As Single = Me.CreateGraphics().DpiX
+                Dim readDpiX As Single
+                Using g As Graphics = Me.CreateGraphics()
+                    readDpiX = g.DpiX
+                End Using
                 For Each style As CellStyle In TblSwkList.NamedCellStyles.Values()
                     ' The point size is scaled by 96/DpiX. At 96 DPI the size stays 11.25 (14.25
                     ' in large-text mode); at 120 DPI 11.25 becomes 9.0 and 14.25 becomes 11.4.
@@ -359,7 +362,7 @@ Namespace Player
                 ' The grid styles are set again after the grid is filled, using the same size
                 ' formula as at the start. A change to the size rule must be made in both places.
                 For Each style As CellStyle In TblSwkList.NamedCellStyles.Values()
-                    style.Font = New Font(style.Font.FontFamily, CSng(tuneFontSize * 96 / CreateGraphics().DpiX), FontStyle.Regular)
+                    style.Font = New Font(style.Font.FontFamily, CSng(tuneFontSize * 96 / readDpiX), FontStyle.Regular)
                 Next
                 TblSwkList.BeginEdit(False)
 
@@ -431,6 +434,7 @@ Namespace Player
                 ' This pairs with the RemoveHandler at the top, so exactly one subscription
                 ' remains after each load.
                 AddHandler TblSwkList.CellValueChanged, AddressOf TblSwkList_CellValueChanged
+                AddHandler TblSwkList.Scroll, AddressOf TblSwkList_Scroll
             End Try
         End Sub
     End Class
