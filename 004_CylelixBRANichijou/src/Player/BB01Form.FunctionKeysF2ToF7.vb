@@ -292,6 +292,7 @@ Partial Public Class BB01Form
             '自動仕訳確認(貸借反転)画面遷移
             Dim frmFh01 As New FH01Form
             frmFh01.ShowDialog()
+            frmFh01.Dispose()
             ' Editing is reopened with the text selected. F6 reopens it with False instead.
             TblSwkList.BeginEdit(True)
         Catch ex As Exception
@@ -348,6 +349,7 @@ Partial Public Class BB01Form
             'FH02画面起動
             Dim form As New FH02Form
             form.ShowDialog()
+            form.Dispose()
 
 
             ' A non-null list under this key is taken as the case to apply, and only its first
