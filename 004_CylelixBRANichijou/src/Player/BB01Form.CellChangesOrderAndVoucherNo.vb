@@ -105,6 +105,7 @@ Partial Public Class BB01Form
                         TblSwkList.SelectedRows.Item(0).Cells("CmcKrktKmkCd").Value = ""
                         _keyWordKmkFlg = True
                     End If
+                    dialog.Dispose()
                 End If
             ElseIf e.CellName = "CmcKsktKmkCd" Then
                 Dim strValue As String = NXStringUtil.Trim(ConverNullToEmpty(TblSwkList.SelectedRows.Item(0).Cells("CmcKsktKmkCd").Value))
@@ -129,6 +130,7 @@ Partial Public Class BB01Form
                         TblSwkList.SelectedRows.Item(0).Cells("CmcKsktKmkCd").Value = ""
                         _keyWordKmkFlg = True
                     End If
+                    dialog.Dispose()
                 End If
             End If
 
