@@ -348,11 +348,13 @@ Namespace Player
                     If userXml.UseLargeFont Then
                         fontSize = 14.25
                     End If
-                    For Each cf In TblSkjmtList.NamedCellStyles.Values
-                        ' The point size is scaled by 96/DpiX so text keeps the pixel size it has
-                        ' at 96 DPI; at 120 DPI, 11.25 becomes 9.0 and 14.25 becomes 11.4.
-                        cf.Font = New Font(cf.Font.FontFamily, CSng(fontSize * 96 / Me.CreateGraphics().DpiX), FontStyle.Regular)
-                    Next
+                    Using g As Graphics = Me.CreateGraphics()
+                        For Each cf In TblSkjmtList.NamedCellStyles.Values
+                            ' The point size is scaled by 96/DpiX so text keeps the pixel size it has
+                            ' at 96 DPI; at 120 DPI, 11.25 becomes 9.0 and 14.25 becomes 11.4.
+                            cf.Font = New Font(cf.Font.FontFamily, CSng(fontSize * 96 / g.DpiX), FontStyle.Regular)
+                        Next
+                    End Using
 
                     ' The enabled flags pair element by element with the options, so both arrays
                     ' must keep the same length and order as the ones passed to GetContextMenu.
@@ -699,8 +701,9 @@ Namespace Player
                 BRASession.SetAttribute("NCJ.IF_HyojMdStartValue", _hojokmkMode + 1)
 
                 'フォームを読み込む
-                Dim kmkSelectForm As New FG02Form
-                kmkSelectForm.ShowDialog()
+                Using kmkSelectForm As New FG02Form
+                    kmkSelectForm.ShowDialog()
+                End Using
 
                 Dim returnList As List(Of T002_knjkmk) = BRASession.GetAttribute("NCJ.IF_FG02SelectedKmkList")
                 ' Nothing means no account was chosen in FG02; title, list and mode are then left
