@@ -151,10 +151,14 @@ Partial Public Class BG01Form
             Dim skjmtData As New SkjmtData
 
             '横方向の解像度取得
-            BRASession.SetAttribute("NCJ.IF_DPI", Me.CreateGraphics.DpiX)
+            Dim dpiX As Single
+            Using g As Graphics = Me.CreateGraphics
+                dpiX = g.DpiX
+            End Using
+            BRASession.SetAttribute("NCJ.IF_DPI", dpiX)
             _nchjCmmn.SetMutiRowFont(TblSkjmtList)
             ' 44.1.17 add start
-            TxtSetteiKikan.Font = New Font("MS UI Gothic", CSng(936.0 / Me.CreateGraphics.DpiX), FontStyle.Regular)
+            TxtSetteiKikan.Font = New Font("MS UI Gothic", CSng(936.0 / dpiX), FontStyle.Regular)
             ' 44.1.17 add end
 
             RemoveHandler TblSkjmtList.CellValueChanged, AddressOf TblSkjmtList_CellValueChanged
