@@ -329,7 +329,7 @@ Namespace Player
                                         '開始残高
                                         print_kmk.Add(meisaiList(1))
 
-                                        For j As Integer = 0 To 25 - (meisaiList.Count - i) - 2
+                                        For j As Integer = 0 To 25 - (meisaiList.Count - i) - 3
                                             buff = New Cylelix.BRA.Nichijou.Common.PAB01Data
                                             PrintMeisaiBlank(buff)
                                             print_kmk.Add(buff)
@@ -374,7 +374,7 @@ Namespace Player
                             isPrintedSub = True
 
                             If IF_PageBreakTsukitaniFlg AndAlso print_kmk.Count Mod 25 > 0 Then
-                                If meisaiList(i + 1).RowTag <> 6 OrElse meisaiList(i + 1).RowTag <> 8 Then
+                                If i + 1 < meisaiList.Count AndAlso meisaiList(i + 1).RowTag <> 6 AndAlso meisaiList(i + 1).RowTag <> 8 Then
                                     '改ページまで空行追加
                                     For j As Integer = print_kmk.Count Mod 25 To 24
                                         buff = New Cylelix.BRA.Nichijou.Common.PAB01Data
