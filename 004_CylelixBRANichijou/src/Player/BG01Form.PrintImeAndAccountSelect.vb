@@ -88,6 +88,7 @@ Partial Public Class BG01Form
             Dim csnsd As FF01Form = New FF01Form
             '先入先出を開く
             csnsd.ShowDialog()
+            csnsd.Dispose()
             'ローディング画面表示
             showLoadingScreen("")
             ' Finally re-enables the form on every exit, including early Returns and exceptions.
@@ -247,7 +248,7 @@ Partial Public Class BG01Form
                             ' monthly total there removes that whole page. Example: daip 27
                             ' removes indexes 25 through 49.
                             If daip Mod 25 = 2 Then
-                                For i As Integer = 0 To 24
+                                For i As Integer = 0 To Math.Min(24, tmpResults.Count - daip + 1)
                                     tmpResults.RemoveAt(daip - 2)
                                 Next
                                 ' Together with the loop's own step, this checks index daip again,
