@@ -177,6 +177,7 @@ Partial Public Class BG01Form
 
             Dim form As New FG01Form
             form.ShowDialog()
+            form.Dispose()
 
             ' 2014/3/13 WF対応 ------------------------------------------------------- START
             Me.TblSkjmtList.EndEdit()
@@ -308,6 +309,7 @@ Partial Public Class BG01Form
             '               データは、日付検索で選択された情報になります
             Dim frm As New FB01Form(Me._available税区分CodeCollection)
             frm.ShowDialog()
+            frm.Dispose()
 
             Dim selectedFlag As Boolean = DirectCast(Common.BRASession.GetAttribute("NCJ.IF_SelectFlag"), Boolean)
             If selectedFlag Then
