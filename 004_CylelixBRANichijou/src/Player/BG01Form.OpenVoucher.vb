@@ -66,6 +66,7 @@ Partial Public Class BG01Form
                 Dim objShinki As BA01Form = BA01Form.CreateFuridenFukugo(Common.NCJConst.NCJBA01DisplayMode.Shinki, _gamenId, _available税区分CodeCollection)
 
                 objShinki.ShowDialog()
+                objShinki.Dispose()
 
             Else
 
@@ -99,10 +100,12 @@ Partial Public Class BG01Form
                         OrElse selectedT001Swk.Fti_jh_kbn = 2 Then
                         Dim objKizon As BA01Form = BA01Form.CreateFuridenFukugo(Common.NCJConst.NCJBA01DisplayMode.Kizon, _gamenId, _available税区分CodeCollection)
                         objKizon.ShowDialog()
+                        objKizon.Dispose()
                     Else
                         Dim objKizon As BA01Form = BA01Form.CreateKessanshiwakeFukugo(Common.NCJConst.NCJBA01DisplayMode.Kizon, _gamenId, _available税区分CodeCollection)
 
                         objKizon.ShowDialog()
+                        objKizon.Dispose()
 
                     End If
 
@@ -111,11 +114,13 @@ Partial Public Class BG01Form
                         OrElse selectedT001Swk.Fti_jh_kbn = 2 Then
                         Dim objSakujyo As BA01Form = BA01Form.CreateFuridenFukugo(Common.NCJConst.NCJBA01DisplayMode.Sakujyo, _gamenId, _available税区分CodeCollection)
                         objSakujyo.ShowDialog()
+                        objSakujyo.Dispose()
                     Else
 
                         Dim objSakujyo As BA01Form = BA01Form.CreateKessanshiwakeFukugo(Common.NCJConst.NCJBA01DisplayMode.Sakujyo, _gamenId, _available税区分CodeCollection)
 
                         objSakujyo.ShowDialog()
+                        objSakujyo.Dispose()
 
                     End If
                 End If
@@ -192,10 +197,12 @@ Partial Public Class BG01Form
                         OrElse selectedT001Swk.Fti_jh_kbn = 2 Then
                             Dim objKizon As BA01Form = BA01Form.CreateFuridenFukugo(Common.NCJConst.NCJBA01DisplayMode.Kizon, _gamenId, _available税区分CodeCollection)
                             objKizon.ShowDialog()
+                            objKizon.Dispose()
                         Else
                             Dim objKizon As BA01Form = BA01Form.CreateKessanshiwakeFukugo(Common.NCJConst.NCJBA01DisplayMode.Kizon, _gamenId, _available税区分CodeCollection)
 
                             objKizon.ShowDialog()
+                            objKizon.Dispose()
 
                         End If
 
@@ -205,10 +212,12 @@ Partial Public Class BG01Form
                         OrElse selectedT001Swk.Fti_jh_kbn = 2 Then
                             Dim objSakujyo As BA01Form = BA01Form.CreateFuridenFukugo(Common.NCJConst.NCJBA01DisplayMode.Sakujyo, _gamenId, _available税区分CodeCollection)
                             objSakujyo.ShowDialog()
+                            objSakujyo.Dispose()
                         Else
                             Dim objSakujyo As BA01Form = BA01Form.CreateKessanshiwakeFukugo(Common.NCJConst.NCJBA01DisplayMode.Sakujyo, _gamenId, _available税区分CodeCollection)
 
                             objSakujyo.ShowDialog()
+                            objSakujyo.Dispose()
                         End If
                     End If
 
