@@ -107,9 +107,9 @@ Namespace Player
                                 knjkmk2 = _knjkmkList.Where(Function(k) k.KmkCd = knjkmkCd And k.HjKmkCd = hjKmkCd.PadLeft(8, CChar("0"))).ToList
                             End If
 
-                            ' The presets run only when more than one entry matches. With one or
-                            ' no match, CmcZeiKbn and CmcKrktZeiKbn keep their pasted values.
-                            If knjkmk2 IsNot Nothing AndAlso knjkmk2.Count > 1 Then
+                            ' The presets run only when at least one entry matches. With no
+                            ' match, CmcZeiKbn and CmcKrktZeiKbn keep their pasted values.
+                            If knjkmk2 IsNot Nothing AndAlso knjkmk2.Count > 0 Then
                                 Dim knjkmk As T002_knjkmk
 
                                 ' 貸方
@@ -381,6 +381,8 @@ Namespace Player
                 _logger.WriteErrorLog(MethodName, ex, "ZZM499E", Nothing)
                 BRAExceptionHandler.Execute(Me, ex)
             Finally
+                'ロード中フラグをOFF
+                _isLoad = False
                 _logger.WriteInfoLog(MethodName, "METHOD_END", Nothing, Nothing)
             End Try
         End Sub
