@@ -437,6 +437,7 @@ Partial Public Class BG01Form
     Private Sub CmbGekkeiHyoji_Validated(ByVal sender As System.Object, ByVal e As System.EventArgs) _
     Handles CmbGekkeiHyoji.Validated
         Dim methodName As String = System.Reflection.MethodBase.GetCurrentMethod().Name
+        Dim ownsChange As Boolean = False
 
         Try
             _logger.WriteInfoLog(methodName, "METHOD_START", Nothing, Nothing)
@@ -456,6 +457,7 @@ Partial Public Class BG01Form
             ' Stays False until the Finally block, so setting SelectedIndex below, or a Validated
             ' raised during the reload, exits at the check above instead of running again.
             _CmbGekkeiHyojiChangeFinished = False
+            ownsChange = True
             'Add-E ↑↑↑FB_勘定奉行クラウド連携機能開発_新システムフェーズ０６期
 
             'Add_s FB_勘定奉行クラウド連携機能開発　新システムフェーズ５期
@@ -506,7 +508,7 @@ Partial Public Class BG01Form
             _logger.WriteErrorLog(methodName, ex, "ZZM499E", Nothing)
             BRAExceptionHandler.Execute(Me, ex)
         Finally
-            _CmbGekkeiHyojiChangeFinished = True 'Add-S ↑↑↑FB_勘定奉行クラウド連携機能開発_新システムフェーズ０６期
+            If ownsChange Then _CmbGekkeiHyojiChangeFinished = True 'Add-S ↑↑↑FB_勘定奉行クラウド連携機能開発_新システムフェーズ０６期
 
             'Add_s FB_勘定奉行クラウド連携機能開発　新システムフェーズ５期
             If _Pre_CmbGekkeiHyoji_Value <> _gekkeihyojiflg Then
