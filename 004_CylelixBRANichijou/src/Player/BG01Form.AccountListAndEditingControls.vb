@@ -9,6 +9,7 @@ Namespace Player
 Partial Public Class BG01Form
 
     Inherits BRABusinessBaseForm
+    Private ReadOnly _emptyContextMenu As New ContextMenuStrip()
 
     'ログ
     '項目欄の補助項目の項目区分
@@ -76,10 +77,10 @@ Partial Public Class BG01Form
             'タイトル部に表示している科目のIndex
             Dim index As Integer = _titleKmkList.IndexOf(_titleKmk)
             '再設定する
-            _titleKmk = _titleKmkList(index + 1)
+            _titleKmk = _titleKmkList((index + 1) Mod _titleKmkList.Count)
             ' The item is advanced by IndexOf + 1. If the current item is not in the list, IndexOf
-            ' gives -1 and the first entry is chosen. On the last entry the index runs past the
-            ' end, and the Catch below handles the exception. The session copy is kept in step
+            ' gives -1 and the first entry is chosen. On the last entry the index wraps to the
+            ' first entry. The session copy is kept in step
             ' with the field.
             BRASession.SetAttribute("NCJ.IF_TitleKmk", _titleKmk)
             '初期表示フラグ無効
@@ -260,7 +261,7 @@ Partial Public Class BG01Form
                         "TbcDenpdateYear", "TbcDenpdateMonth", "TbcDenpdateDay", "TbcHjKmkCd"
                         textBoxControl.ContextMenuStrip = Nothing
                     Case Else
-                        textBoxControl.ContextMenuStrip = New ContextMenuStrip
+                        textBoxControl.ContextMenuStrip = _emptyContextMenu
                 End Select
             End If
             'セル編集時、コンテキストメニュー出現させない
@@ -272,7 +273,7 @@ Partial Public Class BG01Form
                     Case "CmcKmkCd"
                         comboBoxControl.ContextMenuStrip = Nothing
                     Case Else
-                        comboBoxControl.ContextMenuStrip = New ContextMenuStrip
+                        comboBoxControl.ContextMenuStrip = _emptyContextMenu
                 End Select
             End If
             If TypeOf (e.Control) Is TextBoxEditingControl Then
