@@ -235,7 +235,7 @@ Partial Public Class BG01Form
 
             '選択行の摘要名で摘要一覧を絞り込む
             tkyday = ConverNullToEmpty(TblSkjmtList.SelectedRows(0).Cells("TbcTkyMei").EditedFormattedValue())
-            ' The description must match exactly, including case and surrounding spaces.
+            ' The trimmed description must match exactly, including case.
             Dim kahiList As List(Of T004_tkyjr) = kkn_tkyjrList.Where(Function(x) x.Tkydt_kkn_mei.Equals(tkyday)).ToList()
 
             ' Each of the four sides is filtered in turn. A set code must match the stored code
