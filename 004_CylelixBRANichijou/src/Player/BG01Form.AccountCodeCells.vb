@@ -56,15 +56,18 @@ Partial Public Class BG01Form
             ' 前回適用モードの場合
             Dim befKmkLst As List(Of T002_knjkmk)
 
-            ' Both lists look up the account code from CmcKmkCd, not the typed correction code.
+            ' Both lists look up the account code from CmcKmkCd and, once three characters are
+            ' typed, the correction code as well.
             ' befKmkLst is a subset of hitKmkLst, so the empty check below holds exactly when
             ' hitKmkLst is empty, and hitKmkLst(0) is then present.
             hitKmkLst = (From x In _knjkmkList
-                         Where x.Kmk_cd.Equals(kmkCd)).ToList
+                         Where x.Kmk_cd.Equals(kmkCd) _
+                         And (maeHjkmkCd.Length <> 3 OrElse maeHjkmkCd.Equals(x.Hj_kmk_cd))).ToList
 
             ' 訂正科目コードがある時
             befKmkLst = (From x In _knjkmkList
                          Where kmkCd.Equals(x.Kmk_cd) _
+                         And (maeHjkmkCd.Length <> 3 OrElse maeHjkmkCd.Equals(x.Hj_kmk_cd)) _
                          And x.Kmk_cd.Substring(0, 1) <> "0").ToList
 
             ' 訂正科目コードに合致するものがない場合
@@ -79,7 +82,7 @@ Partial Public Class BG01Form
                 TblSkjmtList.EndEdit()
 
                 TblSkjmtList.Rows(rowIndex).Cells("TbcHjKmkCd").Value = maeHjkmkCd
-                ' The name shown comes from the account code's entry, while the typed correction
+                ' The name shown comes from the correction code's entry, and the typed correction
                 ' code is kept as entered.
                 TblSkjmtList.Rows(rowIndex).Cells("LbcHjKmkMei").Value = hitKmkLst(0).Kmk_mei
                 ' _needClear was set True at method start; only this branch turns it off.
@@ -456,10 +459,12 @@ Partial Public Class BG01Form
 
                 denpdateaMonthStr = NXStringUtil.Trim(ConverNullToEmpty(TblSkjmtList.Rows(index).Cells("TbcDenpdateMonth").EditedFormattedValue))
 
-                ' The day is fixed at 01, so a row is compared by its month alone: with the cutoff
-                ' on the 15th, every row in that month counts as on or before the cutoff and draws
-                ' from the first counter.
-                denpyouDateStr = "01"
+                ' The row's day is used; a row without a valid date is compared as the 1st of its
+                ' month.
+                denpyouDateStr = NXStringUtil.Trim(ConverNullToEmpty(TblSkjmtList.Rows(index).Cells("TbcDenpdateDay").EditedFormattedValue))
+                If Not DateTimeUtils.CheckDateExist(denpyouYearStr, denpdateaMonthStr, denpyouDateStr) Then
+                    denpyouDateStr = "01"
+                End If
 
                 '年入力がなければ
                 If String.Empty.Equals(denpyouYearStr) Then
