@@ -521,7 +521,7 @@ Namespace Player
 
             Catch ex As Exception
                 _logger.WriteErrorLog(methodName, ex, "ZZM499E", Nothing)
-                Cylelix.BRA.Common.Player.BRAExceptionHandler.Execute(Me, ex)
+                Throw
 
             Finally
                 _logger.WriteInfoLog(methodName, BRACommonConst.LOG_METHOD_END, Nothing, Nothing)
