@@ -64,6 +64,7 @@ Partial Public Class BG01Form
             HenkoKakunin()
             If _hasCanceled Then
                 _hasCanceled = False
+                _gamenLoaded = True
                 Return
             End If
             If _hasError Then
