@@ -343,12 +343,16 @@ Partial Public Class BG01Form
             If userXml.UseLargeFont Then
                 fontSize = 14.25
             End If
+            Dim dpiX As Single
+            Using g As System.Drawing.Graphics = Me.CreateGraphics()
+                dpiX = g.DpiX
+            End Using
             For Each namedCellStyle As GrapeCity.Win.MultiRow.CellStyle In TblSkjmtList.NamedCellStyles.Values
 
                 ' Converts the size so text keeps the same pixel height at any DPI. For example,
                 ' at 120 DPI, 11.25 * 96 / 120 = 9.0 points, which renders like 11.25 points at 96
                 ' DPI.
-                namedCellStyle.Font = New System.Drawing.Font(namedCellStyle.Font.FontFamily, CSng(fontSize * 96 / Me.CreateGraphics().DpiX), FontStyle.Regular)
+                namedCellStyle.Font = New System.Drawing.Font(namedCellStyle.Font.FontFamily, CSng(fontSize * 96 / dpiX), FontStyle.Regular)
             Next
             'MultirowでZEX-8 ''セルのフォントサイズ変更後に行色が設定されない現象を確認していますので改修をお願いします
             'の対応　MODE　2015/06/17　取得処理をForm.Loadイベントへ移動　END
