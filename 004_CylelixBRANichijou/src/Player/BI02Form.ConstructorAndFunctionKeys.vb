@@ -85,13 +85,13 @@ Partial Public Class BI02Form
             tkyjrTbl = NCJFlayer.GetTkyjr("BB01")
 
             'ラベル本体高地コードを保存。以降でラベル高地コードの逆引きをしない。
-            Dim kariKmkCd As String = CType(TblMenuNyryList.Rows(0).Cells("CmcKrktKmkCd").Value, String)
-            Dim kariHjoKmkCd As String = CType(TblMenuNyryList.Rows(0).Cells("LbcKrktHjKmkCd").Value, String)
+            Dim kariKmkCd As String = If(CType(TblMenuNyryList.Rows(0).Cells("CmcKrktKmkCd").Value, String), "")
+            Dim kariHjoKmkCd As String = If(CType(TblMenuNyryList.Rows(0).Cells("LbcKrktHjKmkCd").Value, String), "")
             'ラベル本体高地コードを保存。以降でラベル高地コードの逆引きをしない。
 
             Dim tekiyoNm As String = Trim(TxtSummary.Text)
-            Dim kasiKmkCd As String = CType(TblMenuNyryList.Rows(0).Cells("CmcKsktKmkCd").Value, String)
-            Dim kasiHjoKmkCd As String = CType(TblMenuNyryList.Rows(0).Cells("LbcKsktHjKmkCd").Value, String)
+            Dim kasiKmkCd As String = If(CType(TblMenuNyryList.Rows(0).Cells("CmcKsktKmkCd").Value, String), "")
+            Dim kasiHjoKmkCd As String = If(CType(TblMenuNyryList.Rows(0).Cells("LbcKsktHjKmkCd").Value, String), "")
 
             ' A side whose account code is "" skips both the auxiliary check and the master
             ' lookup, so an entry may leave one side blank.
@@ -329,10 +329,11 @@ Partial Public Class BI02Form
 
 
             ''事例選択処理
-            Dim frm As New FH01Form
-            ' FH01 takes its input from the session keys set above, so those keys must be set
-            ' before it opens.
-            frm.ShowDialog()
+            Using frm As New FH01Form
+                ' FH01 takes its input from the session keys set above, so those keys must be set
+                ' before it opens.
+                frm.ShowDialog()
+            End Using
 
         Catch ex As BRASystemException
             BRAExceptionHandler.Execute(Me, ex)
@@ -457,6 +458,7 @@ Partial Public Class BI02Form
             BRAExceptionHandler.Execute(Me, ex)
         Finally
             _logger.WriteInfoLog(MethodName, "METHOD_END")
+            TransitionForm.Dispose()
 
         End Try
 
