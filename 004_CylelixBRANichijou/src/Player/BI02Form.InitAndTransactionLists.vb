@@ -567,7 +567,7 @@ Namespace Player
                 Dim hjkmkTbl As New List(Of T002_knjkmk)
                 hjkmkTbl = (From tk In _knjkmkTbl
                            Where tk.Kmk_cd = krktKmkCd And _
-                                 tk.Kmk_kbn = 2
+                                 tk.Kmk_kbn = If(_krKbn(1) = 1, 2, If(_ksKbn(1) = 1, 3, 2))
                       Select tk).ToList
 
                 Me.TblTrhkDtlHjKmkList.Rows.Clear()
