@@ -53,15 +53,15 @@ Partial Public Class BI02Form
         ' Dates within the fiscal period, both ends inclusive, branch on Tndshhiz_kbn. Dates
         ' outside it branch on Jndshhiz_kbn.
         If (day >= _khnjhTbl.Kaiszndksete_date.Value) AndAlso (day <= _khnjhTbl.Kaikkknend_date.Value) Then
-            ' Only values 1 and 2 are handled here. Any other value exits with the state unchanged
-            ' and no next step shown.
+            ' Value 1 shows the credit tax category. Every other value falls to the account-flag
+            ' check.
             If (_khnjhTbl.Tndshhiz_kbn = 1) Then
                 _state = NCJ_MENU_STATE.KSKTZ_KBN
                 '消費税区分
                 Call InitTblKsktzKbnList()
                 ShowTblKsktzKbnList(8)
 
-            ElseIf (_khnjhTbl.Tndshhiz_kbn = 2) Then
+            Else
                 Dim CcMknKmkCd As String = TblMenuNyryList.Rows(0).Cells("CmcKsktKmkCd").Value
                 Dim ctknkr = (From irw In _knjkmkTbl Where irw.Kmk_cd = CcMknKmkCd Select irw).ToList()
                 ' The credit account code must exist in _knjkmkTbl, or indexing the empty result
@@ -79,7 +79,6 @@ Partial Public Class BI02Form
             Exit Sub
         End If
 
-        ' Unlike the in-period branch, every value other than 1 falls to the account-flag check.
         If (_khnjhTbl.Jndshhiz_kbn = 1) Then
             _state = NCJ_MENU_STATE.KSKTZ_KBN
             '消費税区分
