@@ -532,8 +532,8 @@ Partial Public Class BI02Form
 
             If Not krktZeiKbn Is Nothing Then
                 strittTbl2 = (From T3Rec In strittTbl2
-                              Where T3Rec.Krkt_zeikbn_cd.Equals(krktZeiKbn) OrElse T3Rec.Ksit_zeikbn_cd.Equals(krktZeiKbn) _
-               OrElse T3Rec.Kskt_zeikbn_cd.Equals(krktZeiKbn) OrElse T3Rec.Ssit_zeikbn_cd.Equals(krktZeiKbn)).ToList()
+                              Where krktZeiKbn.Equals(T3Rec.Krkt_zeikbn_cd) OrElse krktZeiKbn.Equals(T3Rec.Ksit_zeikbn_cd) _
+               OrElse krktZeiKbn.Equals(T3Rec.Kskt_zeikbn_cd) OrElse krktZeiKbn.Equals(T3Rec.Ssit_zeikbn_cd)).ToList()
             Else
                 ' With no debit tax division selected, a template matches when any of its four tax
                 ' division columns is Nothing.
@@ -571,10 +571,10 @@ Partial Public Class BI02Form
             End If
             If Not ksktZeiKbn Is Nothing Then
                 strittTbl2 = (From T3Rec In strittTbl2
-                              Where T3Rec.Kskt_zeikbn_cd.Equals(ksktZeiKbn) OrElse T3Rec.Kskt_zeikbn_cd.Equals(ksktZeiKbn)).ToList()
+                              Where ksktZeiKbn.Equals(T3Rec.Krkt_zeikbn_cd) OrElse ksktZeiKbn.Equals(T3Rec.Kskt_zeikbn_cd)).ToList()
             Else
                 strittTbl2 = (From T3Rec In strittTbl2
-                              Where T3Rec.Kskt_zeikbn_cd Is Nothing OrElse T3Rec.Kskt_zeikbn_cd Is Nothing).ToList()
+                              Where T3Rec.Krkt_zeikbn_cd Is Nothing OrElse T3Rec.Kskt_zeikbn_cd Is Nothing).ToList()
             End If
 
             ' Any template left after all filters counts as a duplicate, and the check fails. True
