@@ -40,11 +40,17 @@ Partial Public Class BI02Form
         End Try
     End Sub
 
+    Private Function GetDpiX() As Single
+        Using g = CreateGraphics()
+            Return g.DpiX
+        End Using
+    End Function
+
     Private Sub adjustFontSize(ByRef ctrl As GrapeCity.Win.MultiRow.GcMultiRow, fontSize As Double)
         Dim style = ctrl.DefaultCellStyle
         ' Point size is scaled by 96 / DpiX so text keeps its 96-DPI pixel size. At 144 DPI, size
         ' 12 becomes 12 * 96 / 144 = 8.
-        style.Font = New Drawing.Font(ctrl.DefaultCellStyle.Font.FontFamily, CSng(fontSize * 96 / CreateGraphics().DpiX), FontStyle.Regular)
+        style.Font = New Drawing.Font(ctrl.DefaultCellStyle.Font.FontFamily, CSng(fontSize * 96 / GetDpiX()), FontStyle.Regular)
         ctrl.DefaultCellStyle = style
         ctrl.RowsDefaultCellStyle = style
         ctrl.RowsDefaultHeaderCellStyle = style
@@ -52,19 +58,19 @@ Partial Public Class BI02Form
     End Sub
 
     Private Sub adjustFontSize(ByRef ctrl As TextBox, fontSize As Double)
-        ctrl.Font = New Drawing.Font(ctrl.Font.FontFamily, CSng(fontSize * 96 / CreateGraphics().DpiX), FontStyle.Regular)
+        ctrl.Font = New Drawing.Font(ctrl.Font.FontFamily, CSng(fontSize * 96 / GetDpiX()), FontStyle.Regular)
     End Sub
 
     Private Sub adjustFontSize(ByRef ctrl As Cylelix.BRA.Nichijou.Common.NumberText, fontSize As Double)
-        ctrl.Font = New Drawing.Font(ctrl.Font.FontFamily, CSng(fontSize * 96 / CreateGraphics().DpiX), FontStyle.Regular)
+        ctrl.Font = New Drawing.Font(ctrl.Font.FontFamily, CSng(fontSize * 96 / GetDpiX()), FontStyle.Regular)
     End Sub
 
     Private Sub adjustFontSize(ByRef ctrl As Label, fontSize As Double)
-        ctrl.Font = New Drawing.Font(ctrl.Font.FontFamily, CSng(fontSize * 96 / CreateGraphics().DpiX), FontStyle.Regular)
+        ctrl.Font = New Drawing.Font(ctrl.Font.FontFamily, CSng(fontSize * 96 / GetDpiX()), FontStyle.Regular)
     End Sub
 
     Private Sub adjustFontSize(ByRef ctrl As Button, fontSize As Double)
-        ctrl.Font = New Drawing.Font(ctrl.Font.FontFamily, CSng(fontSize * 96 / CreateGraphics().DpiX), FontStyle.Regular)
+        ctrl.Font = New Drawing.Font(ctrl.Font.FontFamily, CSng(fontSize * 96 / GetDpiX()), FontStyle.Regular)
     End Sub
 
     Private Sub BtnZeikuritsu_Click(sender As System.Object, e As System.EventArgs) Handles BtnZeikuritsu.Click
