@@ -266,6 +266,7 @@ Partial Public Class CA01Form
             Me.Cursor = Cursors.Default
 
         Catch expt As Exception
+            Me.Cursor = Cursors.Default
             Me._logger.WriteErrorLog(methodName, expt, "ZZM499E")
             BRAExceptionHandler.Execute(Me, expt)
         Finally
