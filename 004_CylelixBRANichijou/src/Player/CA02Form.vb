@@ -112,17 +112,21 @@ Public Class CA02Form
             If uxl.UseLargeFont Then
                 size = 14.25
             End If
+            Dim dpiX As Single
+            Using g As Drawing.Graphics = Me.CreateGraphics()
+                dpiX = g.DpiX
+            End Using
             For Each style As CellStyle In TblZndkList.NamedCellStyles.Values
                 style.Font = New Drawing.Font(style.Font.FontFamily, _
-                    CType(size * 96 / Me.CreateGraphics.DpiX, Single), _
+                    CType(size * 96 / dpiX, Single), _
                     System.Drawing.FontStyle.Regular)
             Next
             ' This uses a 72/DPI factor, so 13 becomes 9.75 at 96 DPI.
             LblStkk.Font = New Drawing.Font(LblStkk.Font.FontFamily, _
-                CType(13 * 72.0 / Me.CreateGraphics.DpiX, Single), _
+                CType(13 * 72.0 / dpiX, Single), _
                 LblStkk.Font.Style)
             CmbHjkmkHyoji.Font = New Drawing.Font(CmbHjkmkHyoji.Font.FontFamily, _
-                CType(13 * 72.0 / Me.CreateGraphics.DpiX, Single), _
+                CType(13 * 72.0 / dpiX, Single), _
                 CmbHjkmkHyoji.Font.Style)
 
         Catch ex As BRASystemException
@@ -172,6 +176,7 @@ Public Class CA02Form
             '印刷設定画面を表示
             Dim FF01 As New FF01Form
             FF01.ShowDialog()
+            FF01.Dispose()
 
             'フォームが閉じたらボタン押下結果により処理分け
             Dim blc As String = BRASession.GetAttribute("NCJ.IF_FF01_CloseKbn").ToString
@@ -345,6 +350,7 @@ Public Class CA02Form
             ' The dialog writes the display flag and the tally date back, so both are read only
             ' after it closes.
             CA01.ShowDialog()
+            CA01.Dispose()
 
             ' 補助科目表示
             hjkmkStrk = DirectCast(BRASession.GetAttribute("NCJ.IF_HjkmkStrk"), Boolean)
