@@ -117,17 +117,21 @@ Partial Public Class CC02Form
 
             ' Scaling by 96 / DpiX keeps the pixel height fixed across DPI settings. At 96 DPI
             ' 11.25 stays 11.25 (15 px); at 120 DPI it becomes 9.0 (still 15 px).
+            Dim dpiX As Single
+            Using g As Graphics = Me.CreateGraphics
+                dpiX = g.DpiX
+            End Using
             For Each style As CellStyle In Me.TblGtbtZndkList.NamedCellStyles.Values
                 style.Font = New Font("MS UI Gothic", _
-                            CSng(fntSize * 96 / Me.CreateGraphics.DpiX), FontStyle.Regular)
+                            CSng(fntSize * 96 / dpiX), FontStyle.Regular)
             Next
 
             ' 13 * 72 / DpiX gives 13 px at any DPI: 9.75 points at 96 DPI, 7.8 points at 120 DPI.
             LblStkkk.Font = New Font(LblStkkk.Font.FontFamily, _
-                                     CSng(13 * 72 / Me.CreateGraphics.DpiX), LblStkkk.Font.Style)
+                                     CSng(13 * 72 / dpiX), LblStkkk.Font.Style)
 
             CmbHjkmkHyoji.Font = New Font(CmbHjkmkHyoji.Font.FontFamily, _
-                                     CSng(13 * 72 / Me.CreateGraphics.DpiX), CmbHjkmkHyoji.Font.Style)
+                                     CSng(13 * 72 / dpiX), CmbHjkmkHyoji.Font.Style)
 
         Catch ex As BRASystemException
             ' A BRASystemException goes straight to the handler without the ZZM499E log entry that
@@ -178,6 +182,7 @@ Partial Public Class CC02Form
             ' FF01 writes the chosen print options into the session keys read below.
             Dim frmFf01 As New FF01Form
             frmFf01.ShowDialog()
+            frmFf01.Dispose()
 
             Dim ff01_CloseKbn As String = BRASession.GetAttribute("NCJ.IF_FF01_CloseKbn").ToString
             ' "4" prints and "3" previews (see the branch at the end). Any other value produces no
@@ -360,10 +365,12 @@ Partial Public Class CC02Form
 
             Dim frmCa01 As New CA01Form
             frmCa01.ShowDialog()
+            frmCa01.Dispose()
 
             '取得した科目ストラクチャー表示不可と残高管理日付を取得
             hjkmkStrk = DirectCast(BRASession.GetAttribute("NCJ.IF_HjkmkStrk"), Boolean)
             stkkk = DirectCast(BRASession.GetAttribute("NCJ.IF_StkTerm"), DateTime)
+            stkkk = New DateTime(stkkk.Year, stkkk.Month, DateTime.DaysInMonth(stkkk.Year, stkkk.Month))
 
             ' A full reload, since the date range of the search may have changed.
             UpdateForm()
