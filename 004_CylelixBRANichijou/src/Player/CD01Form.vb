@@ -223,6 +223,8 @@ Public Class CD01Form
             End If
 
         Catch ex As Exception
+            'カーソル制御
+            Me.Cursor = Cursors.Default
             ' エラーログを出力します。
             Me._logger.WriteErrorLog(sMethodName, ex, "ZZM499E", Nothing)
             ' 画面エラー表示処理を行う
@@ -505,7 +507,7 @@ Public Class CD01Form
             ' The To date must not be later than the fiscal-year end held in khnjhTbl.
             If CInt(stkkkTo.ToString()) > CInt(khnjhTbl.Kaikkknend_date.Value.Year.ToString() + khnjhTbl.Kaikkknend_date.Value.Month.ToString().PadLeft(2, zero) + khnjhTbl.Kaikkknend_date.Value.Day.ToString().PadLeft(2, zero)) Then
                 BRAMsgBox.Show(Me, "AZM017E", New String() {})
-                TxtStkkkFromYear.Focus()
+                TxtStkkkToYear.Focus()
                 Return False
             End If
 
