@@ -298,6 +298,7 @@ Namespace Player
                 ff01Form1 = New FF01Form
                 'フォーム表示
                 ff01Form1.ShowDialog()
+                ff01Form1.Dispose()
                 ' "4" means print and "3" means preview. Any other value skips printing but still
                 ' reaches the session cleanup below.
                 Dim tmpClose As String = BRASession.GetAttribute("NCJ.IF_FF01_CloseKbn").ToString
@@ -536,15 +537,20 @@ Namespace Player
                     maxfont = 14.25
                 End If
 
+                Dim dpiX As Single
+                Using g As System.Drawing.Graphics = Me.CreateGraphics()
+                    dpiX = g.DpiX
+                End Using
+
                 Dim style As CellStyle
                 For Each style In TblSekssList.NamedCellStyles.Values
                     ' The point size is scaled by 96/DpiX so text keeps its pixel size on high-DPI
                     ' screens. Example: 11.25 at 144 DPI becomes 7.5.
-                    style.Font = New System.Drawing.Font("MS UI Gothic", CSng(maxfont * 96 / Me.CreateGraphics.DpiX), System.Drawing.FontStyle.Regular)
+                    style.Font = New System.Drawing.Font("MS UI Gothic", CSng(maxfont * 96 / dpiX), System.Drawing.FontStyle.Regular)
                 Next
                 ' 9 × 104 / DpiX gives 9.75 at 96 DPI.
-                TxtStkk.Font = New System.Drawing.Font(TxtStkk.Font.FontFamily, CSng(9 * 104 / Me.CreateGraphics.DpiX), TxtStkk.Font.Style)
-                CmbKmkHjkmkHyoji.Font = New System.Drawing.Font(CmbKmkHjkmkHyoji.Font.FontFamily, CSng(9 * 104 / Me.CreateGraphics.DpiX), CmbKmkHjkmkHyoji.Font.Style)
+                TxtStkk.Font = New System.Drawing.Font(TxtStkk.Font.FontFamily, CSng(9 * 104 / dpiX), TxtStkk.Font.Style)
+                CmbKmkHjkmkHyoji.Font = New System.Drawing.Font(CmbKmkHjkmkHyoji.Font.FontFamily, CSng(9 * 104 / dpiX), CmbKmkHjkmkHyoji.Font.Style)
                 '---MultiRowのスタイル設定  end
 
             Catch be As BRASystemException
@@ -1239,6 +1245,7 @@ Namespace Player
                 End If
                 CD01F = New CD01Form(Me.MdiParent)
                 CD01F.ShowDialog()
+                CD01F.Dispose()
 
                 '設定画面で選択された条件を取得し、画面データを作成する
                 hjkmkStrk = DirectCast(BRASession.GetAttribute("NCJ.IF_HjkmkStrk"), Boolean)
