@@ -270,6 +270,7 @@ Partial Public Class CF01Form
             BRASession.SetAttribute("NCJ.IF_FF01SenimotoGamen", "CF01")
             Dim zForm As New FF01Form()
             zForm.ShowDialog()
+            zForm.Dispose()
             Dim closeKbn As String = BRASession.GetAttribute("NCJ.IF_FF01_CloseKbn").ToString
             ' A close code of "4" prints and "3" previews. Any other code skips printing, but the
             ' session keys below are still removed.
@@ -456,14 +457,18 @@ Partial Public Class CF01Form
                 fontSize = 14.25
             End If
 
+            Dim dpiX As Single
+            Using g As System.Drawing.Graphics = Me.CreateGraphics()
+                dpiX = g.DpiX
+            End Using
             For Each style As GrapeCity.Win.MultiRow.CellStyle In Me.TblKskrList.NamedCellStyles.Values
-                style.Font = New System.Drawing.Font("MS UI Gothic", CSng(fontSize * 96 / Me.CreateGraphics().DpiX), System.Drawing.FontStyle.Regular)
+                style.Font = New System.Drawing.Font("MS UI Gothic", CSng(fontSize * 96 / dpiX), System.Drawing.FontStyle.Regular)
             Next
 
             ' 936 is 9.75 points times 96, so at 96 dpi this gives 9.75 points, scaled down on
             ' higher dpi.
-            Me.TxtStkk.Font = New System.Drawing.Font(Me.TxtStkk.Font.FontFamily, CSng(936.0 / Me.CreateGraphics().DpiX), Me.TxtStkk.Font.Style)
-            Me.CmbKmkHjkmkHyoji.Font = New System.Drawing.Font(Me.CmbKmkHjkmkHyoji.Font.FontFamily, CSng(936.0 / Me.CreateGraphics().DpiX), Me.CmbKmkHjkmkHyoji.Font.Style)
+            Me.TxtStkk.Font = New System.Drawing.Font(Me.TxtStkk.Font.FontFamily, CSng(936.0 / dpiX), Me.TxtStkk.Font.Style)
+            Me.CmbKmkHjkmkHyoji.Font = New System.Drawing.Font(Me.CmbKmkHjkmkHyoji.Font.FontFamily, CSng(936.0 / dpiX), Me.CmbKmkHjkmkHyoji.Font.Style)
 
         Catch ex As BRASystemException
             BRAExceptionHandler.Execute(Me, ex)
@@ -506,6 +511,7 @@ Partial Public Class CF01Form
             'フォームを表示()
             Dim form As New CA01Form()
             form.ShowDialog()
+            form.Dispose()
 
             ' The period dialog returns its choices through the same session keys, and UpdateForm
             ' reads them again when it rebuilds the sheet.
