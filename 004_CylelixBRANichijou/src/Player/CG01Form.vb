@@ -130,6 +130,7 @@ Partial Public Class CG01Form
             BRASession.SetAttribute("NCJ.IF_FF01SenimotoGamen", "CG01")
             Dim ff01Dialog As FF01Form = New FF01Form
             ff01Dialog.ShowDialog()
+            ff01Dialog.Dispose()
             ' FF01Form passes its results back only through these session attributes. They are
             ' removed again after a completed run below.
             closeKbn = BRASession.GetAttribute("NCJ.IF_FF01_CloseKbn").ToString()
@@ -1041,15 +1042,19 @@ Partial Public Class CG01Form
             If UsrXml.UseLargeFont Then
                 fontSize = 14.25
             End If
+            Dim dpiX As Single
+            Using g As Graphics = CreateGraphics()
+                dpiX = g.DpiX
+            End Using
             For Each namedCellStyle As GrapeCity.Win.MultiRow.CellStyle In Me.TblNjGjThhList.NamedCellStyles.Values
                 ' Scaling by 96 / DpiX keeps the same pixel height at any DPI setting. For
                 ' example, 11.25pt at 120 DPI becomes 9pt, which is 15px in both cases.
-                namedCellStyle.Font = New Font("MS UI Gothic", CType(fontSize * 96 / CreateGraphics().DpiX, Single), FontStyle.Regular)
+                namedCellStyle.Font = New Font("MS UI Gothic", CType(fontSize * 96 / dpiX, Single), FontStyle.Regular)
             Next
 
-            CmbNjGtjHj.Font = New Font(CmbNjGtjHj.Font.FontFamily, CSng(9.75 * 96 / CreateGraphics.DpiX), CmbNjGtjHj.Font.Style)
-            CmbKjNHj.Font = New Font(CmbKjNHj.Font.FontFamily, CSng(9.75 * 96 / CreateGraphics.DpiX), CmbKjNHj.Font.Style)
-            CmbGtHj.Font = New Font(CmbGtHj.Font.FontFamily, CSng(9.75 * 96 / CreateGraphics.DpiX), CmbGtHj.Font.Style)
+            CmbNjGtjHj.Font = New Font(CmbNjGtjHj.Font.FontFamily, CSng(9.75 * 96 / dpiX), CmbNjGtjHj.Font.Style)
+            CmbKjNHj.Font = New Font(CmbKjNHj.Font.FontFamily, CSng(9.75 * 96 / dpiX), CmbKjNHj.Font.Style)
+            CmbGtHj.Font = New Font(CmbGtHj.Font.FontFamily, CSng(9.75 * 96 / dpiX), CmbGtHj.Font.Style)
 
             'マルチロウの設定
             BRACommonPlayer.ResizeMultiRow(TblNjGjThhList)
