@@ -286,6 +286,8 @@ Public Class DA01Form
                                     If NichijouCommon.CopyFile(Me, _sdfComFLayer.JoinPath(KkDirPath, idxRow.File_mei), saki, True) Then
                                         Exit Do
                                     End If
+                                    _logger.WriteErrorLog(METHOD_NAME, Nothing, "AZM053E", New String() {_sdfComFLayer.JoinPath(KkDirPath, idxRow.File_mei), saki})
+                                    Exit Try
                                 End If
                             Loop
                         Else
@@ -358,7 +360,7 @@ Public Class DA01Form
                     Dim fol As Shell32.Folder
                     fol = ws.NameSpace(CmbDriveList.SelectedItem.ToString)
 
-                    Dim Sakiname As String = KkSdfPath
+                    Dim Sakiname As String = _sdfComFLayer.JoinPath(_sdfComFLayer.GetMasterAbsolutePath(idxRow.Trkm_mei), idxRow.File_mei)
 
                     '保存先CDドライブからファイル存在チェック
                     If File.Exists(CD_XpAfter & LblFileMei.Text) Then
