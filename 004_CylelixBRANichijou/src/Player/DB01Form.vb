@@ -360,6 +360,7 @@ Partial Public Class DB01Form
                 'データ繰入処理
                 objKrksSk = New DbKrksCommonFLayer
                 If Not objKrksSk.DoDbKrks("DB01", SitakkHkksmKmkSdfFileNm, KrksMotSk, CheckSecretariat, KsnukiFlg, KeizokuFlg, ChntiryoKbn, t500, t000, CdList, IsInvoked) Then
+                    BRASession.RemoveAttribute("NCJ.IF_KRKS_OVERWRITE_FLG")
                     Return
                 End If
 
