@@ -134,14 +134,18 @@ Public Class DD01Form : Inherits Cylelix.BRA.Common.Player.BaseForm.BRABusinessB
             TblSwkSysSkjList.Focus()
 
             'ヘッダ情報その他の文字の拡大
+            Dim dpiX As Single
+            Using g As Graphics = CreateGraphics()
+                dpiX = g.DpiX
+            End Using
             For Each StSt As CellStyle In Me.TblSwkSysSkjList.NamedCellStyles.Values
                 ' Dividing by the DPI keeps the visible size close at any scaling: at 96 DPI, 16 *
                 ' 66 / 96 = 11 points; at 120 DPI it is 8.8.
-                StSt.Font = New Font("MS UI Gothic", CSng(16 * 66 / CreateGraphics().DpiX), FontStyle.Regular)
+                StSt.Font = New Font("MS UI Gothic", CSng(16 * 66 / dpiX), FontStyle.Regular)
             Next
 
             ' At 96 DPI, 16 * 58.5 / 96 = 9.75 points.
-            TxtHyjKk.Font = New Font(TxtHyjKk.Font.FontFamily, CSng(16 * 58.5 / CreateGraphics().DpiX), TxtHyjKk.Font.Style)
+            TxtHyjKk.Font = New Font(TxtHyjKk.Font.FontFamily, CSng(16 * 58.5 / dpiX), TxtHyjKk.Font.Style)
         Catch ex As BRASystemException
             'システムエラー時メッセージ出力
             BRAExceptionHandler.Execute(Me, ex)
@@ -195,6 +199,7 @@ Public Class DD01Form : Inherits Cylelix.BRA.Common.Player.BaseForm.BRABusinessB
 
             Dim ff01Dialog As FF01Form = New FF01Form
             ff01Dialog.ShowDialog()
+            ff01Dialog.Dispose()
             Dim closeKbn As String = CStr(BRASession.GetAttribute("NCJ.IF_FF01_CloseKbn"))
 
             ' Only "3" (preview) and "4" (print now) produce output. If the dialog leaves no
@@ -471,14 +476,13 @@ Public Class DD01Form : Inherits Cylelix.BRA.Common.Player.BaseForm.BRABusinessB
                                       , record.Dnpy_sub_no).ToList()
             Else
 
-                ' This branch sorts by Sysskj_date only. LINQ Order By is stable, so entries on
-                ' the same date keep the order the search returned rather than the main and sub
-                ' number order used in the other branches.
                 Me._swkSysSkjList = (From record In Me._swkSysSkjList
                                          Where _selectDateStart <= record.Denp_date _
                                             AndAlso record.Denp_date <= _selectDateEnd _
                                             AndAlso (record.Fti_jh_kbn = 3 OrElse record.Fti_jh_kbn = 4)
-                                         Order By record.Sysskj_date).ToList()
+                                         Order By record.Sysskj_date _
+                                          , record.Dnpy_main_no _
+                                          , record.Dnpy_sub_no).ToList()
 
             End If
             UpdateTblSwkSysSkjList()
