@@ -15,6 +15,7 @@ Namespace Player
 ''' [名称] 一括ファイル検索画面クラス
 ''' </summary>
 Public Class EA01Form
+    Private ReadOnly _emptyContextMenu As New ContextMenuStrip()
 
     ''' <summary>
     ''' ロガーオブジェクト
@@ -213,6 +214,7 @@ Public Class EA01Form
 
                 Try
                     Dim isZumi As Boolean = False
+                    chk_susumu = False
 
                     'ファイル名とパスを取得
                     workFildlerNO = selectList(fil).File_no
@@ -263,6 +265,7 @@ Public Class EA01Form
                     If NichijouCommon.CopyFile(Me, copyto, tmp, True) = False Then
                         ' ファイルのコピーに失敗しました。コピー元[{0}] コピー先[{1}]
                         _logger.WriteErrorLog(methodName, Nothing, "AZM053E", {copyto, tmp})
+                        File.Delete(tmp)
                         Continue For
                     End If
 
@@ -270,6 +273,7 @@ Public Class EA01Form
                     UserInfo.SdfFilePath = tmp
 
 
+                    Try
                     ' The connection opens whatever UserInfo.SdfFilePath points to, so the path
                     ' must be switched to the temporary copy before this call.
                     DBConnection.GetConnection()
@@ -280,6 +284,7 @@ Public Class EA01Form
 
                     _khnjhTbl = commonFLayer.GetKhnjh("EA01")
 
+                    Finally
                     ' The connection is closed before the delete, because the database file cannot
                     ' be deleted while it is open.
                     DBConnection.CloseDB()
@@ -288,6 +293,7 @@ Public Class EA01Form
                     File.Delete(tmp)
                     '元に戻す
                     UserInfo.SdfFilePath = String.Empty
+                    End Try
 
                     'データ検索
                     copyFileList = ea01Layer.SearchIndexTblData()
@@ -355,6 +361,7 @@ Public Class EA01Form
                             Else
                                 BRAMsgBox.Show(Me, "IBM028E", MasterPath)
                                 chk_susumu = False
+                                Exit Do
 
                             End If
                         Loop
@@ -414,6 +421,7 @@ Public Class EA01Form
                             If NichijouCommon.CopyFile(Me, copyto, tmp, True) = False Then
                                 ' ファイルのコピーに失敗しました。コピー元[{0}] コピー先[{1}]
                                 _logger.WriteErrorLog(methodName, Nothing, "AZM053E", {copyto, tmp})
+                                File.Delete(tmp)
                                 Continue For
                             End If
 
@@ -714,7 +722,7 @@ C05:
         Dim txtBox As TextBoxEditingControl = TryCast(e.Control, TextBoxEditingControl)
         If txtBox IsNot Nothing Then
             ' An empty menu replaces the text box's default right-click menu in grid cells.
-            txtBox.ContextMenuStrip = New ContextMenuStrip()
+            txtBox.ContextMenuStrip = _emptyContextMenu
         End If
     End Sub
 
