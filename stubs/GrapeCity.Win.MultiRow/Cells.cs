@@ -36,6 +36,7 @@ namespace GrapeCity.Win.MultiRow
         public ResizeMode ResizeMode { get; set; }
         public string ToolTipText { get; set; }
         public string DataField { get; set; }
+        public object Tag { get; set; }
 
         public CellStyle Style
         {

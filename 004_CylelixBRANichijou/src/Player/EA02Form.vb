@@ -13,6 +13,7 @@ Namespace Player
 ''' <remarks></remarks>
 Public Class EA02Form
     Inherits BaseForm.BRABaseForm
+    Private ReadOnly _emptyContextMenu As New ContextMenuStrip()
 
 #Region "メンバ変数"
     ''' <summary>ロガー</summary>
@@ -87,12 +88,13 @@ Public Class EA02Form
             _userXmlList = BRAUserXml.GetUserXml()
 
             ' Rows are created in list order, so row i first shows _indexTblList(i). The click
-            ' handlers look up the list by the current row's index.
+            ' handlers look up the list by the list position kept in each row's number cell.
             OverrideConfirmList.RowCount = _indexTblList.Count
 
             For i = 0 To _indexTblList.Count - 1 Step 1
 
                 CType(OverrideConfirmList.Rows(i), Section).Cells("LbcNo").Value = i + 1
+                CType(OverrideConfirmList.Rows(i), Section).Cells("LbcNo").Tag = i
                 CType(OverrideConfirmList.Rows(i), Section).Cells("LbcTrkmMei").Value = _sdfComFLayer.GetMasterAbsolutePath(_indexTblList(i).Trkm_mei)
                 CType(OverrideConfirmList.Rows(i), Section).Cells("LbcFileMei").Value = _indexTblList(i).File_mei
                 CType(OverrideConfirmList.Rows(i), Section).Cells("LbcKainNo").Value = _indexTblList(i).Kain_no
@@ -204,7 +206,7 @@ Public Class EA02Form
             BtnOverWrite.Focus()
             OverrideConfirmList.EndEdit()
             curRow = OverrideConfirmList.CurrentRow
-            index = CType(curRow, Section).Index
+            index = CInt(CType(curRow, Section).Cells("LbcNo").Tag)
             If CType(curRow, Section).Cells("TxtBk").Value Is Nothing Then
                 bikou = ""
             Else
@@ -318,7 +320,7 @@ Public Class EA02Form
             BtnSave.Focus()
             OverrideConfirmList.EndEdit()
             curRow = OverrideConfirmList.CurrentRow
-            index = CType(curRow, Section).Index
+            index = CInt(CType(curRow, Section).Cells("LbcNo").Tag)
             If CType(curRow, Section).Cells("TxtBk").Value Is Nothing Then
                 bikou = ""
             Else
@@ -439,12 +441,13 @@ Public Class EA02Form
         Dim index As Integer = 0
         Dim curRow As Row
         curRow = OverrideConfirmList.CurrentRow
-        index = CType(curRow, Section).Index
+        index = CInt(CType(curRow, Section).Cells("LbcNo").Tag)
         Dim path As String = _sdfComFLayer.GetMasterAbsolutePath(_indexTblList(index).Trkm_mei)
         ' Overwrite is disabled when the master folder of the entered row does not exist on disk.
         If Not System.IO.Directory.Exists(path) Then
             BtnOverWrite.Enabled = False
-
+        Else
+            BtnOverWrite.Enabled = True
         End If
 
     End Sub
@@ -461,7 +464,7 @@ Public Class EA02Form
         If tbCellDialog IsNot Nothing Then
             ' An empty menu replaces the text box's own right-click menu, so no edit menu appears
             ' while a note is edited.
-            tbCellDialog.ContextMenuStrip = New ContextMenuStrip
+            tbCellDialog.ContextMenuStrip = _emptyContextMenu
         End If
 
     End Sub
