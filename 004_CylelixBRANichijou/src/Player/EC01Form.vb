@@ -42,8 +42,11 @@ Public Class EC01Form
                 _isEnabledBtn4 = False
             Else
                 Dim sdfFileCommonFlayer As New SdfFileCommonFLayer
-                ' Inside this branch the flags are only raised, never cleared. A flag returns to
-                ' False only through the empty-table branch or its own click handler. For example,
+                _isEnabledBtn1 = False
+                _isEnabledBtn2 = False
+                _isEnabledBtn3 = False
+                _isEnabledBtn4 = False
+                ' Inside this branch the flags are first cleared, then raised by the scan. For example,
                 ' with three rows of which two files exist and one is missing, buttons 1, 2 and 4
                 ' are enabled.
                 For rowCount = 0 To indexData.Count - 1
@@ -128,8 +131,8 @@ Public Class EC01Form
 
             Dim frmEC02 As New EC02Form
             frmEC02.ShowDialog()
-            ' This handler clears only its own flag before rescanning, so the other flags keep
-            ' their earlier True values.
+            ' This handler clears its own flag before rescanning, and the scan recomputes
+            ' every flag.
             _isEnabledBtn1 = False
             EC01Form_Load(Nothing, Nothing)
         Catch ex As Exception
