@@ -11,6 +11,7 @@ Imports Cylelix.BRA.Nichijou.Flayer
 Namespace Player
 Partial Public Class EC02Form
     Inherits BRABaseForm
+    Private ReadOnly _emptyContextMenu As New ContextMenuStrip()
 
     ''' <summary>
     ''' NXLogger
@@ -88,6 +89,8 @@ Partial Public Class EC02Form
             'SELECT処理
             idxDataList = _ec02Flayer.SearchIndexTblData(_gamenInfoList)
 
+            'グリッドをクリアする
+            TaiSyuDataList.Rows.Clear()
 
             'レコードチェック
             If CheckRecordNum(idxDataList) Then
@@ -109,7 +112,7 @@ Partial Public Class EC02Form
                     '次のデータへ
                 Next
 
-                ' When no listed file exists on disk, the grid is left as it is and no message is
+                ' When no listed file exists on disk, the grid stays empty and no message is
                 ' shown here.
                 If _taisyoDataList.Count <> 0 Then
                     TaiSyuDataList.Rows.Clear()
@@ -185,6 +188,7 @@ Partial Public Class EC02Form
             Dim grwInCdList As List(Of String) = TryCast(BRASession.GetAttribute("NCJ.IF_SskCdListWithName"), List(Of String))
             Dim arrSsk() As String
             ' The creator code list comes from the session under "NCJ.IF_SskCdListWithName".
+            cmbSskCdFrom.Items.Clear()
             cmbSskCdFrom.Items.AddRange(grwInCdList.ToArray)
 
 
@@ -205,6 +209,7 @@ Partial Public Class EC02Form
                 cmbSskCdFrom.SelectedIndex = 0
             End If
 
+            cmbSskCdTo.Items.Clear()
             cmbSskCdTo.Items.AddRange(grwInCdList.ToArray)
             If Nothing IsNot _gamenInfoList.SskCdEnd Then
 
@@ -597,7 +602,7 @@ Partial Public Class EC02Form
                 ' DisplayIndexTblData.
                 If Convert.ToBoolean(TaiSyuDataList.Rows(selectedIndex).Cells("CkcSelect").EditedFormattedValue.ToString()) Then
                     deleteList.Add(_taisyoDataList(TaiSyuDataList.Rows(selectedIndex).Tag))
-                    delIndexList.Add(TaiSyuDataList.Rows(selectedIndex).Tag)
+                    delIndexList.Add(selectedIndex)
                 Else
                     updateList.Add(_taisyoDataList(TaiSyuDataList.Rows(selectedIndex).Tag))
                 End If
@@ -773,7 +778,7 @@ Partial Public Class EC02Form
 
         If txtBox IsNot Nothing Then
             '右クリックメニュー非表示
-            txtBox.ContextMenuStrip = New ContextMenuStrip()
+            txtBox.ContextMenuStrip = _emptyContextMenu
 
         End If
     End Sub
