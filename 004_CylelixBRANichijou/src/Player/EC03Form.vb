@@ -15,6 +15,7 @@ Namespace Player
 Public Class EC03Form
 
     Inherits Cylelix.BRA.Common.Player.BaseForm.BRABaseForm
+    Private ReadOnly _emptyContextMenu As New ContextMenuStrip()
 
     Private _logger As BRALogger = New BRALogger(System.Reflection.MethodBase.GetCurrentMethod().DeclaringType.Name)
 
@@ -67,6 +68,9 @@ Public Class EC03Form
             Dim getIdxDataList As New List(Of T500_idx)
             '最終更新情報を取得する
             getIdxDataList = _ec03Flayer.SearchIndexTblData(_gamenInfoList)
+
+            'グリッドのクリア
+            TaiSyuDataList.Rows.Clear()
 
             '対象IDX情報件数チェック
             If CheckRecordNum(getIdxDataList) Then
@@ -162,6 +166,7 @@ Public Class EC03Form
             Dim sskCdList As List(Of String) = TryCast(BRASession.GetAttribute("NCJ.IF_SskCdListWithName"), List(Of String))
             ' The session entry must be a List(Of String). Otherwise ToArray throws, and the rest
             ' of the load is skipped through the Catch block.
+            cmbSskCdFrom.Items.Clear()
             cmbSskCdFrom.Items.AddRange(sskCdList.ToArray)
 
             If _gamenInfoList.SskCdStart IsNot Nothing Then
@@ -187,6 +192,7 @@ Public Class EC03Form
             '事機（終了）コンボボックスの設定
             '******************************
 
+            cmbSskCdTo.Items.Clear()
             cmbSskCdTo.Items.AddRange(sskCdList.ToArray)
 
             If _gamenInfoList.SskCdEnd IsNot Nothing Then
@@ -573,7 +579,7 @@ Public Class EC03Form
                     ' Tag holds the record's index in _taisyoDataList, set by DisplayIndexTblData.
                     ' Ticked and unticked rows are mapped back to their records through it.
                     rowIdxinf.Add(_taisyoDataList(CInt(TaiSyuDataList.Rows(idxCnt).Tag)))
-                    delRowNoList.Add(CInt(TaiSyuDataList.Rows(idxCnt).Tag))
+                    delRowNoList.Add(idxCnt)
                 Else
                     buf_rowIdxinf.Add(_taisyoDataList(CInt(TaiSyuDataList.Rows(idxCnt).Tag)))
                 End If
@@ -599,9 +605,9 @@ Public Class EC03Form
                 For idxCnt = 0 To rowIdxinf.Count - 1
                     ' Ticked records are handled from the last one back to the first. buf_delRowNo
                     ' and delRowNoList.Count - idxCnt - 1 point at the same entry because
-                    ' rowIdxinf and delRowNoList were filled together. RemoveAt takes the record's
-                    ' Tag as the row position. Removing the higher row first leaves the lower rows
-                    ' where they were, so with ticked Tags 1 and 4, row 4 is removed before row 1.
+                    ' rowIdxinf and delRowNoList were filled together. RemoveAt takes the row's
+                    ' current position. Removing the higher row first leaves the lower rows
+                    ' where they were, so with ticked rows 1 and 4, row 4 is removed before row 1.
                     buf_delRowNo = rowIdxinf.Count - idxCnt - 1
                     Dim buf_idxInf As T500_idx = rowIdxinf(buf_delRowNo)
                     If CanDelete(buf_idxInf) Then
@@ -709,7 +715,7 @@ Public Class EC03Form
 
         If ctlTxt IsNot Nothing Then
             ' An empty menu replaces the standard text box menu while a cell is edited.
-            ctlTxt.ContextMenuStrip() = New ContextMenuStrip()
+            ctlTxt.ContextMenuStrip() = _emptyContextMenu
         End If
     End Sub
 
@@ -1411,13 +1417,18 @@ Public Class EC03Form
 
                 Dim bln_Wk As Boolean = True
                 ' With the current-year-only option set, records whose Kaik_nend is below
-                ' NCJ_NENDO stay in the grid as hidden rows and get no number, values or Tag.
-                ' rowIndex counts only shown rows, so if the second of three records is older, the
-                ' shown rows are numbered 1 and 2.
+                ' NCJ_NENDO stay in the grid as hidden, unticked rows and get no number or values,
+                ' only a Tag. rowIndex counts only shown rows, so if the second of three records is
+                ' older, the shown rows are numbered 1 and 2.
                 If _gamenInfoList.TaishoKaikNenOnly = bln_Wk AndAlso i.Kaik_nend < CInt(NCJConst.NCJ_NENDO) Then
                     TaiSyuDataList.Rows(idxCount).Visible = False
+                    TaiSyuDataList.Rows(idxCount).Cells("CkcSelect").Value = False
+                    TaiSyuDataList.Rows(idxCount).Cells("CkcSelect").Enabled = False
+                    TaiSyuDataList.Rows(idxCount).Tag = idxCount
                 Else
                     rowIndex += 1
+                    TaiSyuDataList.Rows(idxCount).Visible = True
+                    TaiSyuDataList.Rows(idxCount).Cells("CkcSelect").Enabled = True
                     TaiSyuDataList.Rows(idxCount).Cells("LbcNo").Value = rowIndex + 1
                     TaiSyuDataList.Rows(idxCount).Cells("CkcSelect").Value = False 'チェックを外す
                     TaiSyuDataList.Rows(idxCount).Cells("LbcKainNo").Value = i.Kain_no
