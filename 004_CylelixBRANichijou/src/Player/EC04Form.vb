@@ -283,7 +283,11 @@ Public Class EC04Form
                     Where idx.Ht_flg = True
                     Order By idx.Kain_no, idx.Jgynusi_mei, idx.Kaik_nend Descending
                     Select idx).ToList()
+                For count = 0 To TaiSyuDataList.RowCount - 1
+                    TaiSyuDataList.Rows(count).Tag = daVitaList.IndexOf(_taisyoDataList.Item(CInt(TaiSyuDataList.Rows(count).Tag)))
+                Next
                 _taisyoDataList = daVitaList
+                SetBtnF9F10Enabled()
                 BRAMsgBox.Show(Me, "ECM007I")
 
                 If TaiSyuDataList.RowCount = 0 Then
