@@ -14,6 +14,7 @@ Namespace Player
     ''' and base tables.
     ''' </summary>
     Public Class EC05Form
+        Private ReadOnly _emptyContextMenu As New ContextMenuStrip()
 
 #Region " Private Fields"
 
@@ -107,6 +108,7 @@ Namespace Player
                 indexList = _ec05Flayer.SearchIndexTblData(_gamenInfoList)
 
                 Dim lngSearchNum As Integer
+                Me.TaiSyuDataList.Rows.Clear()
                 If Me.CheckRecordNum(indexList) Then
                     lngSearchNum = 0
                     For i = lngSearchNum To indexList.Count - 1
@@ -187,6 +189,7 @@ Namespace Player
 
                 ' The session list with names must be present. TryCast gives Nothing for a missing
                 ' key or another type, and ToArray on Nothing throws into this handler's Catch.
+                cmbSskCdFrom.Items.Clear()
                 cmbSskCdFrom.Items.AddRange(sskCdListWithName.ToArray())
                 If Not _gamenInfoList.SskCdStart Is Nothing Then
 
@@ -207,6 +210,7 @@ Namespace Player
                     cmbSskCdFrom.SelectedIndex = 0
                 End If
 
+                cmbSskCdTo.Items.Clear()
                 cmbSskCdTo.Items.AddRange(sskCdListWithName.ToArray())
                 If Not _gamenInfoList.SskCdEnd Is Nothing Then
 
@@ -554,7 +558,7 @@ Namespace Player
                 If txProperty IsNot Nothing Then
                     ' The text editor gets an empty menu, which replaces the standard text-box
                     ' context menu.
-                    txProperty.ContextMenuStrip = New ContextMenuStrip()
+                    txProperty.ContextMenuStrip = _emptyContextMenu
                 ElseIf TypeOf e.Control Is ComboBoxEditingControl Then
 
                     ' The same editing control can be shown again for later cells. Removing the
@@ -1339,8 +1343,10 @@ Namespace Player
 
                         ' The drop-down is made as wide as eight zeros in the form font. This
                         ' matches the eight-digit codes that the code boxes pad to.
-                        CType(Me.TaiSyuDataList.Rows(lngSearchNum).Cells("CbcSskCd"), ComboBoxCell).DropDownWidth =
-                        Me.TaiSyuDataList.CreateGraphics.MeasureString("00000000", Me.Font).Width
+                        Using g As System.Drawing.Graphics = Me.TaiSyuDataList.CreateGraphics()
+                            CType(Me.TaiSyuDataList.Rows(lngSearchNum).Cells("CbcSskCd"), ComboBoxCell).DropDownWidth =
+                            g.MeasureString("00000000", Me.Font).Width
+                        End Using
 
                         '業種
                         sskCdList = (From T006 As T006_cd In strCodeKbn
