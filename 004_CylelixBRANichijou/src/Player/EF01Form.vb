@@ -89,8 +89,9 @@ Public Class EF01Form
 
                 MasterDataFolder = NXStringUtil.Trim(LbcMasterDataFolder.Text)
                 IndexSetuzokuSaki = NXStringUtil.Trim(TxtIndexSetuzokuSk.Text)
-                ' ServerIp is changed before the connection test and is not put back when the test
+                ' ServerIp is changed before the connection test and is put back when the test
                 ' fails.
+                Dim prevServerIp As String = UserInfo.ServerIp
                 UserInfo.ServerIp = IndexSetuzokuSaki
 
                 ' Any exception from GetConnection is dropped on purpose. Failure is told only by
@@ -104,10 +105,11 @@ Public Class EF01Form
 
                 ' A failed test leaves the settings file, ServerIp's fallback and the saved
                 ' baseline fields untouched, and the dialog stays open for correction. ServerIp
-                ' itself keeps the rejected address.
+                ' is set back to its previous address.
                 If (_dbConn Is Nothing) Then
                     'インデックス接続先パラメーターの設定が不正です。修正してください。
                     BRAMsgBox.Show(Me, "EFM000E")
+                    UserInfo.ServerIp = prevServerIp
                     Exit Sub
 
                 Else
@@ -199,6 +201,7 @@ Public Class EF01Form
                     Me.TxtIndexSetuzokuSk.Focus()
                     Exit Sub
                 End If
+                Dim prevServerIp As String = UserInfo.ServerIp
                 UserInfo.ServerIp = IndexSetuzokuSaki
                 Try
                     _dbConn = DBConnectionServer.GetConnection()
@@ -209,6 +212,7 @@ Public Class EF01Form
                 If (_dbConn Is Nothing) Then
                     'インデックス接続先パラメーターの設定が不正です。修正してください。
                     BRAMsgBox.Show(Me, "EFM000E")
+                    UserInfo.ServerIp = prevServerIp
                 Else
                     DBConnectionServer.CloseDB()
                     _dbConn = Nothing        'インデックスDB
