@@ -514,9 +514,9 @@ Namespace Player
                         LblKjKmkNameStart.Text = multiSelectResults(0).Kmk_mei
                         TxtKjKmkHjCodeStart.Text = ""
                         LblKjKmkHjNameStart.Text = ""
-                        ' With no sub-account chosen, its code box is locked until the account is
-                        ' picked again.
-                        TxtKjKmkHjCodeStart.Enabled = False
+                        ' With no sub-account chosen, its code box is unlocked because an account
+                        ' is now set.
+                        TxtKjKmkHjCodeStart.Enabled = True
 
                     Else
                         'カーソルが補助科目にあった場合
