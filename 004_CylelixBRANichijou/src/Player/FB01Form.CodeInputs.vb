@@ -208,6 +208,7 @@ Partial Public Class FB01Form
                 End If
 
                 'キーワード検索モーダルを閉じたので、初期化する
+                _keyWordKmkObj.Dispose()
                 _keyWordKmkObj = Nothing
             End If
 
@@ -381,6 +382,7 @@ Partial Public Class FB01Form
                 End If
 
                 'キーワード検索モーダルを閉じたので、初期化する
+                _keyWordKmkObj.Dispose()
                 _keyWordKmkObj = Nothing
             End If
 
