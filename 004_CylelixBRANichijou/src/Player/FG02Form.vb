@@ -94,8 +94,10 @@ Public Class FG02Form
             For Each namedCellStyle As CellStyle In TblKmkList.NamedCellStyles.Values
                 ' The point size scales inversely with the screen DPI. At 96 DPI this is 1080 / 96
                 ' = 11.25 pt; at 120 DPI it is 9 pt.
-                namedCellStyle.Font = New Font(
-                    "MS UI Gothic", CSng(1080.0 / Me.CreateGraphics().DpiX), FontStyle.Regular)
+                Using g As Graphics = Me.CreateGraphics()
+                    namedCellStyle.Font = New Font(
+                        "MS UI Gothic", CSng(1080.0 / g.DpiX), FontStyle.Regular)
+                End Using
             Next
 
         Catch ex As Exception
@@ -139,7 +141,9 @@ Public Class FG02Form
                 CmbKmkKb.DisplayMember = "Kmk_mei"
                 CmbKmkKb.ValueMember = "Kmk_main_cd"
 
-                CmbKmkKb.SelectedIndex = 0
+                If filteredKmkAndHjCds.Count <> 0 Then
+                    CmbKmkKb.SelectedIndex = 0
+                End If
                 If Not filteredKmkAndHjCds Is Nothing AndAlso filteredKmkAndHjCds.Count = 1 Then
                     CmbKmkKb.Enabled = False
                 End If
@@ -706,8 +710,10 @@ Public Class FG02Form
                         If TblKmkList.Rows(i).Selected Then
                             _selectedRowIndex.Add(i)
                         End If
+                        If TblKmkList.Rows(i).Visible Then
+                            _rowCount -= 1
+                        End If
                         TblKmkList.Rows(i).Visible = False
-                        _rowCount -= 1
                     Next
 
                 ElseIf rowInfo.KmkKbnRootIconState = RowIconState.ClOSE Then
@@ -729,6 +735,7 @@ Public Class FG02Form
 
                         If Not (TblKmkList.Rows(i).Cells("ImcKmkkbuIcon").Value Is Nothing) Then
                             TblKmkList.Rows(i).Cells("ImcKmkkbuIcon").Value = My.Resources.icnMinus
+                            CType(TblKmkList.Rows(i).Tag, FG02MultiRowTagInfo).KmkRootIconState = RowIconState.OPEN
                         End If
 
                         If String.Equals(_gamenID, "IM01") Then
@@ -1175,7 +1182,6 @@ Public Class FG02Form
             ' メソッドスタート
             _logger.WriteInfoLog(methodName, "METHOD_START")
             BRASession.RemoveAttribute("NCJ.IF_FG02SenimotoGamen")
-            BRASession.RemoveAttribute("NCJ.IF_ButtonKbnFlag")
             BRASession.RemoveAttribute("NCJ.IF_HyojMdStartValue")
             BRASession.RemoveAttribute("NCJ.IF_ToFg02KmkList")
 
@@ -1184,6 +1190,7 @@ Public Class FG02Form
                 BRASession.RemoveAttribute("NCJ.IF_FIRT_MINUS_FLG")
                 BRASession.RemoveAttribute("NCJ.IF_FIRST_MINUS_LINE")
             End If
+            BRASession.RemoveAttribute("NCJ.IF_ButtonKbnFlag")
 
             ' Cancelling stores Nothing under the result key, unlike a confirmed selection, which
             ' always holds at least one entry.
