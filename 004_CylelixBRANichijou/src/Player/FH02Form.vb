@@ -152,6 +152,7 @@ Public Class FH02Form
             ' Nothing is selectable before a search has run or after the dialog has finished its
             ' work.
             If _swkjrTblShow Is Nothing Then
+                Me.Cursor = Cursors.Default
                 Exit Sub
             End If
 
@@ -198,9 +199,11 @@ Public Class FH02Form
             Me.Close()
 
         Catch ex As BRASystemException
+            Me.Cursor = Cursors.Default
             BRAExceptionHandler.Execute(Me, ex)
 
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
             _logger.WriteErrorLog(methodName, ex, "ZZM499E")
             BRAExceptionHandler.Execute(Me, ex)
         Finally
