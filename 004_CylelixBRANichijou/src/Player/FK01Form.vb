@@ -241,6 +241,7 @@ Public Class FK01Form
             Me.Close()
 
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
             _logger.WriteErrorLog(methodName, ex, "ZZM499E", Nothing)
             BRAExceptionHandler.Execute(Me, ex)
         Finally
@@ -303,7 +304,7 @@ Public Class FK01Form
                     Exit Sub
                 End If
                 ' Every exit above happens before this line, so none of them leaves the flag set.
-                ' From here on, the flag is cleared only at Phase2.
+                ' From here on, the flag is cleared at Phase2 or in the catch below.
                 autoSetRunning = True
                 'Sep 26 db change
                 strY = String.Format("{0}/{1}/{2}", TxtSntuKknStrY.Text.PadLeft(4, "0"c), TxtSntuKknStrM.Text.PadLeft(2, "0"c), TxtSntuKknStrD.Text.PadLeft(2, "0"c))
@@ -351,6 +352,7 @@ Phase2:
             Else
             End If
         Catch ex As Exception
+            autoSetRunning = False
             _logger.WriteErrorLog(methodName, ex, "ZZM499E", Nothing)
             BRAExceptionHandler.Execute(Me, ex)
         Finally
@@ -510,6 +512,7 @@ Phase2:
             Else
             End If
         Catch ex As Exception
+            autoSetRunning = False
             _logger.WriteErrorLog(methodName, ex, "ZZM499E", Nothing)
             BRAExceptionHandler.Execute(Me, ex)
         Finally
