@@ -8,6 +8,7 @@ Imports Cylelix.BRA.BRKSCommon
 Namespace Player
     Public Class IB01FForm
         Inherits Cylelix.BRA.Common.Player.BaseForm.BRABaseForm
+        Private ReadOnly _emptyContextMenu As New ContextMenuStrip()
 
 #Region "定数"
         Private Const CON_PGID As String = "IB01F"
@@ -269,7 +270,11 @@ Namespace Player
             If cellValue Is Nothing Then
                 Return ""
             Else
-                Return cellValue.ToString
+                Dim str As String = cellValue.ToString
+                If str.IndexOfAny(New Char() {","c, """"c, ControlChars.Cr, ControlChars.Lf}) >= 0 Then
+                    Return """" & str.Replace("""", """""") & """"
+                End If
+                Return str
             End If
         End Function
 #End Region
@@ -316,6 +321,7 @@ Namespace Player
             Dim ib01FList As List(Of IB01BatchList) = New List(Of IB01BatchList)
             Dim onlyPrinted_count As Integer = 0
             Dim errCount As Integer = 0
+            Dim errMsgCancelled As Boolean = False
             Try
                 _logger.WriteInfoLog(thisMethod, "METHOD_START", Nothing, Nothing)
 
@@ -366,6 +372,7 @@ Namespace Player
                     '印刷指示画面を表示する。
                     Dim kZ12Dialog As BRKSCommon.Player.KZ12Form = New BRKSCommon.Player.KZ12Form()
                     kZ12Dialog.ShowDialog()
+                    kZ12Dialog.Dispose()
 
                     ' Printing continues only when the dialog leaves "3". Any other value, or no
                     ' value, ends the click without printing or changing the rows.
@@ -391,6 +398,7 @@ Namespace Player
                 BRASession.SetAttribute("NCJ.IF_IB01List", _ib01List)
                 Dim ib01IDialog As IB01IFrom = New IB01IFrom(_braApp)
                 ib01IDialog.ShowDialog()
+                ib01IDialog.Dispose()
 
                 ' These print settings are removed after every run that reaches the print dialog,
                 ' so they do not carry over to the next run.
@@ -423,10 +431,10 @@ Namespace Player
                         End If
                     Else
                         ' An error with no ErrMsgID is counted without a message. Choosing Cancel
-                        ' leaves the loop before that error is counted, and rows after it are
-                        ' neither marked nor counted.
-                        If ib0Batch.ErrMsgID IsNot Nothing AndAlso BRAMsgBox.Show(Me, ib0Batch.ErrMsgID, ib0Batch.ErrMsgStr) = DialogResult.Cancel Then
-                            Exit For
+                        ' stops further error messages, while every remaining row is still
+                        ' marked and counted.
+                        If Not errMsgCancelled AndAlso ib0Batch.ErrMsgID IsNot Nothing AndAlso BRAMsgBox.Show(Me, ib0Batch.ErrMsgID, ib0Batch.ErrMsgStr) = DialogResult.Cancel Then
+                            errMsgCancelled = True
                         End If
                         errCount = errCount + 1
                     End If
@@ -544,6 +552,7 @@ Namespace Player
 
                 NichijouCommon.SetSskCdList(_sdfComFLayer.SearchT500IdxAll(CON_PGID))
                 Call ICID03GForm.ShowDialog()
+                ICID03GForm.Dispose()
 
                 ' The detail dialog may replace the condition, so it is read back from the session
                 ' and saved as the search condition for later visits.
@@ -621,6 +630,7 @@ Namespace Player
                 BRAExceptionHandler.Execute(Me, ex)
 
             Finally
+                Cursor = Cursors.Default
                 _logger.WriteInfoLog(thisMethod, "METHOD_END", Nothing, Nothing)
             End Try
         End Sub
@@ -805,7 +815,7 @@ Namespace Player
             Dim editControl As TextBoxEditingControl = TryCast(e.Control, TextBoxEditingControl)
             ' An empty menu replaces the text box's own context menu while a cell is being edited.
             If editControl IsNot Nothing Then
-                editControl.ContextMenuStrip = New ContextMenuStrip()
+                editControl.ContextMenuStrip = _emptyContextMenu
             End If
         End Sub
 
