@@ -12,6 +12,7 @@ Namespace Player
 ''' </summary>
 Public Class IB01BForm
     Inherits Cylelix.BRA.Common.Player.BaseForm.BRABaseForm
+    Private ReadOnly _emptyContextMenu As New ContextMenuStrip()
 
 #Region "Constants"
 
@@ -277,6 +278,7 @@ Public Class IB01BForm
         Catch
             Throw
         Finally
+            ij02Frm.Dispose()
             _logger.WriteInfoLog(methodName, "METHOD_END", Nothing, Nothing)
         End Try
     End Function
@@ -327,9 +329,12 @@ Public Class IB01BForm
 
             ' 選択中行が最終行ではない場合
             ' 1行下に移動します.
-            If Me.TblIB01BList.CurrentRow.Index + 1 <> Me.TblIB01BList.RowCount Then
-                ' The row is found from CurrentRow, and the current row is not deselected here.
-                Me.TblIB01BList.Rows(Me.TblIB01BList.CurrentRow.Index + 1).Selected = True
+            Dim row As GrapeCity.Win.MultiRow.Row = Me.TblIB01BList.SelectedRows(0)
+            If row.Index + 1 <> Me.TblIB01BList.RowCount Then
+                ' The current row is deselected first so that SelectedRows(0) refers to the new
+                ' row on the next Next.
+                row.Selected = False
+                Me.TblIB01BList.Rows(row.Index + 1).Selected = True
             End If
 
             ' 処理状態を更新します.
@@ -538,6 +543,13 @@ Public Class IB01BForm
             Dim pasFlg As Boolean
             Dim htFlg As Boolean
 
+            If Me.TblIB01BList.SelectedRows.Count = 0 Then
+                'メッセージボックスを開く
+                Dim strMessage As String() = New String() {}
+                BRAMsgBox.Show(Me, "IBM013E", strMessage)
+                Return
+            End If
+
             Dim row As GrapeCity.Win.MultiRow.Row = Me.TblIB01BList.SelectedRows(0)
             fromIbo1B_fileNm = row.Cells("LbcFileMei").Value.ToString
 
@@ -682,7 +694,9 @@ Public Class IB01BForm
             NichijouCommon.BackupSdfData(Me, sdfFileFullPath)
 
             'SDFファイルを開く 
-            _sdfComFLayer.OpenKkSdfFile(CON_PGID, fromIbo1BtrkmMei, fromIbo1B_trkmMei, fromIbo1B_fileNm, password)
+            If _sdfComFLayer.OpenKkSdfFile(CON_PGID, fromIbo1BtrkmMei, fromIbo1B_trkmMei, fromIbo1B_fileNm, password) = False Then
+                Return
+            End If
 
             'status変更
             row.Cells("LbcStatus").Value = "済"
@@ -747,7 +761,7 @@ Public Class IB01BForm
         Dim txtBox As GrapeCity.Win.MultiRow.TextBoxEditingControl = TryCast(e.Control, GrapeCity.Win.MultiRow.TextBoxEditingControl)
         If txtBox IsNot Nothing Then
             'コンテキストメニューを無効にする
-            txtBox.ContextMenuStrip = New ContextMenuStrip()
+            txtBox.ContextMenuStrip = _emptyContextMenu
         End If
     End Sub
 
@@ -824,7 +838,7 @@ Public Class IB01BForm
 
             Me.BtnEnter.Focus()
 
-            ' Unlike Next, Enter checks for a selected row before reading SelectedRows(0).
+            ' Like Next, Enter checks for a selected row before reading SelectedRows(0).
             If Me.TblIB01BList.SelectedRows.Count = 0 Then
                 'メッセージボックスを開く
                 Dim strMessage As String() = New String() {}
