@@ -81,6 +81,8 @@ Public Class IB01CForm
             Dim list As List(Of String) = TryCast(BRASession.GetAttribute("NCJ.IF_SskCdListWithName"), List(Of String))
             ' Items are expected as "code:name". The code is the trimmed text before the first
             ' ':'.
+            cmbSskCdFrom.Items.Clear()
+            cmbSskCdTo.Items.Clear()
             cmbSskCdFrom.Items.AddRange(list.ToArray())
             cmbSskCdTo.Items.AddRange(list.ToArray())
             If _ib01List.SskCdFrom IsNot Nothing Then
@@ -540,6 +542,7 @@ Public Class IB01CForm
             Me.Close()
 
         Catch ex As Exception
+            Cursor = Cursors.Default
             _logger.WriteErrorLog(strMethodName, ex, "ZZM499E", Nothing)
             BRAExceptionHandler.Execute(Me, ex)
 
