@@ -198,7 +198,7 @@ Public Class IB01DForm
         Dim str_TrkmMei As String
         Dim str_KaikNend As String
         Dim dt_Sishksn_date As DateTime
-        Dim restoreDir As String
+        Dim restoreDir As String = Nothing
 
         Try
             _logger.WriteInfoLog(methodName, "METHOD_START")
@@ -342,6 +342,11 @@ Public Class IB01DForm
             Dim b As Boolean = Me._sdfComFLayer.CopyKkSdfFile(Me._sdfComFLayer.JoinPath(str_TrkmMei, str_FileMei), restoreDir, True)
             If b = False Then
                 BRAMsgBox.Show(Me, "IBM035E")
+                If Me._idxTbl IsNot Nothing Then
+                    Dim path2 As String = Me._sdfComFLayer.GetMasterAbsolutePath(Me._idxTbl.Trkm_mei)             '取込先絶対パス
+                    Dim relativePath2 As String = _sdfComFLayer.GetMasterRelativePath(path2, False)                                       '取込先相対パス
+                    _sdfComFLayer.OpenKkSdfFile(CON_PGID, relativePath2, path2, _idxTbl.File_mei, Nothing)                   '取込先を元のものに戻す
+                End If
                 Return
             End If
             ' The structure check runs on the temporary copy, so a damaged source is caught before
@@ -349,6 +354,11 @@ Public Class IB01DForm
             Dim verify As Boolean = NichijouCommon.verifySdf(restoreDir)
             If verify = False Then
                 BRAMsgBox.Show(Me, "IBM037E", "破損していないデータで復元をおこなってください。")
+                If Me._idxTbl IsNot Nothing Then
+                    Dim path2 As String = Me._sdfComFLayer.GetMasterAbsolutePath(Me._idxTbl.Trkm_mei)             '取込先絶対パス
+                    Dim relativePath2 As String = _sdfComFLayer.GetMasterRelativePath(path2, False)                                       '取込先相対パス
+                    _sdfComFLayer.OpenKkSdfFile(CON_PGID, relativePath2, path2, _idxTbl.File_mei, Nothing)                   '取込先を元のものに戻す
+                End If
                 Return
             End If
 
@@ -369,6 +379,11 @@ Public Class IB01DForm
 
             If pass Then
             Else
+                If Me._idxTbl IsNot Nothing Then
+                    Dim path2 As String = Me._sdfComFLayer.GetMasterAbsolutePath(Me._idxTbl.Trkm_mei)             '取込先絶対パス
+                    Dim relativePath2 As String = _sdfComFLayer.GetMasterRelativePath(path2, False)                                       '取込先相対パス
+                    _sdfComFLayer.OpenKkSdfFile(CON_PGID, relativePath2, path2, _idxTbl.File_mei, Nothing)                   '取込先を元のものに戻す
+                End If
                 Return                                                            'パスワードチェックNGの場合は終了
             End If
 
@@ -561,6 +576,13 @@ Public Class IB01DForm
             ' changed these session values.
             _khnjhTbl = CType(BRASession.GetAttribute("NCJ.IF_KhnjhTbl"), T000_khnjh)                           '「根拠データテーブル」をsessionから取得
             _idxTbl = CType(BRASession.GetAttribute("NCJ.IF_IdxTbl"), T500_idx)                                 '「Idxファイル」をsessionから取得
+            '一時コピーを削除
+            If Not String.IsNullOrEmpty(restoreDir) AndAlso File.Exists(restoreDir) Then
+                Try
+                    File.Delete(restoreDir)
+                Catch ex As IOException
+                End Try
+            End If
             Me.Cursor = Cursors.Default
             _logger.WriteInfoLog(methodName, "METHOD_END")
         End Try
@@ -855,7 +877,7 @@ Public Class IB01DForm
                                 '△コピー先
                                 Dim copyFile As String
                                 '△復元日時
-                                Dim lastWriteTime As DateTime
+                                Dim lastWriteTime As DateTime = File.GetLastWriteTime(fileList(s))
                                 '△SDFの会計年度
                                 Dim splitName() As String
                                 Dim newPath As System.IO.FileInfo = New System.IO.FileInfo(fileList(s))
@@ -922,7 +944,7 @@ Public Class IB01DForm
                                         ' BtnEnter_Click parses LbcSishksnDate with "yyyy/MM/dd
                                         ' HH:mm:ss" and reads LbcKaikNend with CInt, so these
                                         ' cells must keep that format.
-                                        _fLayer.SetRow(TblIB01DList.Rows(TblIB01DList.RowCount - 1), Nothing, Nothing, i, File.GetLastWriteTime(fileList(s)), fileName, _Path, CInt(splitName(0)))
+                                        _fLayer.SetRow(TblIB01DList.Rows(TblIB01DList.RowCount - 1), Nothing, Nothing, i, lastWriteTime, fileName, _Path, CInt(splitName(0)))
                                     End If
                                 End If
                             End If
@@ -1008,6 +1030,7 @@ Public Class IB01DForm
         Catch
             Throw
         Finally
+            ij02Form.Dispose()
             _logger.WriteInfoLog(methodName, "METHOD_END")
         End Try
         Return passCheckFlg
