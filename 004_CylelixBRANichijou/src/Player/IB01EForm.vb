@@ -10,6 +10,7 @@ Namespace Player
 ''' keys.
 ''' </summary>
 Public Class IB01EForm
+    Private ReadOnly _emptyContextMenu As New ContextMenuStrip()
 
 #Region "定数・SQL定義"
     ''' <summary>
@@ -377,7 +378,7 @@ Public Class IB01EForm
         If txt IsNot Nothing Then
             ' An empty menu replaces the text box's default right-click menu while the cell is
             ' being edited.
-            txt.ContextMenuStrip = New ContextMenuStrip
+            txt.ContextMenuStrip = _emptyContextMenu
         End If
 
     End Sub
@@ -502,6 +503,7 @@ Public Class IB01EForm
 
             NichijouCommon.SetSskCdList(_sdfComFLayer.SearchT500IdxAll(CON_PGID))
             frmIB01G.ShowDialog()
+            frmIB01G.Dispose()
 
             ' Whatever the search dialog left in the session is read back here. The list is
             ' reloaded only when ClickBtnFlg is set, but the conditions are saved either way.
@@ -540,6 +542,7 @@ Public Class IB01EForm
         Dim batchList As New List(Of IB01BatchList)
         Dim batch As IB01BatchList
         Dim HA01Flg As Boolean = False
+        Dim errMsgCancelled As Boolean = False
 
         Try
             _logger.WriteInfoLog(logstr, "METHOD_START", Nothing, Nothing)
@@ -598,6 +601,7 @@ Public Class IB01EForm
 
                 Dim frmIB01I As New IB01IFrom(_braApp)
                 frmIB01I.ShowDialog()
+                frmIB01I.Dispose()
                 'エラーリスト受取り
                 batchList = CType(BRASession.GetAttribute("NCJ.IF_IB01BatchList"), List(Of IB01BatchList))
                 For Each resultBatch As IB01BatchList In batchList
@@ -609,10 +613,10 @@ Public Class IB01EForm
                         TblIB01EList.Rows(resultBatch.RowIndex).Cells("LbcStatus").Value = "済"
                     Else
                         If resultBatch.ErrMsgID IsNot Nothing Then
-                            ' Cancel leaves the loop, so no more error messages are shown, and any
-                            ' later successful rows are not unticked or marked 済 either.
-                            If BRAMsgBox.Show(Me, resultBatch.ErrMsgID, resultBatch.ErrMsgStr) = DialogResult.Cancel Then
-                                Exit For
+                            ' Cancel stops further error messages, while later successful rows
+                            ' are still unticked and marked 済.
+                            If Not errMsgCancelled AndAlso BRAMsgBox.Show(Me, resultBatch.ErrMsgID, resultBatch.ErrMsgStr) = DialogResult.Cancel Then
+                                errMsgCancelled = True
                             End If
                         End If
                     End If
