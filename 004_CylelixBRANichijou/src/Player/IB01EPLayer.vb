@@ -218,13 +218,17 @@ Public Class IB01EPLayer
 
                         ' In this mode the file is only copied from the user's SDF path onto the
                         ' batch file's path and counted as done. Opening the file and the DB
-                        ' carry-over are skipped. A failed copy is only logged, and the item is
-                        ' still marked error-free.
+                        ' carry-over are skipped. A failed copy is logged, and the item is
+                        ' marked as an error.
                         If newerFlg = True Then
                             Dim result As Boolean = NichijouCommon.CopyFile(Nothing, fileNmStr, belongPath, True)
 
                             If result = False Then
                                 _logger.WriteErrorLog(PROCNAME, Nothing, "AZM053E", New String() {fileNmStr, belongPath})
+                                batchItem.ErrMsgID = "AZM053E"
+                                batchItem.ErrMsgStr = New String() {fileNmStr, belongPath}
+                                batchItem.HasErrFlg = True
+                                Continue For
                             End If
 
                             ' エラーフラグをクリア
