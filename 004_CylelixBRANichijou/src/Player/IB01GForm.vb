@@ -76,6 +76,8 @@ Public Class IB01GForm
 
             ' The same list fills both range combos, so From and To offer identical choices.
             Dim SskCdListWithName As List(Of String) = TryCast(BRASession.GetAttribute("NCJ.IF_SskCdListWithName"), List(Of String))
+            Me.cmbSskCdFrom.Items.Clear()
+            Me.cmbSskCdTo.Items.Clear()
             Me.cmbSskCdFrom.Items.AddRange(SskCdListWithName.ToArray())
             Me.cmbSskCdTo.Items.AddRange(SskCdListWithName.ToArray())
 
@@ -154,6 +156,7 @@ Public Class IB01GForm
             ''#################################################################
             ''## 記帳データコンボボックスに0：無、1：有、2：全設定
             ''#################################################################
+            Me.CmbData.Items.Clear()
             Me.CmbData.Items.Add("0：無")
             Me.CmbData.Items.Add("1：有")
             Me.CmbData.Items.Add("2：全")
@@ -383,6 +386,7 @@ Public Class IB01GForm
             Me.Close()
 
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
             _logger.WriteErrorLog(methodName, ex, "ZZM499E")
             BRAExceptionHandler.Execute(Me, ex)
         Finally
