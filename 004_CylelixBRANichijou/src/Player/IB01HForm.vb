@@ -14,6 +14,7 @@ Namespace Player
 ''' NCJ.IF_IB01List in the session.
 ''' </summary>
 Public Class IB01HForm
+    Private ReadOnly _emptyContextMenu As New ContextMenuStrip()
 
 #Region "定数宣言"
 
@@ -135,7 +136,7 @@ Public Class IB01HForm
         If cell Is Nothing = False Then
             ' An empty menu replaces the default one, so right-click offers no copy or paste in
             ' the editing textbox.
-            cell.ContextMenuStrip = New ContextMenuStrip()
+            cell.ContextMenuStrip = _emptyContextMenu
         End If
     End Sub
 
@@ -231,6 +232,7 @@ Public Class IB01HForm
 
             Dim iB04Form As New IB04Form
             iB04Form.ShowDialog()
+            iB04Form.Dispose()
 
             ' Read after IB04Form has closed; Nothing means no folder was created there.
             Dim path_Name As String = DirectCast(BRASession.GetAttribute("NCJ.IF_New_Folder_Path"), String)
