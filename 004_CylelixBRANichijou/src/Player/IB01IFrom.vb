@@ -89,10 +89,10 @@ Public Class IB01IFrom
             End Select
 
         Catch ex As Exception
-            ' Errors caught here are reported from the worker thread and never reach e.Error in
-            ' RunWorkerCompleted.
+            ' Errors caught here are logged and rethrown so that they reach e.Error in
+            ' RunWorkerCompleted and are handled on the UI thread.
             Me._logger.WriteErrorLog(METHOD_NAME, ex, "ZZM499E", Nothing)
-            Cylelix.BRA.Common.Player.BRAExceptionHandler.Execute(Me, ex)
+            Throw
         Finally
             Me._logger.WriteInfoLog(METHOD_NAME, "METHOD_END", Nothing, Nothing)
         End Try
@@ -136,8 +136,8 @@ Public Class IB01IFrom
             Me._logger.WriteInfoLog(METHOD_NAME, "METHOD_START", Nothing, Nothing)
 
 
-            ' Rethrowing sends a worker error to the same logging and handler and skips Close, so
-            ' the dialog stays open. A cancelled run is not told apart and closes normally.
+            ' Rethrowing sends a worker error to the same logging and handler, and the dialog
+            ' closes after it. A cancelled run is not told apart and closes normally.
             If Not e.Error Is Nothing Then
                 Throw e.Error
             End If
@@ -147,6 +147,7 @@ Public Class IB01IFrom
         Catch ex As Exception
             Me._logger.WriteErrorLog(METHOD_NAME, ex, "ZZM499E", Nothing)
             Cylelix.BRA.Common.Player.BRAExceptionHandler.Execute(Me, ex)
+            Me.Close()
         Finally
             Me._logger.WriteInfoLog(METHOD_NAME, "METHOD_END", Nothing, Nothing)
         End Try
