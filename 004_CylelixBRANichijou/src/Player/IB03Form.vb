@@ -103,7 +103,7 @@ Public Class IB03Form
 
             If _ib01List.SiteCombo IsNot Nothing Then
                 Me.CmbSiteKey.SelectedItem = _ib01List.SiteCombo
-            Else
+            ElseIf Me.CmbSiteKey.Items.Count > 0 Then
                 Me.CmbSiteKey.SelectedIndex = 0
             End If
 
@@ -327,6 +327,7 @@ Public Class IB03Form
             Me.Cursor = Cursors.Default
             Me.Close()
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
             _logger.WriteErrorLog(methodName, ex, "ZZM499E", Nothing)
             BRAExceptionHandler.Execute(Me, ex)
         Finally
