@@ -148,9 +148,11 @@ Public Class IH01Form
             End If
             Me.Cursor = Cursors.Default
         Catch ex As Global.Cylelix.BRA.Common.Common.BRASystemException
+            Me.Cursor = Cursors.Default
             ' FormのExceptionHandlerを実行
             BRAExceptionHandler.Execute(Me, ex)
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
             ' Log
             _logger.WriteErrorLog(methodName, ex, "ZZM499E", Nothing)
             ' FromのExceptionHandlerを実行
