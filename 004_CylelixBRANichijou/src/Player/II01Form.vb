@@ -236,6 +236,8 @@ Public Class II01Form
 
         Dim methodName As String = System.Reflection.MethodBase.GetCurrentMethod.Name
         Dim check As Boolean
+        Dim unlocking As Boolean
+        Dim prevLockFlg As Boolean
 
         Try
             _logger.WriteInfoLog(methodName, "METHOD_START", Nothing, Nothing)
@@ -320,6 +322,8 @@ Public Class II01Form
                 ' Unlocking reuses the record loaded at start-up and changes only the flag and the
                 ' user. The stored period dates are saved back unchanged, whatever is typed in the
                 ' disabled fields.
+                prevLockFlg = _nyryklockTbl.Nyryklock_flg
+                unlocking = True
                 _nyryklockTbl.Nyryklock_flg = False
                 _nyryklockTbl.Sishksnusr_mei = UserInfo.UserId
                 nyryklockTbl = _nyryklockTbl
@@ -354,8 +358,12 @@ Public Class II01Form
             Me.Close()
 
         Catch ex As BRASystemException
+            If unlocking Then _nyryklockTbl.Nyryklock_flg = prevLockFlg
+            Me.Cursor = Cursors.Default
             BRAExceptionHandler.Execute(Me, ex)
         Catch ex As Exception
+            If unlocking Then _nyryklockTbl.Nyryklock_flg = prevLockFlg
+            Me.Cursor = Cursors.Default
             _logger.WriteErrorLog(methodName, ex, "ZZM499E", Nothing)
             BRAExceptionHandler.Execute(Me, ex)
         Finally
@@ -889,6 +897,7 @@ Public Class II01Form
                         ' BtnEnter_Click ignores its arguments, so Nothing is passed. It validates
                         ' again and closes the form itself after saving.
                         BtnEnter_Click(Nothing, Nothing)
+                        Exit Sub
                     Else
                         Exit Sub
                     End If
