@@ -120,8 +120,10 @@ Public Class IJ01Form
             Me.Cursor = Cursors.Default
 
         Catch ex As BRASystemException
+            Me.Cursor = Cursors.Default
             BRAExceptionHandler.Execute(Me, ex)
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
             _logger.WriteErrorLog(thisMtd, ex, "ZZM499E", Nothing)
             BRAExceptionHandler.Execute(Me, ex)
         Finally
@@ -171,6 +173,7 @@ Public Class IJ01Form
                     Dim frm As New IJ02Form()
                     frm.TopMost = True
                     frm.ShowDialog()
+                    frm.Dispose()
 
                     _conformPsw = CBool(GetAttribute("NCJ.NCJ_IF_PswConformFlg"))
 
