@@ -162,7 +162,7 @@ Public Class IJ02Form
 
                 'BRAメッセージボックス処理
                 Dim rtnInfo As DialogResult = BRAMsgBox.Show(Me, "IJM004I")
-                If rtnInfo = Windows.Forms.DialogResult.Yes Then
+                If rtnInfo = Windows.Forms.DialogResult.Yes AndAlso Me.CheckOnBtnEnterClick() Then
 
                     'NCJ.NCJ_IF_PswConformFlg設定
                     BRASession.SetAttribute("NCJ.NCJ_IF_PswConformFlg", True)
