@@ -184,7 +184,7 @@ Partial Public Class IK01Form
         If BtnEnter.Enabled = True Then
             BtnF12.Enabled = False
         Else
-            If CType(TblSwkjrList.SelectedRows(0).Tag, MultiRowTagInfoSwkjr).IsNewLine Then
+            If TblSwkjrList.SelectedRows.Count > 0 AndAlso CType(TblSwkjrList.SelectedRows(0).Tag, MultiRowTagInfoSwkjr).IsNewLine Then
                 BtnF12.Enabled = True
             Else
                 BtnF12.Enabled = False
@@ -252,9 +252,10 @@ Partial Public Class IK01Form
     Private Sub BtnZeikuritsu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnZeikuritsu.Click
         Dim strMethodName As String = System.Reflection.MethodBase.GetCurrentMethod.Name
 
+        Dim form As AA04Form = Nothing
         Try
 
-            Dim form As New AA04Form
+            form = New AA04Form
             form.ShowDialog()
 
             If form.SaveClosed Then
@@ -267,13 +268,13 @@ Partial Public Class IK01Form
                 IK01Form_Load(Nothing, Nothing)
             End If
 
-            ' This is reached only when no exception was thrown above.
             form.Dispose()
             form = Nothing
         Catch ex As Exception
             _logger.WriteErrorLog(strMethodName, ex, "ZZM499E", Nothing)
             BRAExceptionHandler.Execute(Me, ex)
         Finally
+            If form IsNot Nothing Then form.Dispose()
             _logger.WriteInfoLog(strMethodName, "METHOD_END", Nothing, Nothing)
         End Try
 
