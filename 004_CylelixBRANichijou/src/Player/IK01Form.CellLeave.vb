@@ -78,8 +78,9 @@ Partial Public Class IK01Form
             ElseIf (e.CellName = "TbcKrktHjKmkCd") Then
                 Dim txtVal As String = NXStringUtil.Trim(ConverNullToEmpty(Me.TblSwkjrList.CurrentRow.Cells("TbcKrktHjKmkCd").EditedFormattedValue))
                 ' The cell is cleared first, so a code that is blank or not found under the chosen
-                ' account is discarded, not kept. The name label is not cleared in that case.
+                ' account is discarded, not kept. The name label is cleared with it.
                 Me.TblSwkjrList.CurrentRow.Cells("TbcKrktHjKmkCd").Value = ""
+                Me.TblSwkjrList.CurrentRow.Cells("LbcKrktHjKmkMei").Value = ""
                 If Not String.IsNullOrEmpty(txtVal) Then
                     ' This pads to three digits, so "7" becomes "007". Longer codes are left as
                     ' typed.
@@ -108,6 +109,7 @@ Partial Public Class IK01Form
             ElseIf (e.CellName = "TbcKsktHjKmkCd") Then
                 Dim txtVal As String = NXStringUtil.Trim(ConverNullToEmpty(Me.TblSwkjrList.CurrentRow.Cells("TbcKsktHjKmkCd").EditedFormattedValue))
                 Me.TblSwkjrList.CurrentRow.Cells("TbcKsktHjKmkCd").Value = ""
+                Me.TblSwkjrList.CurrentRow.Cells("LbcKsktHjKmkMei").Value = ""
                 If Not String.IsNullOrEmpty(txtVal) Then
                     txtVal = txtVal.PadLeft(3, "0"c)
                     Dim kmkCd As String = NXStringUtil.Trim(ConverNullToEmpty(Me.TblSwkjrList.CurrentRow.Cells("CmcKsktKmkCd").Value))
