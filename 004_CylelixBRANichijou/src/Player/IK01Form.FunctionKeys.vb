@@ -240,10 +240,10 @@ Partial Public Class IK01Form
 
                     CmcKsktCd_CellEditedFormattedValueChanged(CType(Me.TblSwkjrList.CurrentRow, Section).Index)
                 End If
-            End If
 
-            'MultiRowのTagの変更フラグを更新する。
-            CType(CType(Me.TblSwkjrList.CurrentRow, Section).Tag, MultiRowTagInfoSwkjr).IsChanged = True
+                'MultiRowのTagの変更フラグを更新する。
+                CType(CType(Me.TblSwkjrList.CurrentRow, Section).Tag, MultiRowTagInfoSwkjr).IsChanged = True
+            End If
 
             '科目選択検索画面で選択された科目を削除
             BRASession.RemoveAttribute("NCJ.IF_FG02SelectedKmkList")
@@ -254,6 +254,7 @@ Partial Public Class IK01Form
         Finally
             'ログ出力
             _logger.WriteInfoLog(sMethod, "METHOD_END", Nothing, Nothing)
+            fg02Frm.Dispose()
         End Try
     End Sub
     ''' <summary>
@@ -295,9 +296,10 @@ Partial Public Class IK01Form
             BRASession.SetAttribute("NCJ.IF_KrktHjoKmkCode", hjKmkCode)
             BRASession.SetAttribute("NCJ.IF_KsktKmkCode", ksktKmkCode)
             BRASession.SetAttribute("NCJ.IF_KsktHjoKmkCode", ksktHjKmkCode)
-            Dim fg01Frm As New FG01Form
+            Using fg01Frm As New FG01Form
 
-            fg01Frm.ShowDialog()
+                fg01Frm.ShowDialog()
+            End Using
 
             'エンター押して編集モード終了
             TblSwkjrList.EndEdit()
@@ -316,13 +318,13 @@ Partial Public Class IK01Form
 
                 BtnEnter.Enabled = True
 
+                'MultiRowのTagの変更フラグを更新する。
+                CType(CType(Me.TblSwkjrList.CurrentRow, Section).Tag, MultiRowTagInfoSwkjr).IsChanged = True
+
             End If
 
             ' Puts the current cell back into edit mode after the dialog closes.
             TblSwkjrList.BeginEdit(False)
-
-            'MultiRowのTagの変更フラグを更新する。
-            CType(CType(Me.TblSwkjrList.CurrentRow, Section).Tag, MultiRowTagInfoSwkjr).IsChanged = True
 
             '取引内容検索画面で選択された取引内容を削除
             BRASession.RemoveAttribute("NCJ.NCJ_IF_TkYo")
