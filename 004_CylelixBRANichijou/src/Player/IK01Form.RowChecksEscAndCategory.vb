@@ -301,6 +301,7 @@ Partial Public Class IK01Form
         Dim METHOD_NAME As String = MethodBase.GetCurrentMethod().Name
 
         Dim dr As DialogResult
+        Dim ownsChangeGuard As Boolean = False
         Try
             _logger.WriteInfoLog(METHOD_NAME, "METHOD_START")
             If _Pre_CmbTrhkbr_Value = CmbTrhkbr.SelectedIndex Then
@@ -314,6 +315,7 @@ Partial Public Class IK01Form
             End If
 
             _CmbTrhkbrChangeFinished = False
+            ownsChangeGuard = True
 
 
             ' On Yes, the list is reloaded only after a successful save. On No, it is reloaded and
@@ -357,9 +359,11 @@ Partial Public Class IK01Form
             BRAExceptionHandler.Execute(Me, ex)
 
         Finally
-            ' This is reset on every exit, including the early returns and exceptions, so a later
-            ' change is not blocked.
-            _CmbTrhkbrChangeFinished = True
+            ' The call that set this resets it on every exit, including the early returns and
+            ' exceptions, so a later change is not blocked.
+            If ownsChangeGuard Then
+                _CmbTrhkbrChangeFinished = True
+            End If
             _logger.WriteInfoLog(METHOD_NAME, "METHOD_END")
         End Try
 
