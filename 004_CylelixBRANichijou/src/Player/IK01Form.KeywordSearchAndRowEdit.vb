@@ -22,7 +22,7 @@ Partial Public Class IK01Form
     Private Sub TblSwkjrList_CellValueChanged(sender As System.Object, e As GrapeCity.Win.MultiRow.CellEventArgs) Handles TblSwkjrList.CellValueChanged
 
         Dim methodName As String = MethodBase.GetCurrentMethod.Name
-        Dim dialogKwd As New KeyWordKmkDialogForm
+        Dim dialogKwd As KeyWordKmkDialogForm = Nothing
         Dim value As String
         Dim r1, r2 As Regex
         ' r1 takes input starting with a half-width katakana character (U+FF61–U+FF9F). r2
@@ -147,6 +147,7 @@ Partial Public Class IK01Form
             Me._logger.WriteErrorLog(methodName, ex, "ZZM499E")
             BRAExceptionHandler.Execute(Me, ex)
         Finally
+            If dialogKwd IsNot Nothing Then dialogKwd.Dispose()
             Me._logger.WriteInfoLog(methodName, "METHOD_END")
         End Try
     End Sub
