@@ -80,6 +80,8 @@ Namespace Player
                         ' When several rows share the code, for example one per sub-account, the
                         ' first row's name is used.
                         TblSwkjrList.Rows(rowIndex).Cells("LbcKrktKmkMei").Value = Knjkmk(0).Kmk_mei
+                        TblSwkjrList.Rows(rowIndex).Cells("TbcKrktHjKmkCd").Value = ""
+                        TblSwkjrList.Rows(rowIndex).Cells("LbcKrktHjKmkMei").Value = ""
                     Else
                         'それ以外の場合、科目名をクリアする
                         TblSwkjrList.Rows(rowIndex).Cells("LbcKrktKmkMei").Value = ""
