@@ -111,7 +111,7 @@ Partial Public Class IK01Form
             ' All rows sharing a hidden Swkjr_no go to _hiddenSwkjrList, not just the row that
             ' triggered it.
             Me._hiddenSwkjrList = (From sws In _showSwkjrList _
-                   Join _idxListAdjustedItem In _IdxListAdjusted _
+                   Join _idxListAdjustedItem In _IdxListAdjusted.Distinct() _
                                                   On sws.Swkjr_no Equals _idxListAdjustedItem _
                    Select sws).ToList()
 
@@ -384,7 +384,7 @@ Partial Public Class IK01Form
                     row.Cells("LbcKsktHjKmkMei").Value = ""
                     row.Cells("TbcKsktHjKmkCd").ReadOnly = True
                 Else
-                    Dim sKsKTHjKmkMeiArraies() As String = (From x In Me._knjkmkTbl Where (x.Kmk_cd = _currentSwkjr.Kskt_kmk_cd) AndAlso (x.Hj_kmk_cd = _currentSwkjr.Kskt_hj_kmk_cd) Select x.Hj_kmk_mei).ToArray
+                    Dim sKsKTHjKmkMeiArraies() As String = (From x In Me._knjkmkTbl Where (x.Kmk_cd = _currentSwkjr.Kskt_kmk_cd) AndAlso (x.Hj_kmk_cd = _currentSwkjr.Kskt_hj_kmk_cd) AndAlso Not x.Hj_kmk_umu_kbn = 0 Select x.Hj_kmk_mei).ToArray
                     If sKsKTHjKmkMeiArraies.Length <> 0 Then
                         row.Cells("LbcKsktHjKmkMei").Value = sKsKTHjKmkMeiArraies(0)
                     Else
@@ -452,7 +452,7 @@ Partial Public Class IK01Form
             End If
 
             ' On return from BA01, the row is looked up by the first selected template's Swkjr_no.
-            ' Equals on the boxed cell value only matches when the cell holds an Integer.
+            ' Each data row's tag holds its template, whose Swkjr_no is compared.
             If _snimtoGamenId = "BA01" AndAlso Not _selectedSwkjrList Is Nothing AndAlso _selectedSwkjrList.Count > 0 Then
 
                 Dim wwwSwkjrNo As Integer = _selectedSwkjrList(0).Swkjr_no
@@ -461,7 +461,7 @@ Partial Public Class IK01Form
                 ' than 999 templates are shown.
                 For i As Integer = 0 To TblSwkjrList.Rows.Count - 2 Step 1
 
-                    If Not TblSwkjrList.Rows(i).Cells("LbcNo").Value Is Nothing AndAlso TblSwkjrList.Rows(i).Cells("LbcNo").Value.Equals(wwwSwkjrNo) Then
+                    If TypeOf TblSwkjrList.Rows(i).Tag Is MultiRowTagInfoSwkjr AndAlso Not CType(TblSwkjrList.Rows(i).Tag, MultiRowTagInfoSwkjr).Swkjr Is Nothing AndAlso CType(TblSwkjrList.Rows(i).Tag, MultiRowTagInfoSwkjr).Swkjr.Swkjr_no = wwwSwkjrNo Then
                         TblSwkjrList.Rows(i).Selected = True
                         Exit For
                     Else
@@ -521,7 +521,9 @@ Partial Public Class IK01Form
             _isLoad = False
 
             ' The screen DPI is stored in the session for use outside this form.
-            BRASession.SetAttribute("NCJ.IF_DPI", Me.CreateGraphics.DpiX)
+            Using g As System.Drawing.Graphics = Me.CreateGraphics
+                BRASession.SetAttribute("NCJ.IF_DPI", g.DpiX)
+            End Using
             'フォント設定
             _commonClass.SetMutiRowFont(Me.TblSwkjrList)
 
