@@ -154,6 +154,11 @@ Public Class IL01Form
     ''' </summary>
     Private _comboMouseSelected As Boolean = False
 
+    ''' <summary>
+    ''' 編集コントロールの右クリックメニュー（空）
+    ''' </summary>
+    Private ReadOnly _emptyContextMenu As New ContextMenuStrip()
+
 #End Region
 
 #Region "プライベートメソッド"
@@ -337,7 +342,7 @@ Public Class IL01Form
                         hjKmkCd = ConverNullToEmpty(_tkyjrList(i).Kskt_hj_kmk_cd)
                         data.KsktHjKmkCd = hjKmkCd
 
-                        If _tkyjrList(i).Kskt_hj_kmk_cd Is Nothing AndAlso String.Equals(Trim(_tkyjrList(i).Kskt_hj_kmk_cd), "") Then
+                        If _tkyjrList(i).Kskt_hj_kmk_cd Is Nothing OrElse String.Equals(Trim(_tkyjrList(i).Kskt_hj_kmk_cd), "") Then
                             data.KsktHjKmkMei = ""
                         Else
                             Dim hjkmks() As String = (From knjkmk As T002_knjkmk In _knjkmkTbl Where knjkmk.Kmk_sub_cd <> "   " AndAlso knjkmk.Hj_kmk_cd = hjKmkCd AndAlso knjkmk.Kmk_cd = kmkCd Select knjkmk.Kmk_mei).ToArray
@@ -530,13 +535,13 @@ Public Class IL01Form
             Nichijou.Common.BRASession.SetAttribute("NCJ.IF_ToFg02KmkList", _knjkmkTbl)
             Nichijou.Common.BRASession.SetAttribute("NCJ.IF_HyojMdStartValue", 1)
 
-            Dim fg02 As New FG02Form
-            fg02.ShowDialog()
+            Using fg02 As New FG02Form
+                fg02.ShowDialog()
+            End Using
 
             Dim selectedKmkList As List(Of T002_knjkmk) = DirectCast(Nichijou.Common.BRASession.GetAttribute("NCJ.IF_FG02SelectedKmkList"), List(Of T002_knjkmk))
             Dim current As GrapeCity.Win.MultiRow.Row = TblTkyJryList.CurrentRow
-            ' With nothing picked, focus returns to the grid and the cells stay as they were,
-            ' though the row is still marked changed below.
+            ' With nothing picked, focus returns to the grid and the row stays as it was.
             If selectedKmkList Is Nothing OrElse selectedKmkList.Count = 0 Then
                 TblTkyJryList.Focus()
             Else
@@ -587,10 +592,9 @@ Public Class IL01Form
                     End If
                     SendKeys.Send("{TAB}")
                 End If
+                Dim tag As MultiRowTagInfoTkyjr = CType(TblTkyJryList.CurrentRow.Tag, MultiRowTagInfoTkyjr)
+                tag.IsChanged = True
             End If
-            ' IsChanged is set even when nothing was picked.
-            Dim tag As MultiRowTagInfoTkyjr = CType(TblTkyJryList.CurrentRow.Tag, MultiRowTagInfoTkyjr)
-            tag.IsChanged = True
         Catch ex As Exception
             _logger.WriteErrorLog(methodName, ex, "ZZM499E")
             BRAExceptionHandler.Execute(Me, ex)
@@ -1027,7 +1031,8 @@ Public Class IL01Form
     ''' <param name="kmkCd">科目コード</param>
     ''' <param name="hjkmkCd">補助科目コード</param>
     ''' <param name="foucsCellName">フォーカスをセットするセルの名前</param>
-    Private Function CheckKmkCdExist(ByVal kmkCd As String, ByVal hjkmkCd As String, ByVal foucsCellName As String) As Boolean
+    ''' <param name="i">入力行index</param>
+    Private Function CheckKmkCdExist(ByVal kmkCd As String, ByVal hjkmkCd As String, ByVal foucsCellName As String, ByVal i As Integer) As Boolean
         Dim methodName As String = System.Reflection.MethodBase.GetCurrentMethod().Name
         Try
             Dim knjkmk As List(Of T002_knjkmk)
@@ -1040,12 +1045,12 @@ Public Class IL01Form
                 knjkmk = (From knj As T002_knjkmk In _knjkmkTbl Where knj.Kmk_cd = kmkCd AndAlso knj.Hj_kmk_cd = hjkmkCd).ToList
             End If
 
-            ' Shows AZM029E with the current row's 1-based number, moves to foucsCellName and
+            ' Shows AZM029E with the checked row's 1-based number, moves to foucsCellName and
             ' returns False. The caller shows no further message.
             If knjkmk.Count = 0 Then
-                BRAMsgBox.Show(Me, "AZM029E", "該当科目コード", (TblTkyJryList.CurrentRow.Index + 1).ToString())
+                BRAMsgBox.Show(Me, "AZM029E", "該当科目コード", (i + 1).ToString())
                 ' カレントセルに設定	
-                TblTkyJryList.CurrentCellPosition = New CellPosition(TblTkyJryList.CurrentRow.Index, foucsCellName)
+                TblTkyJryList.CurrentCellPosition = New CellPosition(i, foucsCellName)
                 TblTkyJryList.BeginEdit(False)
                 Return False
             Else
@@ -1105,7 +1110,7 @@ Public Class IL01Form
                     TblTkyJryList.BeginEdit(False)
                     Return False
                 Else
-                    If Not CheckKmkCdExist(tkyjr.Krkt_kmk_cd, tkyjr.Krkt_hj_kmk_cd, "CmcKrktKmkCd") Then
+                    If Not CheckKmkCdExist(tkyjr.Krkt_kmk_cd, tkyjr.Krkt_hj_kmk_cd, "CmcKrktKmkCd", i) Then
                         Return False
                     End If
                 End If
@@ -1124,7 +1129,7 @@ Public Class IL01Form
                     If Not tkyjr.Kskt_hj_kmk_cd.Equals("") Then
                         tkyjr.Kskt_hj_kmk_cd = tkyjr.Kskt_hj_kmk_cd.PadLeft(3, "0"c)
                     End If
-                    If Not CheckKmkCdExist(tkyjr.Kskt_kmk_cd, tkyjr.Kskt_hj_kmk_cd, "CmcKsktKmkCd") Then
+                    If Not CheckKmkCdExist(tkyjr.Kskt_kmk_cd, tkyjr.Kskt_hj_kmk_cd, "CmcKsktKmkCd", i) Then
                         Return False
                     End If
                 End If
@@ -1400,6 +1405,7 @@ Public Class IL01Form
                         CType(TblTkyJryList.SelectedRows(0), GrapeCity.Win.MultiRow.Section).Cells("CmcKrktKmkCd").Value = ""
                         _keyWordKmkFlg = True
                     End If
+                    dlg.Dispose()
                 End If
             ElseIf e.CellName = "CmcKsktKmkCd" Then
                 kmk = NXStringUtil.Trim(ConverNullToEmpty(CType(TblTkyJryList.SelectedRows(0), GrapeCity.Win.MultiRow.Section).Cells("CmcKsktKmkCd").EditedFormattedValue))
@@ -1429,6 +1435,7 @@ Public Class IL01Form
                         CType(TblTkyJryList.SelectedRows(0), GrapeCity.Win.MultiRow.Section).Cells("CmcKsktKmkCd").Value = ""
                         _keyWordKmkFlg = True
                     End If
+                    dlg.Dispose()
                 End If
             End If
 
@@ -1988,10 +1995,10 @@ Public Class IL01Form
             _logger.WriteInfoLog(methodName, "METHOD_START")
             '右クリックメニューを無効にする
             If textBoxEdcdtingControl IsNot Nothing Then
-                textBoxEdcdtingControl.ContextMenuStrip = New ContextMenuStrip()
+                textBoxEdcdtingControl.ContextMenuStrip = _emptyContextMenu
             End If
             If comboBoxEditingControl IsNot Nothing Then
-                comboBoxEditingControl.ContextMenuStrip = New ContextMenuStrip()
+                comboBoxEditingControl.ContextMenuStrip = _emptyContextMenu
             End If
 
             If TypeOf e.Control Is GrapeCity.Win.MultiRow.TextBoxEditingControl Then
