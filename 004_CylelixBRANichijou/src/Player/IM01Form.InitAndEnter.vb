@@ -106,7 +106,9 @@ Partial Public Class IM01Form
 
             Dim commonPLayer As New NichijouCommonPLayer
             ' The screen's horizontal DPI is stored in the session before the grid font is set.
-            Cylelix.BRA.Nichijou.Common.BRASession.SetAttribute("NCJ.IF_DPI", Me.CreateGraphics().DpiX)
+            Using dpiGraphics As System.Drawing.Graphics = Me.CreateGraphics()
+                Cylelix.BRA.Nichijou.Common.BRASession.SetAttribute("NCJ.IF_DPI", dpiGraphics.DpiX)
+            End Using
             commonPLayer.SetMutiRowFont(Me.TblNyrykJrList)
 
             Me._knjkmkMstList = commonPLayer.InitKamokuCdCmb()
