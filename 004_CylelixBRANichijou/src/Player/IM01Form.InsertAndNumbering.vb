@@ -214,12 +214,11 @@ Partial Public Class IM01Form
                                            AndAlso Value.Trhk_dtl_mei = "").ToList()
                 ' A sibling under an existing branch and payment entry with an empty detail name
                 ' gets the same two upper numbers. Its detail number is one above the highest
-                ' detail number among those empty-detail entries. For example, (A,X,"") at 1,1,1
+                ' detail number among all entries under that branch and payment. For example, (A,X,"") at 1,1,1
                 ' makes (A,X,"d") 1,1,2.
                 If chkList.Count > 0 Then
                     trhk_dtl_no = _mnnyrykSaiBanTbl.Where(Function(Value) Value.Trhk_br_mei = mnnyryk.Trhk_br_mei _
-                                           AndAlso Value.Trhk_ny_mei = mnnyryk.Trhk_ny_mei _
-                                           AndAlso Value.Trhk_dtl_mei = "").Select(Function(Value) Value.Trhk_dtl_no).Max()
+                                           AndAlso Value.Trhk_ny_mei = mnnyryk.Trhk_ny_mei).Select(Function(Value) Value.Trhk_dtl_no).Max()
 
                     saibanMnnyryk.Trhk_br_no = chkList(0).Trhk_br_no
                     saibanMnnyryk.Trhk_ny_no = chkList(0).Trhk_ny_no
@@ -233,8 +232,7 @@ Partial Public Class IM01Form
                                                AndAlso Value.Trhk_ny_mei = ""
                                                ).ToList()
                     If chkList.Count > 0 Then
-                        trhk_ny_no = _mnnyrykSaiBanTbl.Where(Function(Value) Value.Trhk_br_mei = mnnyryk.Trhk_br_mei _
-                                               AndAlso Value.Trhk_ny_mei = ""
+                        trhk_ny_no = _mnnyrykSaiBanTbl.Where(Function(Value) Value.Trhk_br_mei = mnnyryk.Trhk_br_mei
                                                ).Select(Function(Value) Value.Trhk_ny_no).Max()
 
                         saibanMnnyryk.Trhk_br_no = chkList(0).Trhk_br_no
