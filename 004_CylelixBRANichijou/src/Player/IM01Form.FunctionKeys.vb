@@ -158,7 +158,7 @@ Namespace Player
                         Dim kNameK = (From k2 In _knjkmkTbl Where k2.Kmk_cd = key4K Select k2.Kari_kmk_mei).ToArray()
 
                         If kNameK.Length > 0 Then
-                            If key4K.Length > 8 Then
+                            If kNameK(0).Length > 8 Then
                                 LAB07Dataitem.KrktKmkMei = kNameK(0).Substring(0, 8)
                             Else
                                 LAB07Dataitem.KrktKmkMei = kNameK(0)
@@ -175,13 +175,12 @@ Namespace Player
                         Dim kName5K = (From k2 In _knjkmkTbl Where k2.Kmk_cd = key5K Select k2.Kasi_kmk_mei).ToArray()
 
                         If kName5K.Length > 0 Then
-                            If kName5K.Length > 8 Then
+                            If kName5K(0).Length > 8 Then
                                 LAB07Dataitem.KsktKmkMei = kName5K(0).Substring(0, 8)
                             Else
                                 LAB07Dataitem.KsktKmkMei = kName5K(0)
                             End If
 
-                            LAB07Dataitem.KsktKmkMei = kName5K(0)
                         Else
                             LAB07Dataitem.KsktKmkMei = ""
                         End If
@@ -394,14 +393,15 @@ Namespace Player
                             TblNyrykJrList.CurrentRow.Cells("LbcKrktKmkMei").Value = ""
                         End If
                     Else
+                        kNameK = (From k2 In _kmkList Where k2.Kmk_cd = selectedKmkList(0).Kmk_cd Select k2.Kasi_kmk_mei).ToArray()
                         If kNameK.Length > 0 Then
                             TblNyrykJrList.CurrentRow.Cells("LbcKsktKmkMei").Value = kNameK(0)
                         Else
                             TblNyrykJrList.CurrentRow.Cells("LbcKsktKmkMei").Value = ""
                         End If
                     End If
+                    DirectCast(TblNyrykJrList.CurrentRow.Tag, MultiRowTagInfoMnnyryk).IsChanged = True
                 End If
-                DirectCast(TblNyrykJrList.CurrentRow.Tag, MultiRowTagInfoMnnyryk).IsChanged = True
 
                 ' The selection is cleared so the next search does not pick up this one.
                 BRASession.RemoveAttribute("NCJ.IF_FG02SelectedKmkList")
@@ -410,6 +410,7 @@ Namespace Player
                 _logger.WriteErrorLog(methodName, ex, "ZZM499E", Nothing)
                 BRAExceptionHandler.Execute(Me, ex)
             Finally
+                fG02Form.Dispose()
                 '「METHOD_END」を行頭に出力する
                 _logger.WriteInfoLog(methodName, "METHOD_END", Nothing, Nothing)
             End Try
@@ -427,6 +428,7 @@ Namespace Player
 
             Dim methodName As String = MethodBase.GetCurrentMethod().Name
             Dim iM01Fl As IM01FLayer
+            Dim parentFm As Form = Nothing
             Try
                 '「METHOD_START」を行頭に出力する
                 _logger.WriteInfoLog(methodName, "METHOD_START", Nothing, Nothing)
@@ -440,7 +442,7 @@ Namespace Player
                 If ret <> Windows.Forms.DialogResult.Yes Then
                     Exit Sub
                 End If
-                Dim parentFm As Form = DirectCast(BRASession.GetAttribute("NCJ.IF_PARENT_Form"), Form)
+                parentFm = DirectCast(BRASession.GetAttribute("NCJ.IF_PARENT_Form"), Form)
                 parentFm.Cursor = Cursors.WaitCursor
                 iM01Fl = New IM01FLayer()
                 ' Each billing entry becomes one fee line. Only the listed fields are copied, and
@@ -478,6 +480,7 @@ Namespace Player
                 _logger.WriteErrorLog(methodName, ex, "ZZM499E", Nothing)
                 BRAExceptionHandler.Execute(Me, ex)
             Finally
+                If parentFm IsNot Nothing Then parentFm.Cursor = Cursors.Default
                 '「METHOD_END」を行頭に出力する
                 _logger.WriteInfoLog(methodName, "METHOD_END", Nothing, Nothing)
             End Try
