@@ -22,10 +22,11 @@ Partial Public Class IM01Form
     Private _motoHjKmkCd As String = ""
     Private _motoHjKmkName As String = ""
     Private _motoZKbn As String = ""
+    Private _emptyContextMenu As ContextMenuStrip = New ContextMenuStrip()
 
     Private Sub TblNyrykJrList_CellValueChanged(sender As Object, e As CellEventArgs) Handles TblNyrykJrList.CellValueChanged
         Dim method = System.Reflection.MethodBase.GetCurrentMethod().Name
-        Dim dialog = New KeyWordKmkDialogForm()
+        Dim dialog As KeyWordKmkDialogForm = Nothing
         Dim keyWord As String
         ' The search opens only for text that starts with a half-width katakana character, or for
         ' letters and digits that together are not numeric; a code typed as digits alone is kept
@@ -90,6 +91,9 @@ Partial Public Class IM01Form
             _logger.WriteErrorLog(method, ex, "ZZM499E")
             BRAExceptionHandler.Execute(Me, ex)
         Finally
+            If dialog IsNot Nothing Then
+                dialog.Dispose()
+            End If
             _logger.WriteInfoLog(method, "METHOD_END")
         End Try
     End Sub
@@ -342,7 +346,7 @@ Partial Public Class IM01Form
             Dim comboboxCel As ComboBoxEditingControl = TryCast(e.Control, ComboBoxEditingControl)
             If Not comboboxCel Is Nothing Then
                 'コンテキストメニュー(右クリックメニュー)を無効化
-                comboboxCel.ContextMenuStrip = New ContextMenuStrip()
+                comboboxCel.ContextMenuStrip = _emptyContextMenu
             End If
             ' Only editable (DropDown) combo editors get the wheel, drop-down and key handlers.
             If TypeOf e.Control Is ComboBoxEditingControl AndAlso (Not comboboxCel Is Nothing And comboboxCel.DropDownStyle = ComboBoxStyle.DropDown) Then
