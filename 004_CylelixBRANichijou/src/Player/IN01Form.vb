@@ -72,6 +72,7 @@ Partial Public Class IN01Form
     Private _checkResult As String = "1"
     Private _keyWordSeted As Boolean
     Dim _keyWordKmkFlg As Boolean = False
+    Private _editingContextMenu As ContextMenuStrip = New ContextMenuStrip()
 
 #End Region
 
@@ -898,6 +899,7 @@ Partial Public Class IN01Form
             _logger.WriteErrorLog(declareName, ex, "ZZM499E", Nothing)
             BRAExceptionHandler.Execute(Me, ex)
         Finally
+            subForm.Dispose()
             _logger.WriteInfoLog(declareName, "METHOD_END", Nothing, Nothing)
         End Try
     End Sub
@@ -984,6 +986,8 @@ Partial Public Class IN01Form
                     If GrapeCity.Win.MultiRow.EditingActions.DeleteSelectedRows.CanExecute(Me.TblKjAnbnHrList) Then
                         GrapeCity.Win.MultiRow.EditingActions.DeleteSelectedRows.Execute(Me.TblKjAnbnHrList)
                     End If
+                Else
+                    Exit Sub
                 End If
             Else
                 BRACommonPlayer.EditMultiRow(TblKjAnbnHrList, editRowOption)
@@ -1097,11 +1101,11 @@ Partial Public Class IN01Form
                 TblKjAnbnHrList.CurrentRow.Cells("LbcJgFkGk").Value = ""
             End If
 
-            _isLoad = False
         Catch ex As Exception
             _logger.WriteErrorLog(declareName, ex, "ZZM499E", Nothing)
             BRAExceptionHandler.Execute(Me, ex)
         Finally
+            _isLoad = False
             _logger.WriteInfoLog(declareName, "METHOD_END", Nothing, Nothing)
         End Try
     End Sub
@@ -1544,7 +1548,7 @@ Partial Public Class IN01Form
     '       科目コードのことをキーワードだと判定した場合、科目候補呼出ダイアログを出す
     Private Sub TblKjAnbnHrList_CellValueChanged(ByVal sender As Object, ByVal e As GrapeCity.Win.MultiRow.CellEventArgs) Handles TblKjAnbnHrList.CellValueChanged
         Dim declareName As String = System.Reflection.MethodBase.GetCurrentMethod().Name
-        Dim kjKmkinfo As KeyWordKmkDialogForm = New KeyWordKmkDialogForm()
+        Dim kjKmkinfo As KeyWordKmkDialogForm = Nothing
         Dim curKmkCdStr As String
         Dim RegMatcher As New Regex("^[\uFF61-\uFF9F].*")
         Dim KeywordMatcher As New Regex("^[A-Za-z0-9]+$")
@@ -1640,6 +1644,9 @@ Partial Public Class IN01Form
             _logger.WriteErrorLog(declareName, ex, "ZZM499E", Nothing)
             BRAExceptionHandler.Execute(Me, ex)
         Finally
+            If kjKmkinfo IsNot Nothing Then
+                kjKmkinfo.Dispose()
+            End If
             _logger.WriteInfoLog(declareName, "METHOD_END", Nothing, Nothing)
         End Try
     End Sub
@@ -1740,10 +1747,10 @@ Partial Public Class IN01Form
             If textBox IsNot Nothing Then
                 ' An empty menu replaces the edit control's own context menu while a cell is being
                 ' edited.
-                textBox.ContextMenuStrip = New ContextMenuStrip()
+                textBox.ContextMenuStrip = _editingContextMenu
             End If
             If comBox IsNot Nothing Then
-                comBox.ContextMenuStrip = New ContextMenuStrip()
+                comBox.ContextMenuStrip = _editingContextMenu
             End If
 
             If TypeOf e.Control Is GrapeCity.Win.MultiRow.TextBoxEditingControl Then
@@ -2175,8 +2182,8 @@ Partial Public Class IN01Form
                 Exit Sub
             End If
             ''  999行越えてるときは行挿入をキャンセル
-            If TblKjAnbnHrList.RowCount > 999 Then
-                ' Adding is refused once the grid holds more than 999 rows. The row-edit menus
+            If TblKjAnbnHrList.RowCount >= 999 Then
+                ' Adding is refused once the grid holds 999 rows. The row-edit menus
                 ' already disable entry 4 from 999 rows.
                 e.Cancel = True
             Else
