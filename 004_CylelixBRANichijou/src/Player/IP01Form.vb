@@ -200,6 +200,7 @@ Public Class IP01Form
 
         Finally
             ' メソッド終了ログを出力
+            ipp02Form.Dispose()
             _logger.WriteInfoLog(methodName, "METHOD_END")
         End Try
     End Sub
