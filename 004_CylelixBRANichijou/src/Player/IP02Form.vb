@@ -189,6 +189,8 @@ Namespace Player
 
                     Dim _delList As New List(Of T001_swk)
 
+                    _deleteSwkList.Clear()
+
                     ' Each selected row's Tag must hold a T001_swk, or CType throws and nothing is
                     ' deleted. Only these fourteen fields are copied into the new object; the rest
                     ' keep their defaults.
