@@ -128,11 +128,13 @@ Namespace Player
                 End If
 
                 TblJD02SwkList.Focus()
-                For Each style As CellStyle In TblJD02SwkList.NamedCellStyles.Values
-                    ' The size 1080 / DpiX gives 11.25 at 96 dpi and 9 at 120 dpi, so the point
-                    ' size shrinks as DPI rises.
-                    style.Font = New Font("MS UI Gothic", CType(1080 / CreateGraphics.DpiX, Single), FontStyle.Regular)
-                Next
+                Using g As Graphics = CreateGraphics()
+                    For Each style As CellStyle In TblJD02SwkList.NamedCellStyles.Values
+                        ' The size 1080 / DpiX gives 11.25 at 96 dpi and 9 at 120 dpi, so the point
+                        ' size shrinks as DPI rises.
+                        style.Font = New Font("MS UI Gothic", CType(1080 / g.DpiX, Single), FontStyle.Regular)
+                    Next
+                End Using
             Catch ex As BRASystemException
                 ' BRASystemException goes to the handler without the error log that other
                 ' exceptions get.
