@@ -394,11 +394,11 @@ Namespace Player
                     displayMember = kmkCd & " " & kmkName
                 Else
                     Dim knjkmk As List(Of T002_knjkmk) = CType(BRASession.GetAttribute("NCJ.IF_KnjkmkTbl"), List(Of T002_knjkmk))
-                    kmkName = (From k In knjkmk
+                    kmkName = proofListOfString((From k In knjkmk
                            Where k.Kmk_cd = titleKmk.Kmk_cd AndAlso
                                  k.Hj_kmk_cd = "   "
                            Select k.Kmk_mei
-                     ).ToList()(0)
+                     ).ToList())(0)
                     kmkName = kmkName & " / " & titleKmk.Kmk_mei
                     kmkCd = titleKmk.Kmk_cd & "-" & titleKmk.Hj_kmk_cd
                     displayMember = kmkCd & " " & kmkName
