@@ -280,7 +280,7 @@ Partial Class TmpTblNyrykJrList
         Me.CmcKsktKmkCd.MaxLength = 3
         Me.CmcKsktKmkCd.Name = "CmcKsktKmkCd"
         Me.CmcKsktKmkCd.ShowDropDownButton = GrapeCity.Win.MultiRow.CellButtonVisibility.ShowForCurrentCell
-        Me.CmcKsktKmkCd.Size = New System.Drawing.Size(51, 31)
+        Me.CmcKsktKmkCd.Size = New System.Drawing.Size(49, 31)
         CellStyle29.ImeMode = System.Windows.Forms.ImeMode.KatakanaHalf
         CellStyle29.ImeSentenceMode = GrapeCity.Win.MultiRow.ImeSentenceMode.PhrasePrediction
         CellStyle29.Multiline = GrapeCity.Win.MultiRow.MultiRowTriState.[True]
