@@ -142,7 +142,7 @@ Public Class TmpTblStartZnk
         CellStyle1.TextAlign = GrapeCity.Win.MultiRow.MultiRowContentAlignment.MiddleLeft
         Me.LblKmkName.Style = CellStyle1
         Me.LblKmkName.TabIndex = 8
-        Me.ImcIcon1.Location = New System.Drawing.Point(1, 0)
+        Me.ImcIcon1.Location = New System.Drawing.Point(0, 0)
         Me.ImcIcon1.Name = "ImcIcon1"
         Me.ImcIcon1.Selectable = False
         Me.ImcIcon1.Size = New System.Drawing.Size(21, 21)
