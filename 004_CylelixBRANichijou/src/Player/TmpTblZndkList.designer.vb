@@ -101,7 +101,7 @@ Public Class TmpTblZndkList
         Me.ColumnHeaderSection1.Cells.Add(Me.ColumnHeaderCell13)
         Me.ColumnHeaderSection1.Cells.Add(Me.ColumnHeaderCell14)
         Me.ColumnHeaderSection1.DefaultCellStyle = New GrapeCity.Win.MultiRow.NamedCellStyle("HeaderCellStyle1")
-        Me.ColumnHeaderSection1.Height = 40
+        Me.ColumnHeaderSection1.Height = 42
         Me.ColumnHeaderSection1.Name = "ColumnHeaderSection1"
         '
         'ColumnHeaderCell2
