@@ -59,6 +59,11 @@ Namespace Player
                         Return False
                     End If
 
+                    ' With the empty check disabled, an empty category has no rate to compare.
+                    If arg税区分Code Is Nothing Then
+                        Return True
+                    End If
+
                     Dim taxMap As New List(Of Tuple(Of ZeikubunIDBaseNumber, DateTime)) From {
                     Tuple.Create(ZeikubunIDBaseNumber.税率5pc, DateTime.MinValue),
                     Tuple.Create(ZeikubunIDBaseNumber.税率8pc, ZeikubunCode.StartDateOf税率8pc),
