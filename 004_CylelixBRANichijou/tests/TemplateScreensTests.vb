@@ -175,6 +175,41 @@ Public Class TemplateScreensTests
     End Sub
 
     <Fact>
+    Public Sub ApportionmentWithZeroDenominatorLeavesTheOtherEntryToTheVoucher()
+        Dim candidates As Integer = -1
+        AddVouchers({#6/5/2020#, "電気代", "706", 10000D}, {#6/6/2020#, "電話代", "704", 5000D})
+        Using form As IN01Form = FromMenu(Of IN01Form)("BtnIN01")
+            Dim grid As GcMultiRow = Ctl(Of GcMultiRow)(form, "TblKjAnbnHrList")
+            FillRatio(grid, grid.RowCount - 1, "706", "30")
+            Click(form, "BtnEnter")
+        End Using
+        '分母が 0 の比率指定の設定（画面では入らない）
+        Execute("INSERT INTO T008_kjbn (swk_kjbn_flg, kmk_cd, hj_kmk_cd, anbn_kbn, kjbn_bs__su, kjbn_bb_su, kjanbknr_no, sishksn_date) " &
+                "SELECT 0, '704', hj_kmk_cd, 2, 1, 0, kjanbknr_no + 1, sishksn_date FROM T008_kjbn")
+        _onForm = Sub(f)
+                      If TypeOf f Is BA01Form Then
+                          Press(f, "BtnKajianbun")
+                          Press(f, "BtnEnter")
+                          f.Close()
+                      ElseIf TypeOf f Is IN02Form Then
+                          Dim list As GcMultiRow = Ctl(Of GcMultiRow)(f, "TblKjAnbnSwkKktiList")
+                          candidates = list.RowCount
+                          For Each r As Row In list.Rows
+                              r.Selected = True
+                          Next
+                          Press(f, "BtnEnter")
+                          If f.Visible Then Press(f, "BtnEsc")
+                      End If
+                  End Sub
+        Using form As IN01Form = FromMenu(Of IN01Form)("BtnIN01")
+            Click(form, "BtnSwkSksi")
+        End Using
+        Assert.DoesNotContain(BRAMessageCatalog.GetMessage("ZZM499E"), _shown)
+        Assert.Equal(1, candidates)
+        Assert.Equal(3000D, ReadSwk().Single(Function(s) s.Kskt_kmk_cd = "706").Kskt_kmk_kngk)
+    End Sub
+
+    <Fact>
     Public Sub MenuInputTransactionIsSavedAsAJournalRow()
         Using form As BI02Form = FromMenu(Of BI02Form)("BtnBI02")
             AnswerMenuInput(form, "メニューで入力")
