@@ -559,6 +559,7 @@ Namespace Player
 
         Private Sub TxtKmkMei_YomiganaChanged(sender As Object, e As EventArgs) Handles TxtKmkMei.YomiganaChanged
             Dim methodName As String = System.Reflection.MethodBase.GetCurrentMethod().Name
+            Dim isFlagCreated As Boolean = False
             Try
                 _logger.WriteInfoLog(methodName, "METHOD_START", Nothing, Nothing)
 
@@ -566,11 +567,10 @@ Namespace Player
                 If IO.File.Exists(errFilePath) Then
                     Exit Sub
                 End If
-                ' The marker file is created before the keywords are touched and deleted only
-                ' after they finish. If anything in between throws, the file stays behind and
-                ' every later reading event returns at the check above, so keyword auto-fill stays
-                ' off while the file exists.
+                ' The marker file is created before the keywords are touched; this call deletes
+                ' it again, also when something in between throws.
                 IO.File.Create(errFilePath).Close()
+                isFlagCreated = True
 
                 ' Only the part of the captured reading added since the last event is appended. If
                 ' _lastCaptured holds 3 characters and TextCaptured holds 5, only the last 2 go to
@@ -615,6 +615,9 @@ Namespace Player
                 _logger.WriteErrorLog(methodName, ex, "ZZM499E", Nothing)
                 BRAExceptionHandler.Execute(Me, ex)
             Finally
+                If isFlagCreated AndAlso IO.File.Exists(yomiganaErr) Then
+                    IO.File.Delete(yomiganaErr)
+                End If
                 _logger.WriteInfoLog(methodName, "METHOD_END", Nothing, Nothing)
             End Try
         End Sub
