@@ -212,6 +212,7 @@ Partial Public Class AC01Form
             'FF01画面表示
             Dim ff01 As New FF01Form
             ff01.ShowDialog()
+            ff01.Dispose()
 
             '"4"：印刷、"3"：プレビュー
             Dim print_CLs As String = CStr(BRASession.GetAttribute("NCJ.IF_FF01_CloseKbn"))
