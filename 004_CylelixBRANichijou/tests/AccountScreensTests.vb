@@ -146,6 +146,28 @@ Public Class AccountScreensTests
     End Sub
 
     <Fact>
+    Public Sub KeywordsOfTheOtherSubAccountAreKeptWhenItIsEdited()
+        CreateDataFile("山田太郎", "2020")
+        ' 「その他」(999) の補助科目に科目と違うキーワードを持たせる
+        AddSubAccount("100", "999", "その他")
+        Execute("UPDATE T002_knjkmk SET kwd_kana_mei = 'ｿﾉﾀ', kwd_roman_mei = 'sonota' WHERE kmk_cd = '100' AND hj_kmk_cd = '999'")
+
+        Using ab01 As AB01Form = OpenAB01()
+            SelectRow(ab01, "100", "999")
+            _onForm = Sub(f)
+                          Dim ab03 As AB03Form = DirectCast(f, AB03Form)
+                          ab03.TxtKwdRomanMei.Text = "sonotagenkin"
+                          Click(ab03, "BtnToroku")
+                      End Sub
+            Click(ab01, "BtnHenko")
+        End Using
+
+        Dim hj As T002_knjkmk = FromFile(Function() Accounts()).Single(Function(k) k.Kmk_cd = "100" AndAlso k.Hj_kmk_cd = "999")
+        Assert.Equal("sonotagenkin", hj.Kwd_roman_mei)
+        Assert.Equal("ｿﾉﾀ", hj.Kwd_kana_mei)
+    End Sub
+
+    <Fact>
     Public Sub OpeningBalancesOfTwoAccountsAreSavedAndShownAgain()
         CreateDataFile("山田太郎", "2020")
 
