@@ -205,6 +205,27 @@ Public Class LedgerScreensTests
         Assert.Contains("TkyuJoub=仕入" & vbTab & "TkyuKb=" & vbTab & "KrktKngk=" & vbTab & "KrktZikbnMi=" & vbTab & "KsktKngk=3,000", text)
         Assert.Contains("SshkZndk=62,000", text)
     End Sub
+
+    <Fact>
+    Public Sub LedgerPrintsWithAPageBreakAfterEachMonth()
+        CreateDataFileWithVouchers()
+        Dim bg01 As BG01Form = OpenBG01("100")
+
+        _onForm = Sub(ff01)
+                      Ctl(Of CheckBox)(ff01, "ChkPageBreakTsukitani").Checked = True
+                      Click(ff01, "BtnPrint")
+                  End Sub
+        Click(bg01, "BtnF1")
+        _onForm = Nothing
+
+        ' 1月は1ページ目、2月と締めの行（期間合計・次期繰越・合計）は2ページ目に載る
+        Assert.Empty(_shown)
+        Dim rows As String() = File.ReadAllLines(Directory.GetFiles(Path.Combine(_dir, "report"), "PAB01Report*.txt").Single()).Where(Function(l) l.StartsWith("[Row]")).ToArray()
+        Assert.Equal(50, rows.Length)
+        Assert.Contains("TkyuJoub=　1月計", rows(5))
+        Assert.Contains("TkyuJoub=　2月計", rows(28))
+        Assert.Contains("TkyuJoub=合　　　計", rows(49))
+    End Sub
 #End Region
 
 #Region "helpers"
