@@ -240,6 +240,24 @@ Public Class TemplateScreensTests
     End Sub
 
     <Fact>
+    Public Sub MenuInputRowIsRegisteredBesideTemplateWithoutTaxCategory()
+        Execute("UPDATE T000_khnjh SET tndshhiz_flg = 1, tndshhiz_kbn = 1")
+        Dim standard As Integer = ReadSwkjr().Count
+        _onForm = Sub(f) If TypeOf f Is FH01Form Then Press(f, "BtnEnter")
+        Using form As BI02Form = FromMenu(Of BI02Form)("BtnBI02")
+            AnswerMenuInput(form, "税区分なしの事例あり")
+            '同じ借方科目で税区分のない事例がある（税区分を使う前に登録した事例）
+            Dim krktKmkCd As String = CStr(Ctl(Of GcMultiRow)(form, "TblMenuNyryList").Rows(0).Cells("CmcKrktKmkCd").Value)
+            Execute("INSERT INTO T003_swkjr (swk_kbn, swkjr_no, swkjr_sub_no, kwd_mei, fkg_kbn, krkt_kmk_cd, krkt_hj_kmk_cd, kskt_kmk_cd, kskt_hj_kmk_cd, tky_mei, sishksn_date) " &
+                    "VALUES (1, 900, 1, '税区分なし', 1, @p0, '   ', '999', '   ', '税区分なし', '2020-06-01')", krktKmkCd)
+            Click(form, "BtnF4")
+        End Using
+        Assert.DoesNotContain(BRAMessageCatalog.GetMessage("ZZM499E"), _shown)
+        Assert.Equal(standard + 2, ReadSwkjr().Count)
+        Assert.Equal("税区分なしの事例あり", ReadSwkjr().Last().Tky_mei)
+    End Sub
+
+    <Fact>
     Public Sub MenuInputSummaryIsRegisteredOnce()
         Using form As BI02Form = FromMenu(Of BI02Form)("BtnBI02")
             AnswerMenuInput(form, "摘要にする")
