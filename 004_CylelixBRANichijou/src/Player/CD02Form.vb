@@ -643,6 +643,7 @@ Partial Public Class CD02Form
 
             xフォーム = New FF01Form()
             xフォーム.ShowDialog()
+            xフォーム.Dispose()
             x終了区分 = BRASession.GetAttribute("NCJ.IF_FF01_CloseKbn").ToString()
 
             ' Close kbn "4" prints and "3" previews. Any other value skips output but still clears
@@ -832,6 +833,7 @@ Partial Public Class CD02Form
 
             Dim xフォーム As New CD01Form(Me.MdiParent)
             xフォーム.ShowDialog()
+            xフォーム.Dispose()
 
             ' ダイアログボックスから補助科目の表示・非表示指定を取得する 
             補助科目Visible = DirectCast(BRASession.GetAttribute("NCJ.IF_HjkmkStrk"), Boolean)
