@@ -199,6 +199,7 @@ Public Class CB02Form
 
             frmFF01 = New FF01Form
             frmFF01.ShowDialog()
+            frmFF01.Dispose()
 
             ' FF01 leaves its result in the session: "4" prints, "3" previews, and any other value
             ' only clears the session keys below.
@@ -423,6 +424,7 @@ Public Class CB02Form
             'ストーク期間入力ダイアログを表示する
             Dim form = New CB01Form
             form.ShowDialog()
+            form.Dispose()
 
             hjkmkStrk = DirectCast(BRASession.GetAttribute("NCJ.IF_HjkmkStrk"), Boolean)
             stkkk = DirectCast(BRASession.GetAttribute("NCJ.IF_StkTerm"), String)
