@@ -829,6 +829,7 @@ Public Class IB01AForm
         Catch
             Throw
         Finally
+            passwordForm.Dispose()
             _logger.WriteInfoLog(sMethodName, "METHOD_END", Nothing, Nothing)
         End Try
 
