@@ -231,6 +231,22 @@ Public Class OpenScreensTests
         Assert.True(File.Exists(Path.Combine(_dir, "USER", "DATA", yamada.File_mei)))
         Assert.Equal("山田太郎", DirectCast(BRASession.GetAttribute("NCJ.IF_KhnjhTbl"), T000_khnjh).Jgynusi_mei)
     End Sub
+
+    <Fact>
+    Public Sub ARestoredBackupKeepsTheLastUpdateStoredInIt()
+        CreateDataFile("山田太郎", "2020")
+        Dim backupDir As String = Backup()
+        'バックアップの最終更新日（今日）とファイルの更新日時は違う
+        For Each f As String In Directory.GetFiles(backupDir)
+            File.SetLastWriteTime(f, #1/1/2019#)
+        Next
+        _onForm = Sub(f)
+                      If TypeOf f Is IB01HForm Then Click(f, "BtnEnter")
+                  End Sub
+        Restore(backupDir)
+        _onForm = Nothing
+        Assert.Equal(Date.Today, New SdfFileCommonFLayer().SearchT500IdxAll("TEST").Single().Update_date.Value.Date)
+    End Sub
     <Fact>
     Public Sub AFolderIsMadeInTheMasterDataFolder()
         Using ib04 As New IB04Form()
