@@ -208,6 +208,25 @@ Public Class OpenScreensTests
     End Sub
 
     <Fact>
+    Public Sub ARemarkWithACommaStaysInItsOwnCsvColumn()
+        CreateDataFile("山田太郎", "2020")
+        Using menu As New HA01Form(), ib01f As New IB01FForm(menu)
+            Drive(Sub() ib01f.Show())
+            Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(ib01f, "TblIB01FList").Rows(0).Cells("TbcBkMei").Value = "本店,営業部"
+            _onForm = Sub(f)
+                          Dim controls As List(Of Control) = AllControls(f)
+                          controls.OfType(Of ComboBox).First(Function(c) c.Text = "減価償却印刷一覧.csv").Text = Path.Combine(_dir, "list.csv")
+                          controls.OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = "Save").PerformClick()
+                      End Sub
+            _answers.Enqueue(DialogResult.No)
+            Click(ib01f, "BtnEnter")
+            _onForm = Nothing
+        End Using
+        Dim csv As String() = File.ReadAllLines(Path.Combine(_dir, "list.csv"), System.Text.Encoding.GetEncoding("Shift_JIS"))
+        Assert.Contains(",""本店,営業部"",", csv(1))
+    End Sub
+
+    <Fact>
     Public Sub ABackupIsRestoredAsANewFile()
         CreateDataFile("山田太郎", "2020")
         Dim yamada As T500_idx = OpenIdx()
