@@ -96,6 +96,22 @@ Public Class OpenScreensTests
     End Sub
 
     <Fact>
+    Public Sub NextPressedAgainOpensTheFileAfterTheOneJustOpened()
+        CreateDataFile("山田太郎", "2020")
+        CreateDataFile("鈴木花子", "2020")
+        CreateDataFile("佐藤一郎", "2020")
+        Dim opened As New List(Of String)
+        For Each turn As Integer In {1, 2, 3}
+            Using ib01b As New IB01BForm()
+                Drive(Sub() ib01b.Show())
+                Click(ib01b, If(turn = 1, "BtnEnter", "BtnNext"))
+            End Using
+            opened.Add(DirectCast(BRASession.GetAttribute("NCJ.IF_KhnjhTbl"), T000_khnjh).Jgynusi_mei)
+        Next
+        Assert.Equal({"佐藤一郎", "山田太郎", "鈴木花子"}, opened.OrderBy(Function(n) n).ToArray())
+    End Sub
+
+    <Fact>
     Public Sub AFileWithAPasswordAsksForItRefusesAWrongOneAndItIsRemovedAfterAskingAgain()
         CreateDataFile("山田太郎", "2020")
         Dim yamada As T500_idx = OpenIdx()
