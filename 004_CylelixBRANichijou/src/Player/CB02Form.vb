@@ -1690,6 +1690,11 @@ Public Class CB02Form
             End If
 
 
+            Dim dpiX As Single
+            Using g As Graphics = Me.CreateGraphics()
+                dpiX = g.DpiX
+            End Using
+
             '行数の設定及び制御を行う
             If "2".Equals(gamenIniFlg) Then
                 tblTaisyakuList.Focus()
@@ -1697,14 +1702,14 @@ Public Class CB02Form
                     ' The point size is scaled by 96 / DpiX. Example: at 144 DPI, 11.25 becomes
                     ' 7.5.
                     namedCellStyle.Font = New Font(namedCellStyle.Font.FontFamily,
-                        CSng((fontSize * 96) / Me.CreateGraphics().DpiX), _
+                        CSng((fontSize * 96) / dpiX), _
                         FontStyle.Regular)
                 Next
             Else
                 tblSonekiList.Focus()
                 For Each namedCellStyle As GrapeCity.Win.MultiRow.CellStyle In tblSonekiList.NamedCellStyles.Values
                     namedCellStyle.Font = New Font(namedCellStyle.Font.FontFamily,
-                            CSng((fontSize * 96) / Me.CreateGraphics().DpiX), _
+                            CSng((fontSize * 96) / dpiX), _
                             FontStyle.Regular)
 
                 Next
@@ -1713,16 +1718,16 @@ Public Class CB02Form
 
             '期間フォントのセットを行う
             TxtStkk.Font = New Font(TxtStkk.Font.FontFamily,
-                    CSng((9.75 * 96) / Me.CreateGraphics().DpiX), _
+                    CSng((9.75 * 96) / dpiX), _
                     TxtStkk.Font.Style)
 
             '補助科目表示フォントのセットを行う
             CmbHjkmkHyoji.Font = New Font(CmbHjkmkHyoji.Font.FontFamily,
-                    CSng((9.75 * 96) / Me.CreateGraphics().DpiX), _
+                    CSng((9.75 * 96) / dpiX), _
                     CmbHjkmkHyoji.Font.Style)
 
             TabCtrlSekiTsKmk.Font = New Font(TabCtrlSekiTsKmk.Font.FontFamily,
-                (9 * 96) / Me.CreateGraphics().DpiX, _
+                (9 * 96) / dpiX, _
                 TabCtrlSekiTsKmk.Font.Style)
 
         Catch ex As Exception
