@@ -344,8 +344,10 @@ Public Class FG01Form
             ' Size is 1080 / DPI points, which is always 15 pixels high (points × DPI / 72). At 96
             ' DPI that is 11.25 pt and at 120 DPI it is 9 pt. The header font below uses the same
             ' rule.
-            Me.TblTkyList.DefaultCellStyle.Font = New Font("MS UI Gothic", CSng(1080.0 / (Me.CreateGraphics.DpiX)), FontStyle.Regular)
-            Me.TblTkyList.ColumnHeadersDefaultHeaderCellStyle.Font = New Font("MS UI Gothic", CSng(1080.0 / (Me.CreateGraphics.DpiX)), FontStyle.Regular)
+            Using g As Graphics = Me.CreateGraphics
+                Me.TblTkyList.DefaultCellStyle.Font = New Font("MS UI Gothic", CSng(1080.0 / (g.DpiX)), FontStyle.Regular)
+                Me.TblTkyList.ColumnHeadersDefaultHeaderCellStyle.Font = New Font("MS UI Gothic", CSng(1080.0 / (g.DpiX)), FontStyle.Regular)
+            End Using
 
 
         Catch ex As BRASystemException
