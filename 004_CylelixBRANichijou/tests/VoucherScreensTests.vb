@@ -1,4 +1,5 @@
 Imports System.IO
+Imports System.Reflection
 Imports System.Windows.Forms
 Imports Cylelix.BRA.Common.Common
 Imports Cylelix.BRA.Common.Player.UserContorl
@@ -44,6 +45,22 @@ Public Class VoucherScreensTests
             Assert.Equal(CStr(firstNo + 2), Ctl(Of Label)(form, "LblDenpyuNo").Text)
             Assert.Equal(firstNo + 2, New NichijouCommonFLayer().GetKhnjh("BA01").Dnpysiban_no)
             Assert.Empty(_shown)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CompoundRowsOfferTheAccountAndTaxListsAfterARowMenuOperationFailed()
+        Using form As BA01Form = OpenFuriden()
+            '行が選ばれていないときの行クリアはエラーになる
+            Grid(form).Rows(0).Selected = False
+            Drive(Sub() form.GetType().GetMethod("RowEdit_EditRow", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(form, {"行クリア"}))
+            Assert.NotEmpty(_shown)
+            Grid(form).Rows(0).Selected = True
+
+            Click(form, "BtnTanitsuFukugo")
+            Dim added As Row = Grid(form).Rows(1)
+            Assert.NotEmpty(CType(added.Cells("CmcKarikataCode"), ComboBoxCell).Items)
+            Assert.NotEmpty(CType(added.Cells("CmcKashikatazeikubun"), ComboBoxCell).Items)
         End Using
     End Sub
 
