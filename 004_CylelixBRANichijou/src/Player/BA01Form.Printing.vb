@@ -88,6 +88,7 @@ Partial Public Class BA01Form
             BRASession.SetAttribute("NCJ.IF_ReportPages", Nothing)
             Dim ff01Dialog As New FF01Form
             ff01Dialog.ShowDialog()
+            ff01Dialog.Dispose()
 
             ' "4" prints and "3" previews. Any other value skips the report but still clears the
             ' session attributes below.
