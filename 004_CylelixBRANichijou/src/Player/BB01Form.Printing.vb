@@ -105,6 +105,7 @@ Partial Public Class BB01Form
 
                 Dim ff01Form As New FF01Form
                 ff01Form.ShowDialog()
+                ff01Form.Dispose()
 
                 'V2.0.2 add:ローディング画面を表示する為Flush
                 Application.DoEvents()
