@@ -72,6 +72,7 @@ Namespace Player
                 End If
                 Dim frm As New FF01Form
                 frm.ShowDialog()
+                frm.Dispose()
 
                 ' ToString throws if the dialog left no close code. The Catch below reports it.
                 Dim closeKbn As String = BRASession.GetAttribute("NCJ.IF_FF01_CloseKbn").ToString()
