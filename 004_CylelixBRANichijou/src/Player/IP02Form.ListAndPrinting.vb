@@ -105,6 +105,7 @@ Namespace Player
                 BRASession.SetAttribute("NCJ.IF_ReportPages", Nothing)
                 Dim ff01Form As New FF01Form
                 ff01Form.ShowDialog()
+                ff01Form.Dispose()
 
                 Dim closeKbn As String = CStr(BRASession.GetAttribute("NCJ.IF_FF01_CloseKbn"))
                 If closeKbn = "4" OrElse closeKbn = "3" Then
