@@ -15,6 +15,9 @@ Partial Public Class IK01Form
     '-------20181228 自動仕訳設定 変更予告機能 ADD START -------
     '-------20181228 自動仕訳設定 変更予告機能 ADD END -------
 
+    ''' <summary>編集コントロールの右クリックメニュー（空）</summary>
+    Private ReadOnly _emptyContextMenu As New ContextMenuStrip()
+
 #End Region
 
 #Region "メソッド"
@@ -120,10 +123,10 @@ Partial Public Class IK01Form
             If textBoxEditControl IsNot Nothing Then
                 ' Puts an empty menu on the editing control in place of its default right-click
                 ' menu.
-                textBoxEditControl.ContextMenuStrip = New ContextMenuStrip()
+                textBoxEditControl.ContextMenuStrip = _emptyContextMenu
             End If
             If comboBoxEditControl IsNot Nothing Then
-                comboBoxEditControl.ContextMenuStrip = New ContextMenuStrip()
+                comboBoxEditControl.ContextMenuStrip = _emptyContextMenu
             End If
 
             If TypeOf e.Control Is TextBoxEditingControl Then
