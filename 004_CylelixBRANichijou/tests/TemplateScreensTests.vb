@@ -138,6 +138,27 @@ Public Class TemplateScreensTests
     End Sub
 
     <Fact>
+    Public Sub MenuTemplateDetailsAddedUnderANameGetTheirOwnNumbers()
+        Dim standard As Integer = ReadMnnyryk().Count
+        Using form As IM01Form = FromMenu(Of IM01Form)("BtnIM01")
+            Dim grid As GcMultiRow = Ctl(Of GcMultiRow)(form, "TblNyrykJrList")
+            FillMenuTemplate(grid, "経費", "通信費", "", "704", "100")
+            Click(form, "BtnEnter")
+            '内容のない行に内容を入れ、同じ名称の下にもう一つ内容を足す
+            Dim index As Integer = grid.Rows.First(Function(r) CStr(r.Cells("CmcTrhkNyMei").Value) = "通信費").Index
+            grid.CurrentCellPosition = New CellPosition(index, "CmcTrhkDtlMei")
+            grid.Rows(index).Cells("CmcTrhkDtlMei").Value = "携帯電話代"
+            CType(grid.Rows(index).Tag, MultiRowTagInfoMnnyryk).IsChanged = True
+            FillMenuTemplate(grid, "経費", "通信費", "固定電話代", "704", "100")
+            Click(form, "BtnEnter")
+        End Using
+        Assert.DoesNotContain(BRAMessageCatalog.GetMessage("ZZM499E"), _shown)
+        Dim saved As List(Of T005_mnnyryk) = FromFile(Function() ReadMnnyryk())
+        Assert.Equal(standard + 2, saved.Count)
+        Assert.Contains("固定電話代", saved.Select(Function(m) m.Trhk_dtl_mei))
+    End Sub
+
+    <Fact>
     Public Sub ApportionmentRatioIsSetAndItsEntryTakenIntoTheVoucher()
         Dim candidates As Integer = -1
         AddVouchers({#6/5/2020#, "電気代", "706", 10000D})
