@@ -110,6 +110,24 @@ Public Class TemplateScreensTests
     End Sub
 
     <Fact>
+    Public Sub DebitCodePastedOverOneWithASubAccountDropsTheSubAccount()
+        AddSubAccount("102", "001", "みずほ銀行")
+        Dim subAccount As String
+        Using form As IK01Form = FromMenu(Of IK01Form)("BtnIK01")
+            Dim grid As GcMultiRow = Ctl(Of GcMultiRow)(form, "TblSwkjrList")
+            Dim index As Integer = grid.RowCount - 1
+            FillTemplate(grid, index, "ふりこみ", "102", "100", "補助科目あり")
+            grid.Rows(index).Cells("TbcKrktHjKmkCd").Value = "001"
+            grid.CurrentCellPosition = New CellPosition(index, "CmcKrktKmkCd")
+            grid.BeginEdit(False)
+            Drive(Sub() grid.EditingControl.Text = "100")
+            subAccount = CStr(grid.Rows(index).Cells("TbcKrktHjKmkCd").Value)
+        End Using
+        Assert.DoesNotContain(BRAMessageCatalog.GetMessage("ZZM499E"), _shown)
+        Assert.Equal("", subAccount)
+    End Sub
+
+    <Fact>
     Public Sub MenuTemplatesAreEditedAndResetToTheStandardSet()
         Dim standard As String = ReadMnnyryk()(0).Trhk_dtl_mei
         Using form As IM01Form = FromMenu(Of IM01Form)("BtnIM01")
