@@ -11,6 +11,7 @@ Imports GrapeCity.Win.MultiRow
 Namespace Player
 
 Public Class IB01AForm
+    Private ReadOnly _emptyContextMenu As New ContextMenuStrip()
     '画面ID
     Private Const CON_PGID As String = "IB01A"
 
@@ -210,7 +211,7 @@ Public Class IB01AForm
         Dim textbox As GrapeCity.Win.MultiRow.TextBoxEditingControl = TryCast(e.Control, GrapeCity.Win.MultiRow.TextBoxEditingControl)
         If textbox IsNot Nothing Then
             '右クリックメニュー無効化
-            textbox.ContextMenuStrip = New ContextMenuStrip()
+            textbox.ContextMenuStrip = _emptyContextMenu
         End If
     End Sub
 
