@@ -7,6 +7,7 @@ Imports Cylelix.BRA.Nichijou.Common
 Namespace Player
 Partial Public Class BB01Form
     Inherits BRABusinessBaseForm
+    Private ReadOnly _emptyContextMenu As New ContextMenuStrip()
 
 #Region "メンバ変数"
 
@@ -41,7 +42,7 @@ Partial Public Class BB01Form
                          "TbcDenpdateYear", "TbcDenpdateMonth", "TbcDenpdateDay"
                         textBox.ContextMenuStrip = Nothing
                     Case Else
-                        textBox.ContextMenuStrip = New ContextMenuStrip
+                        textBox.ContextMenuStrip = _emptyContextMenu
                 End Select
             End If
 
@@ -53,7 +54,7 @@ Partial Public Class BB01Form
                     Case "CmcKrktKmkCd", "CmcKsktKmkCd"
                         comboBox.ContextMenuStrip = Nothing
                     Case Else
-                        comboBox.ContextMenuStrip = New ContextMenuStrip
+                        comboBox.ContextMenuStrip = _emptyContextMenu
                 End Select
             End If
 
