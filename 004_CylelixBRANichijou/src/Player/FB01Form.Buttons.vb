@@ -123,7 +123,7 @@ Partial Public Class FB01Form
                     LblKjKmkNameEnd.Text = multiSelectResults(0).Kmk_mei
                     TxtKjKmkHjCodeEnd.Text = ""
                     LblKjKmkHjNameEnd.Text = ""
-                    TxtKjKmkHjCodeEnd.Enabled = False
+                    TxtKjKmkHjCodeEnd.Enabled = True
                 Else
                     'カーソルが補助科目にあった場合
                     Dim k_kmk_mei As List(Of String) = (From m In _knjKmkTbl
