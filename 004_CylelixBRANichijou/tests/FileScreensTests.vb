@@ -187,6 +187,34 @@ Public Class FileScreensTests
     End Sub
 
     <Fact>
+    Public Sub ASecondReleaseInTheSameListReleasesTheTickedRow()
+        CreateDataFile("山田太郎", "2020")
+        Dim idx As T500_idx = DirectCast(BRASession.GetAttribute("NCJ.IF_IdxTbl"), T500_idx)
+        For Each owner As String In {"AAA", "BBB", "CCC"}
+            AddIndexRow(idx, "2020" & owner & ".sdf", True, owner)
+        Next
+
+        '一つ解除したあと、同じ一覧で次の行を解除する
+        Using ec01 As New EC01Form()
+            Drive(Sub() ec01.Show())
+            _onForm = Sub(f)
+                          Click(f, "BtnF10")
+                          Tick(f, "AAA")
+                          Click(f, "BtnSakujyo")
+                          Tick(f, "BBB")
+                          Click(f, "BtnSakujyo")
+                          Click(f, "BtnClose")
+                      End Sub
+            Click(ec01, "BtnTaishouList3")
+            _onForm = Nothing
+        End Using
+
+        Dim rows As List(Of T500_idx) = New SdfFileCommonFLayer().SearchT500IdxAll("TEST")
+        Assert.False(rows.Single(Function(i) i.File_mei = "2020BBB.sdf").Ht_flg)
+        Assert.True(rows.Single(Function(i) i.File_mei = "2020CCC.sdf").Ht_flg)
+    End Sub
+
+    <Fact>
     Public Sub AnIndexRowAndItsDataFileAreDeleted()
         CreateDataFile("山田太郎", "2020")
         Dim idx As T500_idx = DirectCast(BRASession.GetAttribute("NCJ.IF_IdxTbl"), T500_idx)
