@@ -187,6 +187,33 @@ Public Class FileScreensTests
     End Sub
 
     <Fact>
+    Public Sub AfterF3FindsNothingTheListIsEmptyAndDeletingGivesNoSystemError()
+        CreateDataFile("山田太郎", "2020")
+        Dim idx As T500_idx = DirectCast(BRASession.GetAttribute("NCJ.IF_IdxTbl"), T500_idx)
+        AddIndexRow(idx, "2020GONE.sdf", False)
+
+        '一覧を開いたあとで実体が戻り、F3 の再検索では何も出ない
+        Dim rowsAfterF3 As Integer = -1
+        Using ec01 As New EC01Form()
+            Drive(Sub() ec01.Show())
+            _onForm = Sub(f)
+                          File.Copy(Path.Combine(_dir, "USER", "DATA", idx.File_mei), Path.Combine(_dir, "USER", "DATA", "2020GONE.sdf"))
+                          Click(f, "BtnF3")
+                          rowsAfterF3 = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "TaiSyuDataList").RowCount
+                          Click(f, "BtnF9")
+                          Click(f, "BtnSakujyo")
+                          Click(f, "BtnClose")
+                      End Sub
+            Click(ec01, "BtnTaishouList2")
+            _onForm = Nothing
+        End Using
+
+        Assert.Equal(0, rowsAfterF3)
+        Assert.DoesNotContain(BRAMessageCatalog.GetMessage("ZZM499E"), _shown)
+        Assert.Contains(New SdfFileCommonFLayer().SearchT500IdxAll("TEST"), Function(i) i.File_mei = "2020GONE.sdf")
+    End Sub
+
+    <Fact>
     Public Sub ASecondReleaseInTheSameListReleasesTheTickedRow()
         CreateDataFile("山田太郎", "2020")
         Dim idx As T500_idx = DirectCast(BRASession.GetAttribute("NCJ.IF_IdxTbl"), T500_idx)
