@@ -80,8 +80,7 @@ Partial Public Class BG01Form
             _titleKmk = _titleKmkList((index + 1) Mod _titleKmkList.Count)
             ' The item is advanced by IndexOf + 1. If the current item is not in the list, IndexOf
             ' gives -1 and the first entry is chosen. On the last entry the index wraps to the
-            ' first entry. The session copy is kept in step
-            ' with the field.
+            ' first entry. The session copy is kept in step with the field.
             BRASession.SetAttribute("NCJ.IF_TitleKmk", _titleKmk)
             '初期表示フラグ無効
             BRASession.SetAttribute("NCJ.IF_ShokiHyoji", False)
