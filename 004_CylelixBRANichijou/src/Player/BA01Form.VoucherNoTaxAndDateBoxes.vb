@@ -20,11 +20,11 @@ Partial Public Class BA01Form
     ''' </summary>
     ''' <remarks></remarks>
     Private Sub SetDnpyNo()
-        Dim strBackName As String = System.Reflection.MethodBase.GetCurrentMethod.Name
+        Dim strMethodName As String = System.Reflection.MethodBase.GetCurrentMethod.Name
         Dim checkDate As String
         Dim yyyymmdd As Date = New Date
         Try
-            _logger.WriteInfoLog(strBackName, "METHOD_START")
+            _logger.WriteInfoLog(strMethodName, "METHOD_START")
 
             Dim vYear As String
             Dim vMonth As String
@@ -99,12 +99,12 @@ Partial Public Class BA01Form
         Catch
             Throw
         Finally
-            _logger.WriteInfoLog(strBackName, "METHOD_END")
+            _logger.WriteInfoLog(strMethodName, "METHOD_END")
         End Try
     End Sub
 
     Private Sub SetKrktZeiKbn(rowIndex As Integer)
-        Dim strBackName As String = System.Reflection.MethodBase.GetCurrentMethod.Name
+        Dim strMethodName As String = System.Reflection.MethodBase.GetCurrentMethod.Name
         Dim vYear As String
         Dim TmpKrktKmkCode As String
         Dim TmpHjKmkCode As String
@@ -119,7 +119,7 @@ Partial Public Class BA01Form
 
         Dim kmkDialogForm As KeyWordKmkDialogForm = New KeyWordKmkDialogForm()
         Try
-            _logger.WriteInfoLog(strBackName, "METHOD_START")
+            _logger.WriteInfoLog(strMethodName, "METHOD_START")
 
             Dim tmpkmkTblList = DirectCast(BRASession.GetAttribute("NCJ.IF_KnjkmkTbl"), List(Of T002_knjkmk))
 
@@ -217,12 +217,12 @@ Partial Public Class BA01Form
         Catch
             Throw
         Finally
-            _logger.WriteInfoLog(strBackName, "METHOD_END")
+            _logger.WriteInfoLog(strMethodName, "METHOD_END")
         End Try
     End Sub
 
     Private Sub SetKsktZeiKbn(rowIndex As Integer)
-        Dim strBackName As String = System.Reflection.MethodBase.GetCurrentMethod.Name
+        Dim strMethodName As String = System.Reflection.MethodBase.GetCurrentMethod.Name
         Dim vYear As String
         Dim TmpKsktKmkCode As String
         Dim TmpHjKmkCode As String
@@ -237,7 +237,7 @@ Partial Public Class BA01Form
 
         Dim kmkDialogForm As KeyWordKmkDialogForm = New KeyWordKmkDialogForm()
         Try
-            _logger.WriteInfoLog(strBackName, "METHOD_START")
+            _logger.WriteInfoLog(strMethodName, "METHOD_START")
 
             Dim tmpkmkTblList = DirectCast(BRASession.GetAttribute("NCJ.IF_KnjkmkTbl"), List(Of T002_knjkmk))
 
@@ -333,25 +333,25 @@ Partial Public Class BA01Form
         Catch
             Throw
         Finally
-            _logger.WriteInfoLog(strBackName, "METHOD_END")
+            _logger.WriteInfoLog(strMethodName, "METHOD_END")
         End Try
     End Sub
 
     Private Sub TxtDateSelectAll(ByVal sender As System.Object, ByVal e As System.EventArgs) _
         Handles TxtDay.Click, TxtDay.GotFocus, TxtMonth.Click, TxtMonth.GotFocus, TxtYear.Click, TxtYear.GotFocus
-        Dim strBackName As String = System.Reflection.MethodBase.GetCurrentMethod.Name
+        Dim strMethodName As String = System.Reflection.MethodBase.GetCurrentMethod.Name
         Try
-            _logger.WriteInfoLog(strBackName, "METHOD_START")
+            _logger.WriteInfoLog(strMethodName, "METHOD_START")
             ' Selects the whole text of the active box, so the next keystroke replaces the value
             ' instead of adding to it.
             If TypeOf Me.ActiveControl Is System.Windows.Forms.TextBox Then
                 TryCast(Me.ActiveControl, System.Windows.Forms.TextBox).SelectAll()
             End If
         Catch ex As Exception
-            _logger.WriteErrorLog(strBackName, ex, "ZZM499E")
+            _logger.WriteErrorLog(strMethodName, ex, "ZZM499E")
             BRAExceptionHandler.Execute(Me, ex)
         Finally
-            _logger.WriteInfoLog(strBackName, "METHOD_END")
+            _logger.WriteInfoLog(strMethodName, "METHOD_END")
         End Try
 
     End Sub
@@ -363,9 +363,9 @@ Partial Public Class BA01Form
     ''' 年入力時、全角両数値に自動変換
     ''' </remarks>
     Private Sub TxtYear_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TxtYear.TextChanged
-        Dim strBackName As String = System.Reflection.MethodBase.GetCurrentMethod.Name
+        Dim strMethodName As String = System.Reflection.MethodBase.GetCurrentMethod.Name
         Try
-            _logger.WriteInfoLog(strBackName, "METHOD_START")
+            _logger.WriteInfoLog(strMethodName, "METHOD_START")
             ' Assigning a different string to Text raises TextChanged again. The handler settles
             ' once the conversion returns its input unchanged.
             TxtYear.Text = DateTimeCommon.CovertYear(TxtYear.Text.ToString)
@@ -383,10 +383,10 @@ Partial Public Class BA01Form
                 BRASession.SetAttribute("NCJ.IF_Ba01Gamen_KoshinFlg", True)
             End If
         Catch ex As Exception
-            _logger.WriteErrorLog(strBackName, ex, "ZZM499E")
+            _logger.WriteErrorLog(strMethodName, ex, "ZZM499E")
             BRAExceptionHandler.Execute(Me, ex)
         Finally
-            _logger.WriteInfoLog(strBackName, "METHOD_END")
+            _logger.WriteInfoLog(strMethodName, "METHOD_END")
         End Try
     End Sub
 
@@ -397,9 +397,9 @@ Partial Public Class BA01Form
     ''' 画面表示を更新します。
     ''' </remarks>
     Private Sub TxtYear_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TxtYear.Leave
-        Dim strBackName As String = System.Reflection.MethodBase.GetCurrentMethod.Name
+        Dim strMethodName As String = System.Reflection.MethodBase.GetCurrentMethod.Name
         Try
-            _logger.WriteInfoLog(strBackName, "METHOD_START")
+            _logger.WriteInfoLog(strMethodName, "METHOD_START")
 
             If Not IsNumeric(TxtYear.Text) Then
                 ' Clearing the text fires TextChanged, which can mark the screen changed.
@@ -412,10 +412,10 @@ Partial Public Class BA01Form
             SetDnpyNo()
 
         Catch ex As Exception
-            _logger.WriteErrorLog(strBackName, ex, "ZZM499E")
+            _logger.WriteErrorLog(strMethodName, ex, "ZZM499E")
             BRAExceptionHandler.Execute(Me, ex)
         Finally
-            _logger.WriteInfoLog(strBackName, "METHOD_END")
+            _logger.WriteInfoLog(strMethodName, "METHOD_END")
         End Try
     End Sub
 
@@ -441,9 +441,9 @@ Partial Public Class BA01Form
     ''' 月入力時、TxtDayにフォーカスを移します。
     ''' </remarks>
     Private Sub TxtMonth_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TxtMonth.TextChanged
-        Dim strBackName As String = System.Reflection.MethodBase.GetCurrentMethod.Name
+        Dim strMethodName As String = System.Reflection.MethodBase.GetCurrentMethod.Name
         Try
-            _logger.WriteInfoLog(strBackName, "METHOD_START")
+            _logger.WriteInfoLog(strMethodName, "METHOD_START")
 
             ' Non-numeric text is cleared. Clearing fires this handler again with an empty string,
             ' which passes the check.
@@ -465,10 +465,10 @@ Partial Public Class BA01Form
             End If
 
         Catch ex As Exception
-            _logger.WriteErrorLog(strBackName, ex, "ZZM499E")
+            _logger.WriteErrorLog(strMethodName, ex, "ZZM499E")
             BRAExceptionHandler.Execute(Me, ex)
         Finally
-            _logger.WriteInfoLog(strBackName, "METHOD_END")
+            _logger.WriteInfoLog(strMethodName, "METHOD_END")
         End Try
     End Sub
 
@@ -479,18 +479,18 @@ Partial Public Class BA01Form
     ''' 画面表示を更新します。
     ''' </remarks>
     Private Sub TxtMonth_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TxtMonth.Leave
-        Dim strBackName As String = System.Reflection.MethodBase.GetCurrentMethod.Name
+        Dim strMethodName As String = System.Reflection.MethodBase.GetCurrentMethod.Name
         Try
-            _logger.WriteInfoLog(strBackName, "METHOD_START")
+            _logger.WriteInfoLog(strMethodName, "METHOD_START")
             ' The month is converted before SetDnpyNo reads it, so the voucher number uses the
             ' converted value.
             TxtMonth.Text = DateTimeCommon.CovertMonth(TxtMonth.Text.ToString)
             SetDnpyNo()
         Catch ex As Exception
-            _logger.WriteErrorLog(strBackName, ex, "ZZM499E")
+            _logger.WriteErrorLog(strMethodName, ex, "ZZM499E")
             BRAExceptionHandler.Execute(Me, ex)
         Finally
-            _logger.WriteInfoLog(strBackName, "METHOD_END")
+            _logger.WriteInfoLog(strMethodName, "METHOD_END")
         End Try
     End Sub
 
@@ -516,9 +516,9 @@ Partial Public Class BA01Form
     ''' 日入力時、次のコントロールにフォーカスを移します。
     ''' </remarks>
     Private Sub TxtDay_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TxtDay.TextChanged
-        Dim strBackName As String = System.Reflection.MethodBase.GetCurrentMethod.Name
+        Dim strMethodName As String = System.Reflection.MethodBase.GetCurrentMethod.Name
         Try
-            _logger.WriteInfoLog(strBackName, "METHOD_START")
+            _logger.WriteInfoLog(strMethodName, "METHOD_START")
 
             ' Non-numeric text is cleared. Clearing fires this handler again with an empty string.
             If Not TextBoxCommon.IsNumeric(TxtDay.Text) Then
@@ -539,10 +539,10 @@ Partial Public Class BA01Form
             End If
 
         Catch ex As Exception
-            _logger.WriteErrorLog(strBackName, ex, "ZZM499E")
+            _logger.WriteErrorLog(strMethodName, ex, "ZZM499E")
             BRAExceptionHandler.Execute(Me, ex)
         Finally
-            _logger.WriteInfoLog(strBackName, "METHOD_END")
+            _logger.WriteInfoLog(strMethodName, "METHOD_END")
         End Try
     End Sub
 
@@ -553,19 +553,19 @@ Partial Public Class BA01Form
     ''' 画面表示を更新します。
     ''' </remarks>
     Private Sub TxtDay_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TxtDay.Leave
-        Dim strBackName As String = System.Reflection.MethodBase.GetCurrentMethod.Name
+        Dim strMethodName As String = System.Reflection.MethodBase.GetCurrentMethod.Name
         Try
-            _logger.WriteInfoLog(strBackName, "METHOD_START")
+            _logger.WriteInfoLog(strMethodName, "METHOD_START")
 
             ' The day is converted before SetDnpyNo reads it. If the text changes here,
             ' TextChanged fires and can mark the screen changed.
             TxtDay.Text = DateTimeCommon.CovertDay(TxtDay.Text.ToString)
             SetDnpyNo()
         Catch ex As Exception
-            _logger.WriteErrorLog(strBackName, ex, "ZZM499E")
+            _logger.WriteErrorLog(strMethodName, ex, "ZZM499E")
             BRAExceptionHandler.Execute(Me, ex)
         Finally
-            _logger.WriteInfoLog(strBackName, "METHOD_END")
+            _logger.WriteInfoLog(strMethodName, "METHOD_END")
         End Try
     End Sub
 
