@@ -161,7 +161,7 @@ Public Class OpenScreensTests
         CreateDataFile("山田太郎", "2020")
         Using menu As New HA01Form()
             Drive(Sub() menu.Show())
-            'IB01A・IJ01 と同じく ShowDialog で表示し破棄しない IJ02 が、違うパスワードのメッセージボックスを所有したまま閉じる
+            'ShowDialog で表示し破棄しない IJ02 が、違うパスワードのメッセージボックスを所有したまま閉じる
             Dim laidOutElsewhere As Boolean = False
             _onForm = Sub(f)
                           If TypeOf f Is IJ02Form Then
