@@ -209,14 +209,7 @@ Public Class OpenScreensTests
 
             '一覧を CSV に保存する
             _shown.Clear()
-            _onForm = Sub(f)
-                          Dim controls As List(Of Control) = AllControls(f)
-                          controls.OfType(Of ComboBox).First(Function(c) c.Text = "減価償却印刷一覧.csv").Text = Path.Combine(_dir, "list.csv")
-                          controls.OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = "Save").PerformClick()
-                      End Sub
-            _answers.Enqueue(DialogResult.No)
-            Click(ib01f, "BtnEnter")
-            _onForm = Nothing
+            SaveListAsCsv(ib01f)
         End Using
         Dim csv As String() = File.ReadAllLines(Path.Combine(_dir, "list.csv"), System.Text.Encoding.GetEncoding("Shift_JIS"))
         Assert.Equal(2, csv.Length)
@@ -229,14 +222,7 @@ Public Class OpenScreensTests
         Using menu As New HA01Form(), ib01f As New IB01FForm(menu)
             Drive(Sub() ib01f.Show())
             Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(ib01f, "TblIB01FList").Rows(0).Cells("TbcBkMei").Value = "本店,営業部"
-            _onForm = Sub(f)
-                          Dim controls As List(Of Control) = AllControls(f)
-                          controls.OfType(Of ComboBox).First(Function(c) c.Text = "減価償却印刷一覧.csv").Text = Path.Combine(_dir, "list.csv")
-                          controls.OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = "Save").PerformClick()
-                      End Sub
-            _answers.Enqueue(DialogResult.No)
-            Click(ib01f, "BtnEnter")
-            _onForm = Nothing
+            SaveListAsCsv(ib01f)
         End Using
         Dim csv As String() = File.ReadAllLines(Path.Combine(_dir, "list.csv"), System.Text.Encoding.GetEncoding("Shift_JIS"))
         Assert.Contains(",""本店,営業部"",", csv(1))
@@ -510,6 +496,18 @@ Public Class OpenScreensTests
     Private Shared Function OpenIdx() As T500_idx
         Return DirectCast(BRASession.GetAttribute("NCJ.IF_IdxTbl"), T500_idx)
     End Function
+
+    ''' <summary>IB01F の一覧を Enter で list.csv に保存する（保存ダイアログの後の問いには「いいえ」）</summary>
+    Private Sub SaveListAsCsv(ib01f As IB01FForm)
+        _onForm = Sub(f)
+                      Dim controls As List(Of Control) = AllControls(f)
+                      controls.OfType(Of ComboBox).First(Function(c) c.Text = "減価償却印刷一覧.csv").Text = Path.Combine(_dir, "list.csv")
+                      controls.OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = "Save").PerformClick()
+                  End Sub
+        _answers.Enqueue(DialogResult.No)
+        Click(ib01f, "BtnEnter")
+        _onForm = Nothing
+    End Sub
 
     ''' <summary>DA01 で開いているデータをバックアップフォルダにバックアップする</summary>
     Private Function Backup() As String

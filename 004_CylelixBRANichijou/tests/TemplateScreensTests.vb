@@ -191,22 +191,7 @@ Public Class TemplateScreensTests
             Click(form, "BtnF1")
             Assert.Contains("接待交際費", ReportText())
 
-            _onForm = Sub(f)
-                          If TypeOf f Is BA01Form Then
-                              Press(f, "BtnKajianbun")
-                              Press(f, "BtnEnter")
-                              f.Close()
-                          ElseIf TypeOf f Is IN02Form Then
-                              Dim list As GcMultiRow = Ctl(Of GcMultiRow)(f, "TblKjAnbnSwkKktiList")
-                              candidates = list.RowCount
-                              For Each r As Row In list.Rows
-                                  r.Selected = True
-                              Next
-                              Press(f, "BtnEnter")
-                              If f.Visible Then Press(f, "BtnEsc")
-                          End If
-                      End Sub
-            Click(form, "BtnSwkSksi")
+            candidates = TakeApportionmentIntoVoucher(form)
         End Using
         Assert.Equal(1, candidates)
         Dim entry As T001_swk = ReadSwk().Single(Function(s) s.Kskt_kmk_cd = "706")
@@ -225,23 +210,8 @@ Public Class TemplateScreensTests
         '分母が 0 の比率指定の設定（画面では入らない）
         Execute("INSERT INTO T008_kjbn (swk_kjbn_flg, kmk_cd, hj_kmk_cd, anbn_kbn, kjbn_bs__su, kjbn_bb_su, kjanbknr_no, sishksn_date) " &
                 "SELECT 0, '704', hj_kmk_cd, 2, 1, 0, kjanbknr_no + 1, sishksn_date FROM T008_kjbn")
-        _onForm = Sub(f)
-                      If TypeOf f Is BA01Form Then
-                          Press(f, "BtnKajianbun")
-                          Press(f, "BtnEnter")
-                          f.Close()
-                      ElseIf TypeOf f Is IN02Form Then
-                          Dim list As GcMultiRow = Ctl(Of GcMultiRow)(f, "TblKjAnbnSwkKktiList")
-                          candidates = list.RowCount
-                          For Each r As Row In list.Rows
-                              r.Selected = True
-                          Next
-                          Press(f, "BtnEnter")
-                          If f.Visible Then Press(f, "BtnEsc")
-                      End If
-                  End Sub
         Using form As IN01Form = FromMenu(Of IN01Form)("BtnIN01")
-            Click(form, "BtnSwkSksi")
+            candidates = TakeApportionmentIntoVoucher(form)
         End Using
         Assert.DoesNotContain(BRAMessageCatalog.GetMessage("ZZM499E"), _shown)
         Assert.Equal(1, candidates)
@@ -428,6 +398,28 @@ Public Class TemplateScreensTests
         Dim item As Object = CType(grid.Rows(index).Cells(cellName), ComboBoxCell).Items.Cast(Of Object)().
             FirstOrDefault(Function(i) kmkCd <> "" AndAlso CStr(i).Trim().StartsWith(kmkCd & " "))
         Return If(item Is Nothing, kmkCd, CStr(item))
+    End Function
+
+    ''' <summary>家事按分の仕訳作成：IN02 で候補を全部選び BA01 に取り込んで登録する。IN02 の候補数を返す</summary>
+    Private Function TakeApportionmentIntoVoucher(form As IN01Form) As Integer
+        Dim candidates As Integer = -1
+        _onForm = Sub(f)
+                      If TypeOf f Is BA01Form Then
+                          Press(f, "BtnKajianbun")
+                          Press(f, "BtnEnter")
+                          f.Close()
+                      ElseIf TypeOf f Is IN02Form Then
+                          Dim list As GcMultiRow = Ctl(Of GcMultiRow)(f, "TblKjAnbnSwkKktiList")
+                          candidates = list.RowCount
+                          For Each r As Row In list.Rows
+                              r.Selected = True
+                          Next
+                          Press(f, "BtnEnter")
+                          If f.Visible Then Press(f, "BtnEsc")
+                      End If
+                  End Sub
+        Click(form, "BtnSwkSksi")
+        Return candidates
     End Function
 
     ''' <summary>印刷した帳票ファイル（最後のもの）の内容</summary>
