@@ -260,7 +260,6 @@ Namespace Flayer
                 End If
 
                 If idxOpened Then
-                    idxOpened = False
                     CloseIndexSdf()
                 End If
 
@@ -348,7 +347,6 @@ Namespace Flayer
                 End If
 
                 If idxOpened Then
-                    idxOpened = False
                     CloseIndexSdf()
                 End If
 
@@ -429,7 +427,6 @@ Namespace Flayer
                 End If
 
                 If idxOpened Then
-                    idxOpened = False
                     CloseIndexSdf()
                 End If
 
