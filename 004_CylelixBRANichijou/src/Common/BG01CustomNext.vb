@@ -96,13 +96,13 @@ Public Class BG01CustomNext
             knriCodeValue = titleKmk.Kmk_cd
             khnjhTbl = DirectCast(BRASession.GetAttribute("NCJ.IF_KhnjhTbl"), T000_khnjh)
 
-            ' gamenHyjMode and nyryklockMode are read from the session only here. On any other row
-            ' they keep their default of 0.
+            ' gamenHyjMode and nyryklockMode are read from the session for every row, so the
+            ' mode checks below apply to ordinary rows as well as the last row.
+            ' Mode 画面表示? 
+            gamenHyjMode = DirectCast(BRASession.GetAttribute("NCJ.IF_GamenHyojiMode"), Int32)
+            ' Mode 入力ロック  
+            nyryklockMode = DirectCast(BRASession.GetAttribute("NCJ.IF_NyryklockMode"), Int32)
             If isLastRow Then
-                ' Mode 画面表示? 
-                gamenHyjMode = DirectCast(BRASession.GetAttribute("NCJ.IF_GamenHyojiMode"), Int32)
-                ' Mode 入力ロック  
-                nyryklockMode = DirectCast(BRASession.GetAttribute("NCJ.IF_NyryklockMode"), Int32)
                 ' The last-row handling applies only in screen mode 0 with a non-zero lock mode.
                 ' Otherwise the general rules below handle the key.
                 If gamenHyjMode = 0 AndAlso nyryklockMode <> 0 Then
