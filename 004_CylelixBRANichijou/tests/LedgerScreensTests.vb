@@ -144,6 +144,24 @@ Public Class LedgerScreensTests
     End Sub
 
     <Fact>
+    Public Sub EnterOnTheCreditAmountOfALedgerRowInCorrectionModeGoesToTheNextRowsDebitAmount()
+        CreateDataFileWithVouchers()
+        ' 決算仕訳の発生済み（金額の合計行なしで計上）のデータ
+        Execute("UPDATE T000_khnjh SET ksnswkhasezm_flg = 1")
+        Dim bg01 As BG01Form = OpenBG01("100")
+        bg01.CmbModeHenshu.SelectedIndex = 1
+        Drive(Sub() GetType(ComboBox).GetMethod("OnSelectionChangeCommitted", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(bg01.CmbModeHenshu, {EventArgs.Empty}))
+        Dim grid As GcMultiRow = bg01.TblSkjmtList
+        Dim row As Integer = Array.IndexOf(Column(bg01, "TbcTkyMei"), "売上")
+        grid.CurrentCellPosition = New CellPosition(row, "TbcKsktMoney")
+
+        Drive(Sub() Call New BG01CustomNext(Keys.Enter).Execute(grid))
+
+        Assert.Equal(row + 1, grid.CurrentCellPosition.RowIndex)
+        Assert.Equal("TbcKrktMoney", grid.CurrentCell.Name)
+    End Sub
+
+    <Fact>
     Public Sub SearchByAccountAndPeriodNarrowsTheLedger()
         CreateDataFileWithVouchers()
         Dim bg01 As BG01Form = OpenBG01("100")
