@@ -150,11 +150,10 @@ Partial Public Class BG01Form
                         ' Short codes are zero-padded, so "7" becomes "007". Longer codes are left
                         ' unchanged.
                         Code = Code.PadLeft(3, "0"c)
-                        ' The query uses only the account code, Kmj_kbn 0 and KNJO_KMK_KBN_SHOKI,
-                        ' not the typed code. Any non-empty code is accepted when such a row
-                        ' exists.
+                        ' The query matches the account code and the typed sub-account code, so
+                        ' only a sub-account of this account is accepted, with its own name.
                         Dim zwklmsts = (From knjk As Cylelix.BRA.Common.Common.T002_knjkmk In _knjkmkList
-                                       Where knjk.Kmk_cd = Kmk_cd AndAlso knjk.Kmj_kbn = 0 AndAlso knjk.Kjo_kmk_cd = KNJO_KMK_KBN_SHOKI
+                                       Where knjk.Kmk_cd = Kmk_cd AndAlso knjk.Hj_kmk_cd = Code AndAlso knjk.Kmj_kbn = 0 AndAlso knjk.Kjo_kmk_cd = KNJO_KMK_KBN_SHOKI
                                        Select knjk).ToList()
 
                         If zwklmsts.Count > 0 Then
