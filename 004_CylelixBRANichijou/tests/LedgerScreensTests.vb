@@ -162,6 +162,24 @@ Public Class LedgerScreensTests
     End Sub
 
     <Fact>
+    Public Sub LedgerEntryTakesOnlyASubAccountOfItsAccountWithItsOwnName()
+        CreateDataFileWithVouchers()
+        AddSubAccount("400", "001", "A店")
+        Dim bg01 As BG01Form = OpenBG01("100")
+        Dim newRow As Integer = bg01.TblSkjmtList.RowCount - 1
+        SetCell(bg01, newRow, "CmcKmkCd", "400")
+        SetCell(bg01, newRow, "TbcHjKmkCd", "9")
+        SetCell(bg01, newRow, "TbcTkyMei", "")
+        Assert.Equal("", bg01.TblSkjmtList.Rows(newRow).Cells("TbcHjKmkCd").Value)
+
+        SetCell(bg01, newRow, "TbcHjKmkCd", "1")
+        SetCell(bg01, newRow, "TbcTkyMei", "")
+
+        Assert.Equal({"001", "A店"}, {bg01.TblSkjmtList.Rows(newRow).Cells("TbcHjKmkCd").Value, bg01.TblSkjmtList.Rows(newRow).Cells("LbcHjKmkMei").Value})
+        Assert.Empty(_shown)
+    End Sub
+
+    <Fact>
     Public Sub SearchByAccountAndPeriodNarrowsTheLedger()
         CreateDataFileWithVouchers()
         Dim bg01 As BG01Form = OpenBG01("100")
