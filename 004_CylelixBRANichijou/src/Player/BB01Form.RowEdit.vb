@@ -367,6 +367,7 @@ Partial Public Class BB01Form
             _logger.WriteErrorLog(METHOD_NAME, ex, "ZZM499E", Nothing)
             BRAExceptionHandler.Execute(Me, ex)
         Finally
+            _isLoad = False
             _logger.WriteInfoLog(METHOD_NAME, "METHOD_END", Nothing, Nothing)
         End Try
 

@@ -1021,6 +1021,7 @@ Public Class IL01Form
             _logger.WriteErrorLog(methodName, ex, "ZZM499E")
             BRAExceptionHandler.Execute(Me, ex)
         Finally
+            _isLoad = False
             _logger.WriteInfoLog(methodName, "METHOD_END")
         End Try
     End Sub

@@ -279,6 +279,7 @@ Partial Public Class IM01Form
             _logger.WriteErrorLog(method, ex, "ZZM499E")
             BRAExceptionHandler.Execute(Me, ex)
         Finally
+            _isLoad = False
             _logger.WriteInfoLog(method, "METHOD_END")
         End Try
     End Sub
