@@ -174,14 +174,14 @@ Partial Public Class BB01Form
                     '最終ページが24行目までいかない場合、空いたところを空で埋める
                     Dim lastMonth As Integer = swkList(swkList.Count - 1).Denp_Date.Month
 
-                    ' With monthly page breaks in input-number order, rows are re-sorted by month,
+                    ' With monthly page breaks in input-number order, rows are re-sorted by year, month,
                     ' day, main number, Fti_jh_kbn and row number so each month's rows are
                     ' contiguous. This must happen before the padding loop, which detects a month
                     ' change only between adjacent rows.
                     If bPageBreakTsukitani = True AndAlso Not CmbHyojiJun.SelectedIndex = 0 Then
 
 
-                        swkList = swkList.OrderBy(Function(s As T001_swk) s.Denp_Date.Month
+                        swkList = swkList.OrderBy(Function(s As T001_swk) s.Denp_Date.Year).ThenBy(Function(s As T001_swk) s.Denp_Date.Month
                                                 ).ThenBy(Function(s As T001_swk) s.Denp_Date.Day
                                                 ).ThenBy(Function(s As T001_swk) s.Dnpy_main_no
                                                 ).ThenBy(Function(s As T001_swk) s.Fti_jh_kbn
