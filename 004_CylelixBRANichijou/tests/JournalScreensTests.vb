@@ -128,6 +128,23 @@ Public Class JournalScreensTests
     End Sub
 
     <Fact>
+    Public Sub MonthlyPagesInInputOrderFollowAPeriodAcrossTwoYears()
+        Execute("UPDATE T000_khnjh SET kaikkknstr_date = @p0, kaiszndksete_date = @p0, kaikkknend_date = @p1", "2019-04-01 00:00:00", "2020-03-31 00:00:00")
+        AddVouchers({#6/5/2019#, "六月"}, {#1/10/2020#, "一月"})
+        Using form As BB01Form = OpenJournal()
+            Ctl(Of ComboBox)(form, "CmbHyojiJun").SelectedIndex = 1
+            _onForm = Sub(f)
+                          Ctl(Of CheckBox)(f, "ChkPageBreakTsukitani").Checked = True
+                          Click(f, "BtnPrint")
+                      End Sub
+            Click(form, "BtnF1")
+        End Using
+        '期首の六月が翌年の一月より先に印刷される
+        Dim printed As String = File.ReadAllText(Directory.GetFiles(Path.Combine(_dir, "report")).Single())
+        Assert.InRange(printed.IndexOf("TkyMei=六月"), 0, printed.IndexOf("TkyMei=一月"))
+    End Sub
+
+    <Fact>
     Public Sub SummaryStoredWithF8IsReturnedByTheSummaryLookup()
         Using form As BB01Form = OpenJournal()
             FillRow(form, 0, "25", "100", "2500", "400", "電話代")
