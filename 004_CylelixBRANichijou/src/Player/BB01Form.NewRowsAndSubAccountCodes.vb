@@ -36,9 +36,9 @@ Partial Public Class BB01Form
             Call CreateNewLine(_khnjhTbl, TblSwkList.Rows(e.RowIndex))
 
             '項目設定へ登録されている仕訳を行追加する
-            If _khnjhTbl.Kgds_zgcp_flg = True Then
+            If _khnjhTbl.Kgds_zgcp_flg = True AndAlso e.RowIndex > 0 Then
                 With TblSwkList.Rows(e.RowIndex)
-                    ' This copy needs a row above the new one at e.RowIndex - 1.
+                    ' The copy runs only when a row lies above the new one, at e.RowIndex - 1.
                     Dim beforeRow As GrapeCity.Win.MultiRow.Row = TblSwkList.Rows(e.RowIndex - 1)
 
                     '伝票日付（仮）
