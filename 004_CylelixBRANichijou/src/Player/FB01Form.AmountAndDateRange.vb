@@ -151,11 +151,12 @@ Partial Public Class FB01Form
             If Equals(TxtKngkStart.Text, "") Then
             Else
                 strSap = TxtKngkStart.Text
-                TxtKngkStart.Text = strSap.Replace(",", "")
-                ' The flag is raised after the commas are removed. The next TextChanged reads it,
-                ' skips the jump to TxtKngkEnd once, and clears it. If the text had no commas, no
-                ' TextChanged fires here, and the flag waits for the user's first keystroke.
+                ' The flag is raised before the commas are removed. The TextChanged that the
+                ' removal raises reads it, skips the jump to TxtKngkEnd once, and clears it. If the
+                ' text had no commas, no TextChanged fires here, and the flag waits for the user's
+                ' first keystroke.
                 _kngkStartFlag = True
+                TxtKngkStart.Text = strSap.Replace(",", "")
             End If
         Catch ex As Exception
             _logger.WriteErrorLog(methodName, ex, "ZZM499E", Nothing)
@@ -171,10 +172,10 @@ Partial Public Class FB01Form
             _logger.WriteInfoLog(methodName, "METHOD_START", Nothing, Nothing)
             If Equals(TxtKngkEnd.Text, "") Then
             Else
-                TxtKngkEnd.Text = TxtKngkEnd.Text.Replace(",", "")
                 ' Same one-shot suppression as _kngkStartFlag: the next TextChanged will not move
                 ' focus to CmbSyhziKbnStart.
                 _kngkEndFlag = True
+                TxtKngkEnd.Text = TxtKngkEnd.Text.Replace(",", "")
             End If
         Catch ex As Exception
             _logger.WriteErrorLog(methodName, ex, "ZZM499E", Nothing)
