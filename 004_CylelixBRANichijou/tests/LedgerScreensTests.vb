@@ -226,6 +226,27 @@ Public Class LedgerScreensTests
     End Sub
 
     <Fact>
+    Public Sub SearchAmountWithTenDigitsKeepsTheFocusWhenEntered()
+        CreateDataFileWithVouchers()
+        Execute("UPDATE T000_khnjh SET tndshhiz_flg = 1, tndshhiz_kbn = 1")
+        Dim bg01 As BG01Form = OpenBG01("100")
+
+        Dim focused As New List(Of String)
+        _onForm = Sub(fb01)
+                      For Each name As String In {"TxtKngkStart", "TxtKngkEnd"}
+                          Ctl(Of TextBox)(fb01, name).Text = "1,234,567,890"
+                          Ctl(Of TextBox)(fb01, name).Focus()
+                          focused.Add(fb01.ActiveControl.Name)
+                      Next
+                      Click(fb01, "BtnEsc")
+                  End Sub
+        Click(bg01, "BtnF11")
+        _onForm = Nothing
+
+        Assert.Equal({"TxtKngkStart", "TxtKngkEnd"}, focused)
+    End Sub
+
+    <Fact>
     Public Sub LedgerPrintsToTheReportFile()
         CreateDataFileWithVouchers()
         Dim bg01 As BG01Form = OpenBG01("100")
