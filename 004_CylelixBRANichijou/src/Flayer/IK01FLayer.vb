@@ -80,11 +80,8 @@ Namespace Flayer
                 '削除実行
                 swkjrDLayer.DeleteT003swkjr03(delSwkjrIn)
 
-                ' The delete commits on its own, so an empty list leaves the division with no
-                ' templates.
-                sqlTransaction.Commit()
-                ' Cleared so the catch does not roll back a committed transaction.
-                sqlTransaction = Nothing
+                ' The delete is committed together with the inserts below, so an empty list
+                ' leaves the division with no templates.
 
                 '２．挿入処理
                 Dim swkjrDLayerin As New T003swkjrDLayer_InsertT003swkjrIn
@@ -115,20 +112,19 @@ Namespace Flayer
 
                     swkjrDLayerin.T003_swkjr = swkjrTbl
 
-                    ' Each row has its own transaction, so rows committed before a failing one
-                    ' stay stored.
-                    sqlTransaction = DBConnection.BeginTransaction
-
+                    ' Every row is inserted in the delete's transaction, so a failing row rolls
+                    ' back the whole save and the stored templates stay as they were.
                     swkjrDLayer = New T003swkjrDLayer("IK01", sqlTransaction)
 
                     'daoが空なので改めてDLayerインスタンス生成
 
                     swkjrDLayer.InsertT003swkjr(swkjrDLayerin)
 
-                    sqlTransaction.Commit()
-                    sqlTransaction = Nothing
-
                 Next
+
+                sqlTransaction.Commit()
+                ' Cleared so the catch does not roll back a committed transaction.
+                sqlTransaction = Nothing
 
             Catch ex As System.Exception
                 If sqlTransaction Is Nothing Then
