@@ -141,12 +141,8 @@ Namespace Flayer
                 '科目一を全件削除する
                 mnnyrykDLayer.DeleteT005mnnyryk02()
 
-                ' The delete is committed before any insert. If a later insert fails, the table
-                ' keeps only the rows committed so far, and a Nothing list leaves it empty.
-                tran.Commit()
-                ' Clearing the variable after each commit keeps the Catch block from rolling back
-                ' a transaction that is already committed.
-                tran = Nothing
+                ' The delete is committed only with the inserts below. If an insert fails, or the
+                ' list is Nothing, the Catch block rolls back the delete as well.
 
                 'MnnyrykTbl分ループを繰り返す
                 For n As Integer = 0 To MnnyrykTbl.Count - 1
@@ -183,21 +179,18 @@ Namespace Flayer
                     'Beanクラスにテーブルクラスを指定
                     beanIn.T005_mnnyryk = tableIn
 
-                    'トランザクション開始
-                    tran = Global.Cylelix.BRA.Common.Common.DBConnection.BeginTransaction()
-
                     ' T005mnnyrykDLayerインスタンス生成
                     mnnyrykDLayer = New Global.Cylelix.BRA.Common.Dlayer.T005mnnyrykDLayer("IM01", tran)
 
                     ' DBのT005_mnnyrykに挿入
                     mnnyrykDLayer.InsertT005mnnyryk(beanIn)
 
-                    ' Each template is committed on its own. A failure rolls back only the current
-                    ' record, and earlier records stay stored.
-                    tran.Commit()
-                    tran = Nothing
-
                 Next
+
+                ' The delete and every template are committed together. Clearing the variable
+                ' keeps the Catch block from rolling back a transaction that is already committed.
+                tran.Commit()
+                tran = Nothing
 
             Catch ex As Exception
 
