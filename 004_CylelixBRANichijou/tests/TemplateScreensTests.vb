@@ -293,6 +293,22 @@ Public Class TemplateScreensTests
     End Sub
 
     <Fact>
+    Public Sub MenuTemplateSaveThatFailsKeepsTheStoredTemplates()
+        Dim stored As List(Of T005_mnnyryk) = Nothing
+        Using form As IM01Form = FromMenu(Of IM01Form)("BtnIM01")
+            Dim grid As GcMultiRow = Ctl(Of GcMultiRow)(form, "TblNyrykJrList")
+            '分類を 10 番まで足し、11 番目の分類は 10 番と番号が重なって登録に失敗する
+            For i As Integer = 1 To 7
+                If i = 7 Then stored = ReadMnnyryk()
+                FillMenuTemplate(grid, "分類" & i, "通信費", "", "704", "100")
+                Click(form, "BtnEnter")
+            Next
+        End Using
+        Assert.Contains(BRAMessageCatalog.GetMessage("ZZM499E"), _shown)
+        Assert.Equal(stored.Select(Function(m) m.Trhk_ny_mei), FromFile(Function() ReadMnnyryk()).Select(Function(m) m.Trhk_ny_mei))
+    End Sub
+
+    <Fact>
     Public Sub TemplateWithoutAccountsIsRefused()
         Dim standard As Integer = ReadSwkjr().Count
         Using form As IK01Form = FromMenu(Of IK01Form)("BtnIK01")
