@@ -61,8 +61,8 @@ Namespace Player
                 'MethodStartログの出力
                 _logger.WriteInfoLog(METHOD_NAME, "METHOD_START")
 
-                ' The delete is committed on its own before any insert, so an empty list leaves
-                ' the table empty.
+                ' The delete is committed together with the inserts below, so an empty list leaves
+                ' the table empty and a failing insert leaves the stored rows as they were.
                 sqlTransaction = DBConnection.BeginTransaction
 
                 Dim T004tkyjrDLayer As T004tkyjrDLayer _
@@ -70,12 +70,6 @@ Namespace Player
 
                 '対象データを全て削除する
                 T004tkyjrDLayer.DeleteT004tkyjr03()
-
-                'コミット
-                sqlTransaction.Commit()
-                ' Cleared after the commit so the catch does not roll back a transaction that is
-                ' already committed.
-                sqlTransaction = Nothing
 
 
                 '登録条件を作成
@@ -102,22 +96,18 @@ Namespace Player
                     t004tkyjrTbl.Sishksnusr_mei = UserInfo.UserId
                     inputT004tkyjrDLayer.T004_tkyjr = t004tkyjrTbl
 
-                    ' Each row is inserted and committed in its own transaction, so the rows
-                    ' before a failing one stay stored. The DLayer takes its transaction in the
-                    ' constructor, so a new instance is built each time.
-                    sqlTransaction = DBConnection.BeginTransaction
-
                     'データレイヤーを開く
                     '改めてTransaction設定
                     T004tkyjrDLayer = New T004tkyjrDLayer("IL01", sqlTransaction)
                     T004tkyjrDLayer.InsertT004tkyjr(inputT004tkyjrDLayer)
 
-                    'コミット
-                    sqlTransaction.Commit()
-                    ' Cleared so the catch only ever sees a transaction that is still open.
-                    sqlTransaction = Nothing
-
                 Next
+
+                'コミット
+                sqlTransaction.Commit()
+                ' Cleared after the commit so the catch does not roll back a transaction that is
+                ' already committed.
+                sqlTransaction = Nothing
 
 
             Catch brsEx As BRASystemException
