@@ -96,12 +96,9 @@ Namespace Flayer
                 '勘定案分を削除する
                 kjbnDLayer.DeleteT008kjbn1()
 
-                ' The delete is committed before any insert. A failure partway through leaves only
-                ' the rows committed so far, and an empty or Nothing list leaves the table empty.
-                tran.Commit()
-                ' Clearing the variable after each commit keeps the Catch block from rolling back
-                ' a transaction that is already committed.
-                tran = Nothing
+                ' The delete is committed only with the inserts below. A failure partway through,
+                ' or a Nothing list, rolls back the delete as well; an empty list leaves the table
+                ' empty.
 
                 'kjbnTbl分ループを繰り返す
                 For n As Integer = 0 To KjbnTbl.Count - 1
@@ -131,21 +128,18 @@ Namespace Flayer
                     'Beanクラスにテーブルクラスを指定
                     beanIn.T008_kjbn = tableIn
 
-                    'トランザクション開始
-                    tran = Global.Cylelix.BRA.Common.Common.DBConnection.BeginTransaction()
-
                     ' 科目案分インスタンス生成
                     kjbnDLayer = New Global.Cylelix.BRA.Common.Dlayer.T008kjbnDLayer("IN01", tran)
 
                     ' DBのT008_kjbnに挿入
                     kjbnDLayer.InsertT008kjbn(beanIn)
 
-                    ' Each setting is committed on its own. A failure rolls back only the record
-                    ' being inserted.
-                    tran.Commit()
-                    tran = Nothing
-
                 Next
+
+                ' The delete and every setting are committed together. Clearing the variable keeps
+                ' the Catch block from rolling back a transaction that is already committed.
+                tran.Commit()
+                tran = Nothing
 
             Catch ex As Exception
 
