@@ -126,9 +126,7 @@ Public Class LedgerScreensTests
         CreateDataFileWithVouchers()
         Dim bg01 As BG01Form = OpenBG01("100")
 
-        ' 編集モードの「修正」を選ぶ（選択の確定で画面が修正モードに読み直される）
-        bg01.CmbModeHenshu.SelectedIndex = 1
-        Drive(Sub() GetType(ComboBox).GetMethod("OnSelectionChangeCommitted", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(bg01.CmbModeHenshu, {EventArgs.Empty}))
+        SelectCorrectionMode(bg01)
         Dim grid As GcMultiRow = bg01.TblSkjmtList
         grid.CurrentCellPosition = New CellPosition(Array.IndexOf(Column(bg01, "TbcTkyMei"), "仕入"), "TbcKsktMoney")
         Assert.True(grid.BeginEdit(True))
@@ -149,8 +147,7 @@ Public Class LedgerScreensTests
         ' 決算仕訳の発生済み（金額の合計行なしで計上）のデータ
         Execute("UPDATE T000_khnjh SET ksnswkhasezm_flg = 1")
         Dim bg01 As BG01Form = OpenBG01("100")
-        bg01.CmbModeHenshu.SelectedIndex = 1
-        Drive(Sub() GetType(ComboBox).GetMethod("OnSelectionChangeCommitted", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(bg01.CmbModeHenshu, {EventArgs.Empty}))
+        SelectCorrectionMode(bg01)
         Dim grid As GcMultiRow = bg01.TblSkjmtList
         Dim row As Integer = Array.IndexOf(Column(bg01, "TbcTkyMei"), "売上")
         grid.CurrentCellPosition = New CellPosition(row, "TbcKsktMoney")
@@ -345,6 +342,12 @@ Public Class LedgerScreensTests
         ShowChild(bg01)
         Return bg01
     End Function
+
+    ''' <summary>編集モードの「修正」を選ぶ（選択の確定で画面が修正モードに読み直される）</summary>
+    Private Sub SelectCorrectionMode(bg01 As BG01Form)
+        bg01.CmbModeHenshu.SelectedIndex = 1
+        Drive(Sub() GetType(ComboBox).GetMethod("OnSelectionChangeCommitted", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(bg01.CmbModeHenshu, {EventArgs.Empty}))
+    End Sub
 
     ''' <summary>出納帳をメニューのボタン（NCJ.IF_BC01ButtonKbnFlag にボタン名）と同じく開く</summary>
     Private Function OpenBC01(buttonName As String) As BC01Form
