@@ -1175,6 +1175,10 @@ Namespace Flayer
                 Next i
 
             Catch ex As BRAApplicationException
+                If tran Is Nothing Then
+                Else
+                    tran.Rollback()
+                End If
                 Throw ex
 
             Catch ex As BRASystemException
@@ -1269,6 +1273,10 @@ Namespace Flayer
                 Next i
 
             Catch ex As BRAApplicationException
+                If tran Is Nothing Then
+                Else
+                    tran.Rollback()
+                End If
                 Throw ex
 
             Catch ex As BRASystemException
