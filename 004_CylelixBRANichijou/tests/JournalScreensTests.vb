@@ -71,6 +71,16 @@ Public Class JournalScreensTests
     End Sub
 
     <Fact>
+    Public Sub AnEntryRefusedDuringItsSaveLeavesTheNextSaveStored()
+        Dim flayer As New NichijouCommonFLayer()
+        '補助科目コードのない仕訳は勘定科目の更新で業務エラーになる
+        Dim refused As New T001_swk With {.Denp_date = #6/5/2019#, .Krkt_kmk_cd = "100", .Krkt_kmk_kngk = 1D, .Kskt_kmk_cd = "400", .Kskt_kmk_kngk = 1D, .Kskt_hj_kmk_cd = "", .Tky_mei = "断られる"}
+        Assert.Throws(Of BRAApplicationException)(Sub() flayer.InsertSwk(flayer.GetKhnjh("TEST"), New List(Of T001_swk) From {refused}))
+        AddVouchers({#6/6/2019#, "次の登録"})
+        Assert.Equal({"次の登録"}, FromFile(AddressOf ReadSwk).Select(Function(s) s.Tky_mei).ToArray())
+    End Sub
+
+    <Fact>
     Public Sub CorrectedRowIsSaved()
         AddVouchers({#6/5/2019#, "一件目"}, {#6/6/2019#, "二件目"})
         BRASession.SetAttribute("NCJ.IF_GamenHyojiMode", 1)
